@@ -1,0 +1,4 @@
+Partial Class frmClocks
+    Inherits System.Windows.Forms.Form
+
+End Class

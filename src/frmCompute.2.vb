@@ -1,0 +1,3 @@
+Partial Public Class frmCompute
+    Inherits System.Windows.Forms.Form
+End Class
