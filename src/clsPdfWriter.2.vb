@@ -4292,7 +4292,8 @@ Partial Public Class clsPdfWriter
         'the correct place in the file. See the notes
         'embedded in the sub for more details.
 
-        Call upDateReffenceTable()
+        ' The font object's text is not in FileText yet: the descriptor starts after it.
+        Call upDateReffenceTable(FontObjectText.Length)
 
         ' Counts descriptors across all calls, one per font loaded.
         intFontDescriptorCount = intFontDescriptorCount + 1

@@ -149,7 +149,7 @@ Partial Public Class clsPdfWriter
         ' first call's output.
         FileText.Append(FileHeader())
         FileText.Append(pdfFileInfo())
-        Dim intXRefOffset, intFile, intFontIndex, intImageIndex, intPageIndex As Integer
+        Dim intXRefOffset, intFontIndex, intImageIndex, intPageIndex As Integer
         For intFontIndex = 0 To dicFontsUsed.Count - 1
             ' The key prefix set by the ShowingText overload picks the loader.
             If dicFontsUsed.Keys(intFontIndex).ToString.StartsWith("pdfStandardFonts") Then FileText.Append(LoadStandardFont(dicFontsUsed.Keys(intFontIndex).ToString))
@@ -182,21 +182,17 @@ Partial Public Class clsPdfWriter
             FileText.Append(StreamLengthObj())
         Next
         ' This position goes to the trailer as the start of the cross-reference table.
-        intXRefOffset = FileText.Length + 1
+        intXRefOffset = FileText.Length
         FileText.Append(buildCrossReffenceTable())
         FileText.Append(FileTrailer(intXRefOffset))
-        intFile = 0
-        ' FreeFile gives a file number that is not already open.
-        intFile = FreeFile()
-        FileOpen(intFile, strFilePath, OpenMode.Output)
-        Print(intFile, FileText.ToString)
-        FileClose(intFile)
+        ' One byte a character (Latin-1), so the offsets counted in characters hold in the file.
+        System.IO.File.WriteAllText(strFilePath, FileText.ToString, System.Text.Encoding.GetEncoding(28591))
     End Sub
     ''' <summary>
     ''' Draws text in one of the standard fonts. The first use of a font gives it the next /F
     ''' number, which every page then shares.
     ''' </summary>
-    Public Sub ShowingText(ByVal intPage As Integer, ByVal sngHorzOffSet As Single, ByVal sngVertOffSet As Single, ByVal strTextToShow As String, ByRef FontName As pdfStandardFonts, ByVal Fontsize As Single, ByVal Color As Color, Optional ByVal Align As pdfTextAlign = pdfTextAlign.pdfAlignLeft, Optional ByVal Rotate As Integer = 0)
+    Public Sub ShowingText(ByVal intPage As Integer, ByVal sngHorzOffSet As Single, ByVal sngVertOffSet As Single, ByVal strTextToShow As String, ByRef FontName As pdfStandardFonts, Optional ByVal Fontsize As Single = 10, Optional ByVal Color As Color = Nothing, Optional ByVal Align As pdfTextAlign = pdfTextAlign.pdfAlignLeft, Optional ByVal Rotate As Integer = 0)
         Select Case Align
             Case pdfTextAlign.pdfAlignLeft
             ' Width is estimated as character count times font size. For "ABC" at size 10 with
@@ -247,7 +243,7 @@ Partial Public Class clsPdfWriter
     ''' <summary>
     ''' Draws text in a TrueType font. Alignment uses the measured string width.
     ''' </summary>
-    Public Sub ShowingText(ByVal intPage As Integer, ByVal sngHorzOffSet As Single, ByVal sngVertOffSet As Single, ByVal strTextToShow As String, ByRef FontName As pdfTrueTypeFonts, ByVal FontSize As Single, ByVal Color As Color, Optional ByVal Align As pdfTextAlign = pdfTextAlign.pdfAlignLeft, Optional ByVal Rotate As Integer = 0)
+    Public Sub ShowingText(ByVal intPage As Integer, ByVal sngHorzOffSet As Single, ByVal sngVertOffSet As Single, ByVal strTextToShow As Object, ByRef FontName As pdfTrueTypeFonts, Optional ByVal FontSize As Single = 10, Optional ByVal Color As Color = Nothing, Optional ByVal Align As pdfTextAlign = pdfTextAlign.pdfAlignLeft, Optional ByVal Rotate As Integer = 0)
         Dim strText As String
         Dim sngTextWidth, sngCenterWidth As Single
         Select Case Align
@@ -289,7 +285,7 @@ Partial Public Class clsPdfWriter
     ''' <summary>
     ''' Draws leftward from the start point. x 100 with length 50 ends at x 50.
     ''' </summary>
-    Public Sub LineHorizontal(ByVal intPage As Integer, ByVal sngHorzOffSet As Single, ByVal sngVertOffSet As Single, ByVal LineLength As Single, ByVal LineColor As Color, ByVal intThickness As Integer)
+    Public Sub LineHorizontal(ByVal intPage As Integer, ByVal sngHorzOffSet As Single, ByVal sngVertOffSet As Single, ByVal LineLength As Single, Optional ByVal LineColor As Color = Nothing, Optional ByVal intThickness As Integer = 0)
         Dim strFmt As String
         Dim sngEnd As Single
         Dim strLine As String
@@ -310,7 +306,7 @@ Partial Public Class clsPdfWriter
     ''' <summary>
     ''' Draws downward from the start point. y 500 with length 100 ends at y 400.
     ''' </summary>
-    Public Sub LineVertical(ByVal intPage As Integer, ByVal sngHorzOffSet As Single, ByVal sngVertOffSet As Single, ByVal LineLength As Single, ByVal LineColor As Color, ByVal intThickness As Integer)
+    Public Sub LineVertical(ByVal intPage As Integer, ByVal sngHorzOffSet As Single, ByVal sngVertOffSet As Single, ByVal LineLength As Single, Optional ByVal LineColor As Color = Nothing, Optional ByVal intThickness As Integer = 0)
         Dim strFmt As String
         Dim sngEnd As Single
         Dim strLine As String
@@ -420,9 +416,9 @@ Partial Public Class clsPdfWriter
     ''' Must be called before the object's text is appended. The stored offset is FileText's length
     ''' at that moment, i.e. where the object will begin.
     ''' </summary>
-    Private Sub upDateReffenceTable()
+    Private Sub upDateReffenceTable(Optional ByVal intPending As Integer = 0)
         intpdfObjectCount += 1
-        colCrossReferenceTable.Add(intpdfObjectCount.ToString & " 0 obj", FileText.Length.ToString)
+        colCrossReferenceTable.Add(intpdfObjectCount.ToString & " 0 obj", (FileText.Length + intPending).ToString)
     End Sub
     Private Function FileHeader() As String
         Dim strHeader As String = "%PDF-1.4"

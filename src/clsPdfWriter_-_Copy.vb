@@ -1,10 +1,117 @@
 Partial Public Class clsPdfWriter
 
 #Region "objects"
-
+    Public Enum pdfPaperSize
+        pdfLetter
+        pdfLegal
+        pdfTabloid
+        pdfLedger
+        pdfExecutive
+        pdfA0
+        pdfA1
+        pdfA2
+        pdfA3
+        pdfA4
+        pdfA5
+    End Enum
+    Public Enum pdfStandardFonts
+        Times_Roman
+        Times_Bold
+        Times_Italic
+        Times_BoldItalic
+        Helvetica
+        Helvetica_Bold
+        Helvetica_Oblique
+        Helvetica_BoldOblique
+        Courier
+        Courier_Bold
+        Courier_Oblique
+        Courier_BoldOblique
+        Symbol
+        ZapfDingbats
+    End Enum
+    Public Enum pdfTrueTypeFonts
+        TT_Times_Roman
+        TT_Times_Bold
+        TT_Times_Italic
+        TT_Times_BoldItalic
+        TT_Arial
+        TT_Arial_Bold
+        TT_Arial_Italic
+        TT_Arial_BoldItalic
+        TT_CourierNew
+        TT_CourierNewBold
+        TT_CourierNewItalic
+        TT_CourierNewBoldItalic
+        TT_Symbol
+        TT_SymbolBold
+        TT_SymbolItalic
+        TT_SymbolBoldItalic
+    End Enum
+    Public Enum pdfTextAlign
+        pdfAlignLeft
+        pdfAlignRight
+        pdfAlignCenter
+        pdfCenter = pdfAlignCenter
+    End Enum
+    Public Enum pdfColorSpace
+        pdfRGB
+    End Enum
+    Public Structure FontDescriptor
+        Public BaseFont, FirstChar, LastChar, MissingWidth, Parameters, Widths As String
+    End Structure
+    Public Class ImageDictionary
+    End Class
 #End Region
 
 #Region "PdfFileVariables"
+    Private Function CheckReserveChar(ByVal strText As String) As String
+        If strText Is Nothing Then Return ""
+        Return strText.Replace("\", "\\").Replace("(", "\(").Replace(")", "\)")
+    End Function
+    ' One image XObject holding the JPEG's own bytes; its size is read from the SOF marker.
+    Private Function LoadImgFromJPEGFile(ByVal Name As String, ByVal Path As String) As String
+        Dim bytData() As Byte = System.IO.File.ReadAllBytes(Path)
+        Dim intWidth, intHeight, intComponents As Integer
+        Dim i As Integer = 2
+        Do While i + 9 < bytData.Length
+            If bytData(i) = &HFF AndAlso bytData(i + 1) >= &HC0 AndAlso bytData(i + 1) <= &HC2 Then
+                intHeight = bytData(i + 5) * 256 + bytData(i + 6)
+                intWidth = bytData(i + 7) * 256 + bytData(i + 8)
+                intComponents = bytData(i + 9)
+                Exit Do
+            End If
+            i += 2 + bytData(i + 2) * 256 + bytData(i + 3)
+        Loop
+        Return ImageObject(Name, intWidth, intHeight, IIf(intComponents = 1, "/DeviceGray", "/DeviceRGB").ToString, "/Filter /DCTDecode ", bytData)
+    End Function
+    ' One image XObject of raw RGB rows, bottom row first as a bitmap stores them (DrawImg flips it).
+    Private Function LoadImgFromBMPFile(ByVal Name As String, ByVal Path As String, ByVal ColorSpace As pdfColorSpace) As String
+        Using bmp As New Bitmap(New System.IO.MemoryStream(System.IO.File.ReadAllBytes(Path)))
+            Dim bytData(bmp.Width * bmp.Height * 3 - 1) As Byte
+            Dim intIndex As Integer = 0
+            For y As Integer = bmp.Height - 1 To 0 Step -1
+                For x As Integer = 0 To bmp.Width - 1
+                    Dim clr As Color = bmp.GetPixel(x, y)
+                    bytData(intIndex) = clr.R
+                    bytData(intIndex + 1) = clr.G
+                    bytData(intIndex + 2) = clr.B
+                    intIndex += 3
+                Next
+            Next
+            Return ImageObject(Name, bmp.Width, bmp.Height, "/DeviceRGB", "", bytData)
+        End Using
+    End Function
+    Private Function ImageObject(ByVal Name As String, ByVal intWidth As Integer, ByVal intHeight As Integer, ByVal strColorSpace As String, ByVal strFilter As String, ByVal bytData() As Byte) As String
+        Me.upDateReffenceTable()
+        colXobjectImages.Add(Name, intpdfObjectCount.ToString & " 0 R")
+        Dim strImage As String = intpdfObjectCount.ToString & " 0 obj" & vbCrLf
+        strImage = strImage & "<< /Type /XObject /Subtype /Image /Name /" & Name & " /Width " & intWidth.ToString & " /Height " & intHeight.ToString
+        strImage = strImage & " /ColorSpace " & strColorSpace & " /BitsPerComponent 8 " & strFilter & "/Length " & bytData.Length.ToString & " >>" & vbCrLf
+        strImage = strImage & "stream" & vbCrLf & System.Text.Encoding.GetEncoding(28591).GetString(bytData) & vbCrLf
+        strImage = strImage & "endstream" & vbCrLf & "endobj" & vbCrLf
+        Return strImage
+    End Function
 #End Region
 
 #Region "RequiredPdfObjects"
@@ -81,9 +188,8 @@ Partial Public Class clsPdfWriter
         strContent = strContent & "<< " & "/Length " & StreamLengthObjcount.ToString & " 0 R" & vbCrLf & ">>" & vbCrLf
 
         'Stream Can only contain Writen TExt and Drawn GRaphics
-        strContent = strContent & "stream"
+        strContent = strContent & "stream" & vbCrLf
         Dim StreamStart As Integer = strContent.Length
-        strContent = strContent & vbCrLf
         Dim Key As Object
         Dim dblKey As Double
         ' The order of these loops is the painting order. Images are drawn first, so text, lines

@@ -48,9 +48,8 @@ Public Class frmATVS
             btnClear.Left = btnClear.Left - 10
             btnCompare.Left = btnCompare.Left - 10
             btnType.Left = btnType.Left - 10
-            ' This stops only on exact equality, so the travel must stay a multiple of 10.
-            ' btnClear starts at 435 and grpAdvanced sits at 165, which is 270 apart, or 27 ticks.
-            If btnClear.Left = grpAdvanced.Left Then
+            ' Stops once btnClear reaches or passes grpAdvanced, whatever the font scaling made the gap.
+            If btnClear.Left <= grpAdvanced.Left Then
                 'Reached end, conclude
                 Timer1.Enabled = False
                 btnType.Text = ">> Advanced"
@@ -70,7 +69,7 @@ Public Class frmATVS
             btnType.Left = btnType.Left + 10
             ' BtnPos is the btnClear position saved on Load, so growth stops at the design-time
             ' layout.
-            If btnClear.Left = BtnPos Then
+            If btnClear.Left >= BtnPos Then
                 'Reached end, conclude
                 Timer1.Enabled = False
                 btnType.Text = "<< Basic"

@@ -1,0 +1,42 @@
+Public Class CalculatorTests
+    <Fact>
+    Public Sub AtvsSolvesAreaFromTimeVelocitySpacing()
+        Dim msgs = UI.Run(Sub()
+                              F.frmMenu.btnATVS.PerformClick()
+                              Dim frm = F.frmATVS
+                              frm.cmbATVS.SelectedIndex = 0
+                              UI.Type(frm.txtT, "2")
+                              UI.Type(frm.txtV, "120")
+                              UI.Type(frm.txtS, "1.5")
+                              frm.btnCalc.PerformClick()
+                              Assert.Equal("360", frm.lblA.Text)
+                          End Sub)
+        Assert.Empty(msgs)
+    End Sub
+
+    <Fact>
+    Public Sub CumulativePodFromCoverageFactors()
+        Dim m = UI.Run(Sub()
+                   F.frmMenu.btnCalcPOD.PerformClick()
+                   Dim frm = F.frmCalcPOD
+                   frm.TabControl1.SelectedTab = frm.TabPage1
+                   UI.Type(frm.txtCF, "0.5")
+                   UI.Type(frm.txtSrch, "4")
+                   frm.btnCalcM.PerformClick()
+                   ' erf(0.443) = 0.469 a search; 1 - 0.531^4 = 92 %
+                   Assert.Equal("92%", frm.lblPODm.Text)
+               End Sub)
+        Assert.Empty(m)
+        ' Two searches added one by one through the input box: aggregate 1.5, average 0.75.
+        UI.Run(Sub()
+                   Dim frm = F.frmCalcPOD
+                   frm.TabControl1.SelectedTab = frm.TabPage2
+                   UI.Raise(frm.lblAdd, "OnClick", EventArgs.Empty)
+                   UI.Raise(frm.lblAdd, "OnClick", EventArgs.Empty)
+                   frm.btnCalc.PerformClick()
+                   Assert.Equal("2", frm.lblSearches.Text)
+                   Assert.Equal("0.75", frm.lblCFa.Text)
+                   Assert.Equal(PODc(1.5, 2) & "%", frm.lblPOD.Text)
+               End Sub, Sub(dlg) UI.Enter(dlg, If(F.frmCalcPOD.lblSearches.Text = "", "1", "0.5")))
+    End Sub
+End Class

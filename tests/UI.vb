@@ -1,0 +1,83 @@
+Imports System.Threading
+
+''' <summary>
+''' Runs every test's form work on one thread with its own message loop, as the program does, and
+''' answers the modal dialogs (message boxes, input boxes, the program's dialogs) that open meanwhile.
+''' </summary>
+Friend Module UI
+    Private ReadOnly Ready As New ManualResetEvent(False)
+    Private Host As Control
+
+    Public ReadOnly Property F As Search_Area_Calculator.My.MyProject.MyForms
+        Get
+            Return Search_Area_Calculator.My.MyProject.Forms
+        End Get
+    End Property
+
+    ''' <summary>Runs act on the UI thread. Each dialog that opens goes to onDialog, or is closed;
+    ''' the texts of the message boxes come back in order.</summary>
+    Public Function Run(act As Action, Optional onDialog As Action(Of Form) = Nothing) As List(Of String)
+        If Host Is Nothing Then
+            Dim t As New Thread(Sub()
+                                    Host = New Control()
+                                    Host.CreateControl()
+                                    F.frmMenu.Show()
+                                    Ready.Set()
+                                    Application.Run()
+                                End Sub)
+            t.SetApartmentState(ApartmentState.STA)
+            t.IsBackground = True
+            t.Start()
+            Ready.WaitOne()
+        End If
+        Dim messages As New List(Of String)
+        Dim failure As Exception = Nothing
+        Host.Invoke(Sub()
+                        Dim timer As New System.Windows.Forms.Timer With {.Interval = 100}
+                        AddHandler timer.Tick, Sub() Answer(messages, onDialog)
+                        timer.Start()
+                        Try
+                            act()
+                        Catch ex As Exception
+                            failure = ex
+                        Finally
+                            timer.Stop()
+                            timer.Dispose()
+                        End Try
+                    End Sub)
+        If failure IsNot Nothing Then Throw New Exception(failure.Message, failure)
+        Return messages
+    End Function
+
+    Private Sub Answer(messages As List(Of String), onDialog As Action(Of Form))
+        For Each dlg As Form In Application.OpenForms.Cast(Of Form)().Where(Function(x) x.Modal).ToList()
+            If dlg.GetType().Name = "MessageBoxForm" Then
+                Dim fld = dlg.GetType().GetField("msgbox_text", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance)
+                messages.Add(CStr(fld.GetValue(dlg)))
+            End If
+            If onDialog IsNot Nothing Then onDialog(dlg)
+            If dlg.Visible Then dlg.Close()
+        Next
+    End Sub
+
+    ''' <summary>Puts text into an input box's field and accepts it.</summary>
+    Public Sub Enter(dlg As Form, text As String)
+        Dim box = dlg.Controls.OfType(Of TextBox)().First()
+        box.Text = text
+        dlg.AcceptButton.PerformClick()
+    End Sub
+
+    ''' <summary>Types into a box (its KeyUp runs as after a key) and leaves it, so its LostFocus and Leave handlers run.</summary>
+    Public Sub Type(box As Control, text As String)
+        box.Focus()
+        box.Text = text
+        Raise(box, "OnKeyUp", New KeyEventArgs(Keys.None))
+        box.FindForm().SelectNextControl(box, True, True, True, True)
+        Application.DoEvents()
+    End Sub
+
+    ''' <summary>Raises a control's event as Windows Forms does, through its protected On… method.</summary>
+    Public Sub Raise(ctl As Object, onMethod As String, e As EventArgs)
+        ctl.GetType().GetMethod(onMethod, Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance, Nothing, {e.GetType()}, Nothing).Invoke(ctl, {e})
+    End Sub
+End Module
