@@ -7,16 +7,21 @@ Partial Public Class frmClocks
     ''' Passing a window handle stops all drawing in that window until LockWindowUpdate(0) releases
     ''' it. Only one window can be locked at a time, so every locked path must unlock.
     ''' </summary>
-    Public Sub StopFlicker(ByVal a As Long, ByVal ScreenRedraw As Boolean)
+    Public Sub StopFlicker(ByVal a As Long, Optional ByVal ScreenRedraw As Boolean = False)
 
         Dim bTrue As Boolean = True
 
-        Select Case ScreenRedraw
-            Case False
-                Call LockWindowUpdate(a)
-            Case bTrue
-                Call LockWindowUpdate(0)
-        End Select
+        ' LockWindowUpdate is user32's; where it is missing the window is simply not locked.
+        Try
+            Select Case ScreenRedraw
+                Case False
+                    Call LockWindowUpdate(a)
+                Case bTrue
+                    Call LockWindowUpdate(0)
+            End Select
+        Catch ex As EntryPointNotFoundException
+        Catch ex As DllNotFoundException
+        End Try
 
     End Sub
 

@@ -18,16 +18,16 @@ Partial Public Class frmNWM
     ''' Six positions per sheet (LKP, current, wind, leeway left, leeway right, datum): indexes 0 to
     ''' 5 for the start sheet and 6 to 11 for the end sheet.
     ''' </summary>
-    Private Latitude(), Longitude() As String
-    Private PlotDist(), PlotBrg() As String
+    Private Latitude(26), Longitude(26) As String
+    Private PlotDist(22), PlotBrg(22) As String
     ''' <summary>
     ''' These hold radians, as the DegToRad values passed in their place show. Index 1 is the start
     ''' and index 2 is the end.
     ''' </summary>
-    Private DatumLat(), DatumLong() As Double
-    Private SearchRadius() As Integer
+    Private DatumLat(6), DatumLong(6) As Double
+    Private SearchRadius(4) As Integer
     Private DatBrg As Integer
-    Private DriftLine() As Integer
+    Private DriftLine(5) As Integer
 
     Private FileName As String
     Private SearchWindow As Boolean

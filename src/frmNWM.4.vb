@@ -11,11 +11,11 @@ Partial Public Class frmNWM
     Friend WithEvents lblRad As System.Windows.Forms.Label
 
     Public CalcType As Integer
-    Dim SearchRad_New() As Single 'Stores radius value if entered manually
-    Dim DriftRate() As Single
+    Dim SearchRad_New(2) As Single 'Stores radius value if entered manually
+    Dim DriftRate(4) As Single
     Public Processed As Boolean 'Used to trap if calculation processed & so can start Wizard
     Public PlotType As Integer
-    Public DRteDTG() As String 'DTG for foward target drift positions
+    Public DRteDTG(2) As String 'DTG for foward target drift positions
     Dim MyTitle As String
 
     'Menus=======================================================

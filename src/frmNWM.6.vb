@@ -1,9 +1,9 @@
 Partial Public Class frmNWM
     Inherits System.Windows.Forms.Form
 
-    Private DriftDist() As Single
-    Public DRteLats() As String
-    Public DrteLons() As String
+    Private DriftDist(4) As Single
+    Public DRteLats(2) As String
+    Public DrteLons(2) As String
     Private BoolDirty As Boolean
     Private SavedFile As String
 

@@ -237,6 +237,7 @@ Partial Public Class frmNWM
         Dim cOffSet, iOffset, pOffSet, dOffSet, sOffSet As Integer
         Dim OldClr As Color
         Dim rowCount1, RowCount2 As Integer
+        Processed = False
         lblTarget.Text = ""
         lblArea.Text = ""
         lblDatum.Text = ""
@@ -291,7 +292,6 @@ Partial Public Class frmNWM
         chkWC.Visible = False
         Me.Text = "Drift Planning (WS 1}"
         'Declare Environment Variables
-        Processed = False
         FileName = ""
         SavedFile = ""
         MyTitle = ""

@@ -703,8 +703,8 @@ Module modFunctions
     ''' </summary>
     Function AutoLatitude(ByVal ChkLat As String) As String
         Dim N As Integer, x As Integer, xCount As Integer
-        Dim xLat As String, i As Integer, NLat As String
-        If Trim(ChkLat) = "." Then Exit Function      ' . as user input should do nothing
+        Dim xLat As String = "", i As Integer, NLat As String
+        If Trim(ChkLat) = "." Then Return ""      ' . as user input (a blank masked box) gives a blank box
         For i = 1 To 8
             If IsNumeric(Mid(ChkLat, i, 1)) Then
                 x = x + 1
@@ -714,7 +714,7 @@ Module modFunctions
             If Mid(ChkLat, i, 1) = "." Then x = x + 1
         Next i
         ' Fewer than two digits gives an empty string. A score above 8, such as "12.30.45",
-        ' matches no branch and returns Nothing.
+        ' matches no branch and returns an empty string.
         If xCount = 0 Then
             xLat = ""
             Return xLat
@@ -751,8 +751,8 @@ Module modFunctions
     ''' </summary>
     Function AutoLongitude(ByVal ChkLong As String) As String
         Dim N As Integer, x As Integer, xCount As Integer
-        Dim xLong As String, i As Integer, NLong As String
-        If Trim(ChkLong) = "." Then Exit Function      ' . as user input should do nothing
+        Dim xLong As String = "", i As Integer, NLong As String
+        If Trim(ChkLong) = "." Then Return ""      ' . as user input (a blank masked box) gives a blank box
         For i = 1 To 9
             If IsNumeric(Mid(ChkLong, i, 1)) Then
                 x = x + 1

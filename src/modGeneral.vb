@@ -238,4 +238,68 @@ Module modGeneral
 
     End Sub
 
+    ''' <summary>
+    ''' The wizard's step on from a track space calculator: a sector search (Solution_One(10) = 3) goes
+    ''' straight to Coords with the worksheet's figures, any other to the worksheet's compromise lists.
+    ''' </summary>
+    Public Sub WizardNext(ByVal Sheet As Object)
+        If Solution_One(10) = 3 Then
+            Solution_Three(1) = Solution_One(3)
+            Solution_Three(2) = Sheet.lblS.Text
+            Solution_Three(3) = Sheet.lblW.Text
+            Solution_Three(4) = Sheet.lblC.Text
+            Solution_Three(5) = Sheet.lblPOD.Text
+            WizardCoords()
+            Exit Sub
+        End If
+        For Each List As ListView In {Sheet.ListView1, Sheet.ListView2, Sheet.ListView3, Sheet.ListView4}
+            List.CheckBoxes = True
+        Next
+        Sheet.pictWizardBall.Visible = True
+        Sheet.pictWizRtn.Visible = True
+        Sheet.btnTSC.Enabled = False
+        Sheet.btnWizard.Visible = True
+        frmWizard.lblCompromise.ForeColor = Color.Navy
+        Sheet.Show()
+    End Sub
+
+    ''' <summary>
+    ''' The wizard's step on from a worksheet: the ticked compromise row (area, track spacing, coverage,
+    ''' POD) and the sweep width go to Solution_Three, then Coords opens on them.
+    ''' </summary>
+    Public Sub WizardCompromise(ByVal Sheet As Object)
+        Dim Row As ListViewItem = Nothing
+        For Each List As ListView In {Sheet.ListView1, Sheet.ListView2, Sheet.ListView3, Sheet.ListView4}
+            If List.CheckedItems.Count > 0 Then Row = List.CheckedItems(0)
+        Next
+        If Row Is Nothing Then
+            MsgBox("Please select a Search Pattern Method before proceeding.", MsgBoxStyle.Information, "SAR Calculator")
+            Exit Sub
+        End If
+        Solution_Three(1) = Val(Row.Text.Replace(",", ""))
+        Solution_Three(2) = Row.SubItems(1).Text
+        Solution_Three(3) = Sheet.lblW.Text
+        Solution_Three(4) = Row.SubItems(2).Text
+        Solution_Three(5) = Row.SubItems(3).Text
+        Sheet.Hide()
+        frmWizard.lblCompromise.ForeColor = Color.ForestGreen
+        frmWizard.lblCompromise.Cursor = Cursors.Hand
+        frmWizard.pictTick3.Visible = True
+        WizardCoords()
+    End Sub
+
+    Private Sub WizardCoords()
+        frmWizard.lblLegs.ForeColor = Color.Navy
+        frmCoords.LoadWizard()
+        frmCoords.Show()
+    End Sub
+
+    ''' <summary>Shows the wizard's help with one stage's panel.</summary>
+    Public Sub ShowWizardHelp(ByVal Panel As Panel)
+        For Each p As Panel In {frmWizardHelp.pnlTSC, frmWizardHelp.pnlSearch, frmWizardHelp.pnlCoords}
+            p.Visible = p Is Panel
+        Next
+        frmWizardHelp.ShowDialog()
+    End Sub
+
 End Module

@@ -40,3 +40,23 @@ Public Class CalculatorTests
                End Sub, Sub(dlg) UI.Enter(dlg, If(F.frmCalcPOD.lblSearches.Text = "", "1", "0.5")))
     End Sub
 End Class
+
+Public Class MenuTests
+    <Fact>
+    Public Sub EveryMenuEntryOpensItsForm()
+        UI.Run(Sub()
+                   Dim buttons = F.frmMenu.Controls.OfType(Of GroupBox)().SelectMany(Function(g) g.Controls.OfType(Of Button)()).
+                       Concat({F.frmMenu.btnUserGuide, F.frmMenu.btnPref}).Where(Function(b) b IsNot F.frmMenu.btnSARC_Map).ToList()
+                   Assert.Equal(20, buttons.Count)
+                   For Each b In buttons
+                       For Each other In Application.OpenForms.Cast(Of Form)().Where(Function(x) x IsNot F.frmMenu).ToList()
+                           other.Close()
+                       Next
+                       b.PerformClick()
+                       Dim opened = Application.OpenForms.Cast(Of Form)().Where(Function(x) x.Visible AndAlso x IsNot F.frmMenu).ToList()
+                       Assert.True(opened.Count = 1, b.Text & " opened " & opened.Count)
+                       opened(0).Close()
+                   Next
+               End Sub)
+    End Sub
+End Class

@@ -7,6 +7,7 @@ Imports System.Threading
 Friend Module UI
     Private ReadOnly Ready As New ManualResetEvent(False)
     Private Host As Control
+    Private Thrown As Exception
 
     Public ReadOnly Property F As Search_Area_Calculator.My.MyProject.MyForms
         Get
@@ -19,6 +20,7 @@ Friend Module UI
     Public Function Run(act As Action, Optional onDialog As Action(Of Form) = Nothing) As List(Of String)
         If Host Is Nothing Then
             Dim t As New Thread(Sub()
+                                    AddHandler Application.ThreadException, Sub(o, ev) Thrown = ev.Exception
                                     Host = New Control()
                                     Host.CreateControl()
                                     F.frmMenu.Show()
@@ -32,6 +34,7 @@ Friend Module UI
         End If
         Dim messages As New List(Of String)
         Dim failure As Exception = Nothing
+        Thrown = Nothing
         Host.Invoke(Sub()
                         Dim timer As New System.Windows.Forms.Timer With {.Interval = 100}
                         AddHandler timer.Tick, Sub() Answer(messages, onDialog)
@@ -45,6 +48,7 @@ Friend Module UI
                             timer.Dispose()
                         End Try
                     End Sub)
+        If failure Is Nothing Then failure = Thrown
         If failure IsNot Nothing Then Throw New Exception(failure.Message, failure)
         Return messages
     End Function
