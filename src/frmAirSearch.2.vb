@@ -189,12 +189,12 @@ FormatColumns:
         End Try
     End Sub
 
-    Private Sub txtAvHrs_DragDrop(ByVal sender As Object, ByVal e As System.Windows.Forms.DragEventArgs)
+    Private Sub txtAvHrs_DragDrop(ByVal sender As Object, ByVal e As System.Windows.Forms.DragEventArgs) Handles txtAvHrs.DragDrop
 
         txtAvHrs.Text = e.Data.GetData(DataFormats.Text).ToString()
     End Sub
 
-    Private Sub txtAvHrs_DragEnter(ByVal sender As Object, ByVal e As System.Windows.Forms.DragEventArgs)
+    Private Sub txtAvHrs_DragEnter(ByVal sender As Object, ByVal e As System.Windows.Forms.DragEventArgs) Handles txtAvHrs.DragEnter
 
         If e.Data.GetDataPresent(DataFormats.Text) Then e.Effect = DragDropEffects.Copy
     End Sub
@@ -203,7 +203,7 @@ FormatColumns:
 
     End Sub
 
-    Private Sub txtAvHrs_KeyUp(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs)
+    Private Sub txtAvHrs_KeyUp(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles txtAvHrs.KeyUp
 
         If txtAvHrs.Text = "" Then Exit Sub
         If Not IsNumeric(txtAvHrs.Text) Then
@@ -216,7 +216,7 @@ FormatColumns:
         If e.KeyCode = Keys.Enter Then Calculate()
     End Sub
 
-    Private Sub CustomToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub CustomToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnuIncC.Click
         Dim TempInc As Single = 0
         Try
             ' TopMost is lifted only while the prompt is open, then restored.

@@ -21,7 +21,7 @@ Partial Public Class frmAirSearch
 
     End Sub
 
-    Private Sub txtArea_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub txtArea_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles txtArea.TextChanged
         Dim Q1, Q2 As Single
         ' Changes count as unsaved only once Processed is set.
         If Processed = True Then SetTitle()
@@ -45,7 +45,7 @@ Partial Public Class frmAirSearch
         BoolDirty = True
     End Sub
 
-    Private Sub frmAirSearch_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub frmAirSearch_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Me.TextChanged
         Dim myString As String
         'Turn save button Red when frmTitle has a * indicating an unsaved change
         Try

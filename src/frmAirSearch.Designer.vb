@@ -197,44 +197,44 @@ Partial Class frmAirSearch
         Me.lblW.Name = "lblW"
         Me.lblW.Text = ""
         Me.lblW.BorderStyle = System.Windows.Forms.BorderStyle.Fixed3D
-        Me.lblW.Size = New System.Drawing.Size(60, 13)
+        Me.lblW.Size = New System.Drawing.Size(60, 18)
         Me.Label4.Name = "Label4"
         Me.Label4.Text = "C:"
         Me.Label4.AutoSize = True
         Me.lblC.Name = "lblC"
         Me.lblC.Text = ""
         Me.lblC.BorderStyle = System.Windows.Forms.BorderStyle.Fixed3D
-        Me.lblC.Size = New System.Drawing.Size(60, 13)
+        Me.lblC.Size = New System.Drawing.Size(60, 18)
         Me.Label5.Name = "Label5"
         Me.Label5.Text = "S:"
         Me.Label5.AutoSize = True
         Me.lblS.Name = "lblS"
         Me.lblS.Text = ""
         Me.lblS.BorderStyle = System.Windows.Forms.BorderStyle.Fixed3D
-        Me.lblS.Size = New System.Drawing.Size(60, 13)
+        Me.lblS.Size = New System.Drawing.Size(60, 18)
         Me.Label6.Name = "Label6"
         Me.Label6.Text = "POD:"
         Me.Label6.AutoSize = True
         Me.lblPOD.Name = "lblPOD"
         Me.lblPOD.Text = ""
         Me.lblPOD.BorderStyle = System.Windows.Forms.BorderStyle.Fixed3D
-        Me.lblPOD.Size = New System.Drawing.Size(60, 13)
+        Me.lblPOD.Size = New System.Drawing.Size(60, 18)
         Me.Label13.Name = "Label13"
         Me.Label13.Text = "Req. Hours:"
         Me.Label13.AutoSize = True
         Me.lblHrs.Name = "lblHrs"
         Me.lblHrs.Text = ""
         Me.lblHrs.BorderStyle = System.Windows.Forms.BorderStyle.Fixed3D
-        Me.lblHrs.Size = New System.Drawing.Size(60, 13)
-        Me.Label3.Location = New System.Drawing.Point(8, 63)
+        Me.lblHrs.Size = New System.Drawing.Size(60, 18)
+        Me.Label3.Location = New System.Drawing.Point(8, 65)
         Me.lblW.Location = New System.Drawing.Point(33, 63)
-        Me.Label4.Location = New System.Drawing.Point(99, 63)
+        Me.Label4.Location = New System.Drawing.Point(99, 65)
         Me.lblC.Location = New System.Drawing.Point(124, 63)
-        Me.Label5.Location = New System.Drawing.Point(190, 63)
+        Me.Label5.Location = New System.Drawing.Point(190, 65)
         Me.lblS.Location = New System.Drawing.Point(215, 63)
-        Me.Label6.Location = New System.Drawing.Point(281, 63)
+        Me.Label6.Location = New System.Drawing.Point(281, 65)
         Me.lblPOD.Location = New System.Drawing.Point(321, 63)
-        Me.Label13.Location = New System.Drawing.Point(387, 63)
+        Me.Label13.Location = New System.Drawing.Point(387, 65)
         Me.lblHrs.Location = New System.Drawing.Point(479, 63)
         Me.Label8.Name = "Label8"
         Me.Label8.Text = "Search Height:"
@@ -242,13 +242,13 @@ Partial Class frmAirSearch
         Me.lblHeight.Name = "lblHeight"
         Me.lblHeight.Text = ""
         Me.lblHeight.Size = New System.Drawing.Size(300, 13)
-        Me.Label8.Location = New System.Drawing.Point(8, 82)
-        Me.lblHeight.Location = New System.Drawing.Point(123, 82)
+        Me.Label8.Location = New System.Drawing.Point(8, 87)
+        Me.lblHeight.Location = New System.Drawing.Point(123, 87)
         Me.lblCompromise.Name = "lblCompromise"
         Me.lblCompromise.Text = "Whole Area at Practical Track Spacing"
         Me.lblCompromise.ForeColor = System.Drawing.Color.Navy
         Me.lblCompromise.AutoSize = True
-        Me.lblCompromise.Location = New System.Drawing.Point(8, 101)
+        Me.lblCompromise.Location = New System.Drawing.Point(8, 106)
         Me.ListView1.Name = "ListView1"
         Me.ListView1.View = System.Windows.Forms.View.Details
         Me.ListView1.FullRowSelect = True
@@ -258,12 +258,12 @@ Partial Class frmAirSearch
         Me.ListView1.Columns.Add("Coverage Factor", 85)
         Me.ListView1.Columns.Add("POD", 85)
         Me.ListView1.Columns.Add("Area %", 85)
-        Me.ListView1.Size = New System.Drawing.Size(440, 48)
-        Me.ListView1.Location = New System.Drawing.Point(8, 120)
+        Me.ListView1.Size = New System.Drawing.Size(440, 62)
+        Me.ListView1.Location = New System.Drawing.Point(8, 125)
         Me.Label9.Name = "Label9"
         Me.Label9.Text = "Area Coverable with Available Hours"
         Me.Label9.AutoSize = True
-        Me.Label9.Location = New System.Drawing.Point(8, 174)
+        Me.Label9.Location = New System.Drawing.Point(8, 193)
         Me.ListView2.Name = "ListView2"
         Me.ListView2.View = System.Windows.Forms.View.Details
         Me.ListView2.FullRowSelect = True
@@ -273,12 +273,12 @@ Partial Class frmAirSearch
         Me.ListView2.Columns.Add("Coverage Factor", 85)
         Me.ListView2.Columns.Add("POD", 85)
         Me.ListView2.Columns.Add("Area %", 85)
-        Me.ListView2.Size = New System.Drawing.Size(440, 48)
-        Me.ListView2.Location = New System.Drawing.Point(8, 193)
+        Me.ListView2.Size = New System.Drawing.Size(440, 62)
+        Me.ListView2.Location = New System.Drawing.Point(8, 212)
         Me.Label10.Name = "Label10"
         Me.Label10.Text = "Whole Area at Compromise Track Spacing"
         Me.Label10.AutoSize = True
-        Me.Label10.Location = New System.Drawing.Point(8, 247)
+        Me.Label10.Location = New System.Drawing.Point(8, 280)
         Me.ListView3.Name = "ListView3"
         Me.ListView3.View = System.Windows.Forms.View.Details
         Me.ListView3.FullRowSelect = True
@@ -288,16 +288,16 @@ Partial Class frmAirSearch
         Me.ListView3.Columns.Add("Coverage Factor", 85)
         Me.ListView3.Columns.Add("POD", 85)
         Me.ListView3.Columns.Add("Area %", 85)
-        Me.ListView3.Size = New System.Drawing.Size(440, 48)
-        Me.ListView3.Location = New System.Drawing.Point(8, 266)
+        Me.ListView3.Size = New System.Drawing.Size(440, 62)
+        Me.ListView3.Location = New System.Drawing.Point(8, 299)
         Me.Label11.Name = "Label11"
         Me.Label11.Text = "Compromise Searches"
         Me.Label11.AutoSize = True
         Me.lblIncrement.Name = "lblIncrement"
         Me.lblIncrement.Text = "(Increment: .25nm)"
         Me.lblIncrement.AutoSize = True
-        Me.Label11.Location = New System.Drawing.Point(8, 320)
-        Me.lblIncrement.Location = New System.Drawing.Point(160, 320)
+        Me.Label11.Location = New System.Drawing.Point(8, 367)
+        Me.lblIncrement.Location = New System.Drawing.Point(160, 367)
         Me.ListView4.Name = "ListView4"
         Me.ListView4.View = System.Windows.Forms.View.Details
         Me.ListView4.FullRowSelect = True
@@ -308,7 +308,7 @@ Partial Class frmAirSearch
         Me.ListView4.Columns.Add("POD", 85)
         Me.ListView4.Columns.Add("Area %", 85)
         Me.ListView4.Size = New System.Drawing.Size(440, 150)
-        Me.ListView4.Location = New System.Drawing.Point(8, 339)
+        Me.ListView4.Location = New System.Drawing.Point(8, 386)
         Me.btnWizard.Name = "btnWizard"
         Me.btnWizard.Text = "Wizard >>"
         Me.btnWizard.Visible = False
@@ -321,9 +321,9 @@ Partial Class frmAirSearch
         Me.pictWizRtn.Visible = False
         Me.pictWizRtn.BorderStyle = System.Windows.Forms.BorderStyle.FixedSingle
         Me.pictWizRtn.Size = New System.Drawing.Size(24, 24)
-        Me.btnWizard.Location = New System.Drawing.Point(8, 495)
-        Me.pictWizardBall.Location = New System.Drawing.Point(104, 495)
-        Me.pictWizRtn.Location = New System.Drawing.Point(134, 495)
+        Me.btnWizard.Location = New System.Drawing.Point(8, 542)
+        Me.pictWizardBall.Location = New System.Drawing.Point(104, 542)
+        Me.pictWizRtn.Location = New System.Drawing.Point(134, 542)
         Me.StatusStrip1.Name = "StatusStrip1"
         Me.statLBL.Name = "statLBL"
         Me.statLBL.Text = ""
@@ -381,7 +381,7 @@ Partial Class frmAirSearch
         '
         Me.AutoScaleDimensions = New System.Drawing.SizeF(6.0!, 13.0!)
         Me.AutoScaleMode = System.Windows.Forms.AutoScaleMode.Font
-        Me.ClientSize = New System.Drawing.Size(680, 558)
+        Me.ClientSize = New System.Drawing.Size(680, 605)
         Me.Name = "frmAirSearch"
         Me.Text = "Aviation Search  {WS 2/3}"
         Me.ResumeLayout(False)

@@ -64,7 +64,7 @@ Partial Public Class frmAirSearch
     ''' Resets the button caption to "Apply" before either path, so the form never keeps an earlier
     ''' caption.
     ''' </summary>
-    Private Sub Button1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub Button1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnTSC.Click
         frmTSC.btnApply.Text = "Apply"
         If WizardActive = True Then
             frmTSC.Show()
@@ -73,11 +73,11 @@ Partial Public Class frmAirSearch
         End If
     End Sub
     
-    Private Sub ExitToolStripMenuItem_Click(sender As System.Object, e As System.EventArgs)
+    Private Sub ExitToolStripMenuItem_Click(sender As System.Object, e As System.EventArgs) Handles ExitToolStripMenuItem.Click
         Me.Close()
     End Sub
 
-    Private Sub txtArea_KeyUp(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs)
+    Private Sub txtArea_KeyUp(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles txtArea.KeyUp
         If txtArea.Text = "" Then
             Exit Sub
         End If
@@ -93,7 +93,7 @@ Partial Public Class frmAirSearch
         End If
 
     End Sub
-    Private Sub NewToolStripMenuItem_Click(sender As System.Object, e As System.EventArgs)
+    Private Sub NewToolStripMenuItem_Click(sender As System.Object, e As System.EventArgs) Handles NewToolStripMenuItem.Click
 
         ' Must come before Reset, which clears BoolDirty and the inputs; otherwise the save prompt
         ' could never appear.
@@ -110,22 +110,22 @@ Partial Public Class frmAirSearch
         LoadTSC()
 
     End Sub
-    Private Sub Button3_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub Button3_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnCalc.Click
         Calculate()
     End Sub
-    Private Sub Button2_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub Button2_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button2.Click
         ' A top-most main form would otherwise hide the converter behind it.
         If TopMost Then frmConvertHrs.TopMost = True
         frmConvertHrs.Show()
     End Sub
     
-    Private Sub frmMain_Activated(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub frmMain_Activated(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Activated
 
         ' Keeps the buffer label the same width as the clock button on the status strip.
         lblBuff.Width = tsClock.Width
         
     End Sub
-    Private Sub frmAirSearch_FormClosing(ByVal sender As System.Object, ByVal e As System.Windows.Forms.FormClosingEventArgs)
+    Private Sub frmAirSearch_FormClosing(ByVal sender As System.Object, ByVal e As System.Windows.Forms.FormClosingEventArgs) Handles Me.FormClosing
 
         ' While the wizard is active, closing skips both the save prompt and disposing frmTSC.
         If WizardActive = True Then Exit Sub
@@ -136,7 +136,7 @@ Partial Public Class frmAirSearch
 
     End Sub
     
-    Private Sub frmMain_Load(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub frmMain_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Me.Load
        
 
         ' Matches the default that Reset and mnuIncrement restore.
@@ -160,7 +160,7 @@ Partial Public Class frmAirSearch
 
     End Sub
 
-    Private Sub NmToolStripMenuItem1_Click(sender As System.Object, e As System.EventArgs)
+    Private Sub NmToolStripMenuItem1_Click(sender As System.Object, e As System.EventArgs) Handles mnuInc6.Click
 
         ' Increment must be set before SetIncMnu and Calculate so both see the new value. The
         ' label text is set by hand and has to match it.
@@ -172,7 +172,7 @@ Partial Public Class frmAirSearch
 
     End Sub
 
-    Private Sub NmToolStripMenuItem_Click(sender As System.Object, e As System.EventArgs)
+    Private Sub NmToolStripMenuItem_Click(sender As System.Object, e As System.EventArgs) Handles mnuInc5.Click
 
         Increment = 1.5
         SetIncMnu()
@@ -181,7 +181,7 @@ Partial Public Class frmAirSearch
 
     End Sub
 
-    Private Sub ToolStripMenuItem3_Click(sender As System.Object, e As System.EventArgs)
+    Private Sub ToolStripMenuItem3_Click(sender As System.Object, e As System.EventArgs) Handles mnuInc4.Click
 
         Increment = 1
         SetIncMnu()
@@ -190,7 +190,7 @@ Partial Public Class frmAirSearch
 
     End Sub
 
-    Private Sub ToolStripMenuItem4_Click(sender As System.Object, e As System.EventArgs)
+    Private Sub ToolStripMenuItem4_Click(sender As System.Object, e As System.EventArgs) Handles mnuInc3.Click
 
         Increment = 0.5
         SetIncMnu()
@@ -199,7 +199,7 @@ Partial Public Class frmAirSearch
 
     End Sub
 
-    Private Sub ToolStripMenuItem6_Click(sender As System.Object, e As System.EventArgs)
+    Private Sub ToolStripMenuItem6_Click(sender As System.Object, e As System.EventArgs) Handles mnuInc1.Click
 
         Increment = 0.1
         SetIncMnu()
@@ -208,7 +208,7 @@ Partial Public Class frmAirSearch
 
     End Sub
 
-    Private Sub NmToolStripMenuItem2_Click(sender As System.Object, e As System.EventArgs)
+    Private Sub NmToolStripMenuItem2_Click(sender As System.Object, e As System.EventArgs) Handles mnuInc7.Click
 
         Increment = 5
         SetIncMnu()
@@ -277,7 +277,7 @@ Partial Public Class frmAirSearch
 
  
 
-    Private Sub mnuIncrement_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub mnuIncrement_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnuInc2.Click
 
         Increment = 0.25
         SetIncMnu()

@@ -59,14 +59,14 @@ Partial Class frmConvertHrs
         Me.lblResult.Name = "lblResult"
         Me.lblResult.Text = ""
         Me.lblResult.BorderStyle = System.Windows.Forms.BorderStyle.Fixed3D
-        Me.lblResult.Size = New System.Drawing.Size(60, 13)
-        Me.Label3.Location = New System.Drawing.Point(8, 58)
-        Me.lblKts.Location = New System.Drawing.Point(64, 58)
+        Me.lblResult.Size = New System.Drawing.Size(60, 18)
+        Me.Label3.Location = New System.Drawing.Point(8, 60)
+        Me.lblKts.Location = New System.Drawing.Point(64, 60)
         Me.lblResult.Location = New System.Drawing.Point(120, 58)
         Me.Label4.Name = "Label4"
         Me.Label4.Text = "Drag the result into Available Hours."
         Me.Label4.AutoSize = True
-        Me.Label4.Location = New System.Drawing.Point(8, 77)
+        Me.Label4.Location = New System.Drawing.Point(8, 82)
         Me.Controls.Add(Me.Label1)
         Me.Controls.Add(Me.txtHrs)
         Me.Controls.Add(Me.Label2)
@@ -81,7 +81,7 @@ Partial Class frmConvertHrs
         '
         Me.AutoScaleDimensions = New System.Drawing.SizeF(6.0!, 13.0!)
         Me.AutoScaleMode = System.Windows.Forms.AutoScaleMode.Font
-        Me.ClientSize = New System.Drawing.Size(297, 104)
+        Me.ClientSize = New System.Drawing.Size(297, 109)
         Me.FormBorderStyle = System.Windows.Forms.FormBorderStyle.FixedToolWindow
         Me.StartPosition = System.Windows.Forms.FormStartPosition.CenterScreen
         Me.Name = "frmConvertHrs"

@@ -135,10 +135,10 @@ Partial Class frmFuel
         Me.lblASH.Name = "lblASH"
         Me.lblASH.Text = ""
         Me.lblASH.BorderStyle = System.Windows.Forms.BorderStyle.Fixed3D
-        Me.lblASH.Size = New System.Drawing.Size(80, 13)
+        Me.lblASH.Size = New System.Drawing.Size(80, 18)
         Me.btnCalc.Location = New System.Drawing.Point(8, 150)
         Me.Label8.Location = New System.Drawing.Point(104, 156)
-        Me.lblASH.Location = New System.Drawing.Point(150, 156)
+        Me.lblASH.Location = New System.Drawing.Point(150, 153)
         Me.grpFuel.Size = New System.Drawing.Size(238, 185)
         Me.grpFuel.Location = New System.Drawing.Point(8, 112)
         Me.grpDTS.Name = "grpDTS"
@@ -199,10 +199,10 @@ Partial Class frmFuel
         Me.lblArea.Name = "lblArea"
         Me.lblArea.Text = ""
         Me.lblArea.BorderStyle = System.Windows.Forms.BorderStyle.Fixed3D
-        Me.lblArea.Size = New System.Drawing.Size(100, 13)
+        Me.lblArea.Size = New System.Drawing.Size(100, 18)
         Me.btnArea.Location = New System.Drawing.Point(8, 72)
         Me.Label14.Location = New System.Drawing.Point(104, 78)
-        Me.lblArea.Location = New System.Drawing.Point(190, 78)
+        Me.lblArea.Location = New System.Drawing.Point(190, 75)
         Me.grpArea.Size = New System.Drawing.Size(298, 107)
         Me.grpArea.Location = New System.Drawing.Point(8, 390)
         Me.grpResource.Controls.Add(Me.Label1)

@@ -193,8 +193,8 @@ Partial Class frmIntercept
         Me.lblGPI.Name = "lblGPI"
         Me.lblGPI.Text = ""
         Me.lblGPI.BorderStyle = System.Windows.Forms.BorderStyle.Fixed3D
-        Me.lblGPI.Size = New System.Drawing.Size(220, 13)
-        Me.Label8.Location = New System.Drawing.Point(8, 20)
+        Me.lblGPI.Size = New System.Drawing.Size(220, 18)
+        Me.Label8.Location = New System.Drawing.Point(8, 22)
         Me.lblGPI.Location = New System.Drawing.Point(134, 20)
         Me.Label9.Name = "Label9"
         Me.Label9.Text = "Time of Intercept:"
@@ -202,19 +202,19 @@ Partial Class frmIntercept
         Me.lblTOI.Name = "lblTOI"
         Me.lblTOI.Text = ""
         Me.lblTOI.BorderStyle = System.Windows.Forms.BorderStyle.Fixed3D
-        Me.lblTOI.Size = New System.Drawing.Size(220, 13)
-        Me.Label9.Location = New System.Drawing.Point(8, 39)
-        Me.lblTOI.Location = New System.Drawing.Point(134, 39)
+        Me.lblTOI.Size = New System.Drawing.Size(220, 18)
+        Me.Label9.Location = New System.Drawing.Point(8, 46)
+        Me.lblTOI.Location = New System.Drawing.Point(134, 44)
         Me.Label10.Name = "Label10"
         Me.Label10.Text = "Escort to GPI:"
         Me.Label10.Size = New System.Drawing.Size(120, 13)
         Me.lblEscort.Name = "lblEscort"
         Me.lblEscort.Text = ""
         Me.lblEscort.BorderStyle = System.Windows.Forms.BorderStyle.Fixed3D
-        Me.lblEscort.Size = New System.Drawing.Size(220, 13)
-        Me.Label10.Location = New System.Drawing.Point(8, 58)
-        Me.lblEscort.Location = New System.Drawing.Point(134, 58)
-        Me.grpResult.Size = New System.Drawing.Size(362, 81)
+        Me.lblEscort.Size = New System.Drawing.Size(220, 18)
+        Me.Label10.Location = New System.Drawing.Point(8, 70)
+        Me.lblEscort.Location = New System.Drawing.Point(134, 68)
+        Me.grpResult.Size = New System.Drawing.Size(362, 96)
         Me.grpResult.Location = New System.Drawing.Point(8, 281)
         Me.grpTarget.Controls.Add(Me.Label1)
         Me.grpTarget.Controls.Add(Me.txtLat)
@@ -257,7 +257,7 @@ Partial Class frmIntercept
         '
         Me.AutoScaleDimensions = New System.Drawing.SizeF(6.0!, 13.0!)
         Me.AutoScaleMode = System.Windows.Forms.AutoScaleMode.Font
-        Me.ClientSize = New System.Drawing.Size(378, 376)
+        Me.ClientSize = New System.Drawing.Size(378, 391)
         Me.FormBorderStyle = System.Windows.Forms.FormBorderStyle.FixedSingle
         Me.MaximizeBox = False
         Me.StartPosition = System.Windows.Forms.FormStartPosition.CenterScreen

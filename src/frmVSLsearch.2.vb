@@ -33,8 +33,8 @@ Partial Public Class frmVSLsearch
             With pdfW
                 'Gather the information about the PDF file
                 .CommentFile = False 'Set them something else than false if you want insert the comments in the file
-                .pdfTitle = "Air Search Parameters"
-                .pdfSubject = "Worksheet 2/3"
+                .pdfTitle = "Maritime Search Parameters"
+                .pdfSubject = "Worksheet 8"
                 .pdfCreator = "SAR Calculator"
                 .pdfAuthor = "SAR Calculator"
                 .pdfProducer = "IxvaVel Solutions"
@@ -251,13 +251,8 @@ Partial Public Class frmVSLsearch
                     Directory.CreateDirectory(TName)
                 End If
 
-                ' Only WS = 2 gives Worksheet 2. Any other value writes Worksheet 3. Each run
-                ' overwrites the same file name.
-                If WS = 2 Then
-                    TName = TName & "\Worksheet 2.pdf"
-                Else
-                    TName = TName & "\Worksheet 3.pdf"
-                End If
+                ' Each run overwrites the same file name.
+                TName = TName & "\Worksheet 8.pdf"
 
                 ' If a viewer still holds the file open, the write fails and the Catch message
                 ' names that case.

@@ -26,7 +26,7 @@ Partial Public Class frmVSLsearch
         End If
         BoolDirty = True
     End Sub
-    Private Sub frmVSLsearch_TextChanged(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub frmVSLsearch_TextChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.TextChanged
         Dim Intlen As Integer
         Dim Msg As String
         Try

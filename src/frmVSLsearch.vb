@@ -50,7 +50,7 @@ Partial Public Class frmVSLsearch
 
 
     End Sub
-    Private Sub ExitToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub ExitToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ExitToolStripMenuItem.Click
         Me.Close()
     End Sub
 
@@ -64,7 +64,7 @@ Partial Public Class frmVSLsearch
         frmConvertHrs.Show()
     End Sub
 
-    Private Sub txtArea_KeyUp(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs)
+    Private Sub txtArea_KeyUp(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles txtArea.KeyUp
         If txtArea.Text = "" Then
             Exit Sub
 
@@ -83,7 +83,7 @@ Partial Public Class frmVSLsearch
 
     End Sub
 
-    Private Sub txtArea_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub txtArea_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles txtArea.TextChanged
         If Processed = True Then
             SetTitle()
         End If
@@ -156,7 +156,7 @@ Partial Public Class frmVSLsearch
         ClrFrm = False
     End Sub
 
-    Private Sub NewToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub NewToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles NewToolStripMenuItem.Click
         ' The user is offered a save before Reset clears the unsaved results.
         CheckSave()
 
@@ -168,18 +168,18 @@ Partial Public Class frmVSLsearch
 
     End Sub
 
-    Private Sub txtAvHrs_DragDrop(ByVal sender As System.Object, ByVal e As System.Windows.Forms.DragEventArgs)
+    Private Sub txtAvHrs_DragDrop(ByVal sender As System.Object, ByVal e As System.Windows.Forms.DragEventArgs) Handles txtAvHrs.DragDrop
         txtAvHrs.Text = e.Data.GetData(DataFormats.Text).ToString()
     End Sub
 
-    Private Sub txtAvHrs_DragEnter(ByVal sender As System.Object, ByVal e As System.Windows.Forms.DragEventArgs)
+    Private Sub txtAvHrs_DragEnter(ByVal sender As System.Object, ByVal e As System.Windows.Forms.DragEventArgs) Handles txtAvHrs.DragEnter
         If e.Data.GetDataPresent(DataFormats.Text) Then
             e.Effect = DragDropEffects.Copy
         End If
 
     End Sub
 
-    Private Sub Button3_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub Button3_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnCalc.Click
         Calculate()
 
     End Sub
@@ -358,7 +358,7 @@ ShowOptions:
         End Try
     End Sub
 
-    Private Sub frmVSLsearch_FormClosing(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosingEventArgs)
+    Private Sub frmVSLsearch_FormClosing(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosingEventArgs) Handles Me.FormClosing
         ' No save prompt is shown while the wizard is active.
         If WizardActive = False Then
             CheckSave()

@@ -302,4 +302,39 @@ Module modGeneral
         frmWizardHelp.ShowDialog()
     End Sub
 
+    ''' <summary>The Air or Maritime Search worksheet for the print preview: its criteria and its four tables.</summary>
+    Public Sub PrintWorksheet(ByVal Sheet As Object, ByVal e As System.Drawing.Printing.PrintPageEventArgs, ByVal Title As String, ByVal HeightCaption As String)
+        Dim FntTitle As New Font("Arial", 14, FontStyle.Bold), Fnt As New Font("Arial", 10), FntBold As New Font("Arial", 10, FontStyle.Bold)
+        Dim X As Single = e.MarginBounds.Left, Y As Single = e.MarginBounds.Top
+        e.Graphics.DrawString(Title, FntTitle, Brushes.Black, X, Y)
+        Y += 35
+        Dim Criteria(,) As String = {{"Target:", Sheet.statLBL.Text}, {HeightCaption & ":", Sheet.lblHeight.Text}, {"Sweep Width (W):", Sheet.lblW.Text}, {"Track Spacing (S):", Sheet.lblS.Text},
+            {"Coverage (C):", Sheet.lblC.Text}, {"POD:", Sheet.lblPOD.Text}, {"Search Area (SQNM):", Sheet.txtArea.Text}, {"Available Hours:", Sheet.txtAvHrs.Text}, {"Required Hours:", Sheet.lblHrs.Text}}
+        For i As Integer = 0 To Criteria.GetUpperBound(0)
+            e.Graphics.DrawString(Criteria(i, 0), Fnt, Brushes.Black, X, Y)
+            e.Graphics.DrawString(Criteria(i, 1), Fnt, Brushes.Black, X + 160, Y)
+            Y += 18
+        Next
+        Dim Captions() As String = {Sheet.lblCompromise.Text, "Area Coverable with Available Hours", "Whole Area at Compromise Track Spacing", "Compromise Searches"}
+        Dim Lists() As ListView = {Sheet.ListView1, Sheet.ListView2, Sheet.ListView3, Sheet.ListView4}
+        Dim ColW As Single = e.MarginBounds.Width / 5
+        For t As Integer = 0 To 3
+            Y += 15
+            e.Graphics.DrawString(Captions(t), FntBold, Brushes.Black, X, Y)
+            Y += 20
+            For c As Integer = 0 To 4
+                e.Graphics.DrawString(Lists(t).Columns(c).Text, FntBold, Brushes.Black, X + c * ColW, Y)
+            Next
+            e.Graphics.DrawLine(Pens.Black, X, Y + 17, X + 5 * ColW, Y + 17)
+            Y += 20
+            For Each Item As ListViewItem In Lists(t).Items
+                For c As Integer = 0 To Math.Min(4, Item.SubItems.Count - 1)
+                    e.Graphics.DrawString(Item.SubItems(c).Text, Fnt, Brushes.Black, X + c * ColW, Y)
+                Next
+                Y += 17
+            Next
+        Next
+        e.HasMorePages = False
+    End Sub
+
 End Module

@@ -50,11 +50,11 @@ Public Class MenuTests
                    Assert.Equal(20, buttons.Count)
                    For Each b In buttons
                        For Each other In Application.OpenForms.Cast(Of Form)().Where(Function(x) x IsNot F.frmMenu).ToList()
-                           other.Close()
+                           other.Hide()
                        Next
                        b.PerformClick()
                        Dim opened = Application.OpenForms.Cast(Of Form)().Where(Function(x) x.Visible AndAlso x IsNot F.frmMenu).ToList()
-                       Assert.True(opened.Count = 1, b.Text & " opened " & opened.Count)
+                       Assert.True(opened.Count = 1, b.Text & " opened " & String.Join(",", opened.Select(Function(x) x.Name)))
                        opened(0).Close()
                    Next
                End Sub)

@@ -71,6 +71,12 @@ Friend Module UI
         dlg.AcceptButton.PerformClick()
     End Sub
 
+    ''' <summary>Answers a Save or Open file dialog with a path.</summary>
+    Public Sub FileName(dlg As Form, path As String)
+        dlg.Controls.OfType(Of ComboBox)().First(Function(c) c.DropDownStyle = ComboBoxStyle.DropDown).Text = path
+        CType(dlg.AcceptButton, Button).PerformClick()
+    End Sub
+
     ''' <summary>Types into a box (its KeyUp runs as after a key) and leaves it, so its LostFocus and Leave handlers run.</summary>
     Public Sub Type(box As Control, text As String)
         box.Focus()
