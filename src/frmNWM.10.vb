@@ -4,7 +4,7 @@ Partial Public Class frmNWM
     Friend WithEvents dtStart As System.Windows.Forms.DateTimePicker
     Friend WithEvents dtEnd As System.Windows.Forms.DateTimePicker
 
-    Private Sub mnuCoords_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub mnuCoords_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnuCoords.Click
         ' The Wizard check comes first, so the Coords visibility check never runs while the Wizard
         ' is active.
         If WizardActive = True Then
@@ -18,17 +18,17 @@ Partial Public Class frmNWM
         End If
     End Sub
 
-    Private Sub mnuSARCMap_Click(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub mnuSARCMap_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles mnuSARCMap.Click
         SARC_Map_File()
     End Sub
 
-    Private Sub lblTarget_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub lblTarget_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles lblTarget.TextChanged
         ' Edits mark the window unsaved only after processing; before that there is no result to
         ' lose.
         If Processed = True Then SetTitle()
     End Sub
 
-    Private Sub txtLat_LostFocus(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub txtLat_LostFocus(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles txtLat.LostFocus
         Dim Lat As String
 
         ' The entry is normalised and written back before CheckLat, so validation sees the
@@ -39,15 +39,15 @@ Partial Public Class frmNWM
         CheckLat(sender.text, sender)
     End Sub
 
-    Private Sub txtLat_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub txtLat_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles txtLat.TextChanged
         If Processed = True Then SetTitle()
     End Sub
 
-    Private Sub cmbLat_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub cmbLat_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmbLat.SelectedIndexChanged
         If Processed = True Then SetTitle()
     End Sub
 
-    Private Sub txtLong_LostFocus(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub txtLong_LostFocus(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles txtLong.LostFocus
         Dim Lon As String
 
         Lon = AutoLongitude(sender.text)
@@ -56,24 +56,24 @@ Partial Public Class frmNWM
         CheckLon(sender.text, sender)
     End Sub
 
-    Private Sub txtLong_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub txtLong_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles txtLong.TextChanged
         If Processed = True Then SetTitle()
     End Sub
 
-    Private Sub cmbLong_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub cmbLong_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmbLong.SelectedIndexChanged
         If Processed = True Then SetTitle()
     End Sub
 
-    Private Sub txtLKPDTG_LostFocus(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub txtLKPDTG_LostFocus(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles txtLKPDTG.LostFocus
         CheckDate(sender.text, sender)
     End Sub
 
-    Private Sub txtLKPDTG_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub txtLKPDTG_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles txtLKPDTG.TextChanged
         If Processed = True Then SetTitle()
     End Sub
 
 
-    Private Sub numDe_ValueChanged(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub numDe_ValueChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles numDe.ValueChanged
         ' After a first run, a value change marks the form unsaved and recalculates at once, so
         ' shown results match the input.
         If Processed = True Then
@@ -83,7 +83,7 @@ Partial Public Class frmNWM
         End If
     End Sub
 
-    Private Sub btnBack_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub btnBack_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnBack.Click
         mnuWind.Enabled = True
         mnuLightCalc.Enabled = True
         mnuTimeCalc.Enabled = True
@@ -110,7 +110,7 @@ Partial Public Class frmNWM
         Me.grpNew.Visible = False
     End Sub
 
-    Private Sub numDre_ValueChanged(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub numDre_ValueChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles numDre.ValueChanged
         If Processed = True Then
             SetTitle()
             GetProcessProcedure()
@@ -118,7 +118,7 @@ Partial Public Class frmNWM
         End If
     End Sub
 
-    Private Sub frmDriftPlan_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub frmDriftPlan_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Me.TextChanged
         Dim l As Integer
         Dim Ch As String
 
@@ -150,7 +150,7 @@ Partial Public Class frmNWM
         End If
     End Sub
 
-    Private Sub mnuTopMost_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub mnuTopMost_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnuTopMost.Click
         If Me.TopMost = True Then
             Me.TopMost = False
             Me.mnuTopMost.Checked = False
@@ -160,7 +160,7 @@ Partial Public Class frmNWM
         End If
     End Sub
 
-    Private Sub dtStart_CloseUp(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub dtStart_CloseUp(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles dtStart.CloseUp
         Dim d, m, y, z As String
         Dim dt As System.DateTime
 
@@ -191,7 +191,7 @@ Partial Public Class frmNWM
         ' Moving focus here means CheckDate runs on the filled text once the user leaves the box.
         Me.txtStartSearch.Focus()
     End Sub
-    Private Sub dtEnd_CloseUp(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub dtEnd_CloseUp(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles dtEnd.CloseUp
         Dim d, m, y, z As String
         Dim dt As System.DateTime
 
@@ -217,19 +217,19 @@ Partial Public Class frmNWM
 
         Me.txtEndSearch.Focus()
     End Sub
-    Private Sub txtStartSearch_LostFocus(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub txtStartSearch_LostFocus(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles txtStartSearch.LostFocus
         CheckDate(sender.text, sender)
     End Sub
 
-    Private Sub txtStartSearch_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub txtStartSearch_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles txtStartSearch.TextChanged
         If Processed = True Then SetTitle()
     End Sub
 
-    Private Sub txtEndSearch_LostFocus(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub txtEndSearch_LostFocus(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles txtEndSearch.LostFocus
         CheckDate(sender.text, sender)
     End Sub
 
-    Private Sub txtEndSearch_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub txtEndSearch_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles txtEndSearch.TextChanged
         If Processed = True Then SetTitle()
     End Sub
 

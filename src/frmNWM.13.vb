@@ -371,14 +371,14 @@ Partial Public Class frmNWM
 
     End Function
 
-    Private Sub txtDTG_LostFocus(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub txtDTG_LostFocus(ByVal sender As Object, ByVal e As System.EventArgs) Handles txtDTG.LostFocus
 
         'Check entered date and insert "/"
         modFunctions.CheckDate(sender.text, sender)
 
     End Sub
 
-    Private Sub txtDTG_TextChanged(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub txtDTG_TextChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles txtDTG.TextChanged
         ' The title is refreshed only once Processed has been set, so edits made before that leave
         ' it unchanged.
         If Processed = True Then

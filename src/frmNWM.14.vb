@@ -76,4 +76,130 @@ Partial Public Class frmNWM
         If Mid(Pos, Digits + 1, 1) = "S" Or Mid(Pos, Digits + 1, 1) = "W" Then Deg = -Deg
         Return DegToRad(Deg)
     End Function
+
+    Private Sub frmNWM_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
+        FileName = ""
+        MyTitle = ""
+        ' The DTG masks follow the culture (this also sets SARC_DTG and TTstring).
+        FormatLKP(txtLKPDTG, ToolTip1)
+        FormatLKP(txtStartSearch, ToolTip1)
+        FormatLKP(txtEndSearch, ToolTip1)
+        FormatLKP(txtDTG, ToolTip1)
+        dtTarget.Value = Today
+        dtStart.Value = Today
+        dtEnd.Value = Today
+        cmbLat.SelectedIndex = Hemi
+        cmbLong.SelectedIndex = Merid
+        cmbSF.SelectedIndex = 0
+        mnuTxtPlot.Enabled = False
+        mnuPDFPlot.Enabled = False
+        mnuPrint.Enabled = False
+        mnuSave.Enabled = False
+        mnuSaveAs.Enabled = False
+        mnuSARCMap.Enabled = False
+        mnuCoords.Enabled = False
+        btnBack.Visible = False
+        grpNew.Visible = True
+    End Sub
+
+    Private Sub mnuNew_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnuNew.Click
+        CheckSave()
+        mnuTxtPlot.Enabled = False
+        mnuPDFPlot.Enabled = False
+        mnuSave.Enabled = False
+        mnuSaveAs.Enabled = False
+        mnuNew.Enabled = False
+        mnuPrint.Enabled = False
+        mnuSARCMap.Enabled = False
+        mnuCoords.Enabled = False
+        If frmWizard.Visible Then frmWizard.Dispose()
+        btnBack.Visible = True
+        grpNew.Visible = True
+    End Sub
+
+    ''' <summary>Asks to save an unsaved plan; the flag is cleared whichever button is pressed.</summary>
+    Public Sub CheckSave()
+        If BoolDirty Then
+            If MsgBox("Do you want to save the Drift Plan?", vbQuestion Or vbYesNo, "SAR Calculator") = vbYes Then Save()
+            BoolDirty = False
+        End If
+    End Sub
+
+    Public Sub Save()
+        If Processed = False Then Exit Sub
+        If SavedFile = "" Then
+            SaveNew()
+        Else
+            SaveFile3a(SavedFile)
+            Me.Text = MyTitle
+            BoolDirty = False
+        End If
+    End Sub
+
+    Public Sub SaveNew()
+        If Processed = False Then Exit Sub
+        SaveFileDialog1.Filter = "SAR Calculator files (*.sca)|*.sca"
+        SaveFileDialog1.FilterIndex = 2
+        SaveFileDialog1.RestoreDirectory = True
+        If FileName = "" Then FileName = If(CalcType = 1, "Oceanic", "Coastal") & If(PlotType = 1, " Datum Plot.sca", " Route Plot.sca")
+        SaveFileDialog1.FileName = FileName
+        If SaveFileDialog1.ShowDialog() = System.Windows.Forms.DialogResult.OK Then
+            SaveFile3a(SaveFileDialog1.FileName)
+            SavedFile = SaveFileDialog1.FileName
+            FileName = IO.Path.GetFileName(SavedFile.Replace("\", "/"))
+            MyTitle = Mid(FileName, 1, Len(FileName) - 4)
+            Me.Text = MyTitle
+            mnuSaveAs.Enabled = True
+            BoolDirty = False
+        End If
+    End Sub
+
+    Private Sub mnuSave_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnuSave.Click
+        Save()
+    End Sub
+
+    Private Sub mnuSaveAs_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnuSaveAs.Click
+        SaveNew()
+    End Sub
+
+    ''' <summary>Opens a plan and processes it again.</summary>
+    Private Sub mnuOpen_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnuOpen.Click
+        CheckSave()
+        OpenFileDialog1.Filter = "Compatible files (*.sca)|*.sca"
+        OpenFileDialog1.RestoreDirectory = True
+        OpenFileDialog1.FileName = ""
+        If OpenFileDialog1.ShowDialog() = System.Windows.Forms.DialogResult.OK Then
+            Try
+                OpenFile3a(OpenFileDialog1.FileName)
+                btnProcess.Enabled = True
+                grpNew.Visible = False
+                If PlotType = 2 Then
+                    lblDriftType.Text = "Drifted Route"
+                    btnRoute.ForeColor = Color.Red
+                    lblDre.Enabled = True
+                    numDre.Enabled = True
+                End If
+                GetProcessProcedure()
+                FileName = OpenFileDialog1.SafeFileName
+                MyTitle = Mid(FileName, 1, Len(FileName) - 4)
+                Me.Text = MyTitle
+                SavedFile = OpenFileDialog1.FileName
+                mnuSaveAs.Enabled = True
+                BoolDirty = False
+            Catch ex As Exception
+                MsgBox("There was a problem opening the file", MsgBoxStyle.Critical + MsgBoxStyle.OkOnly, "SAR Calculator")
+                FileName = ""
+                SavedFile = ""
+                mnuSaveAs.Enabled = False
+            End Try
+        End If
+    End Sub
+
+    Private Sub mnuClose_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnuClose.Click
+        Close()
+    End Sub
+
+    Private Sub frmNWM_FormClosing(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosingEventArgs) Handles Me.FormClosing
+        If WizardActive = False Then CheckSave()
+    End Sub
 End Class

@@ -19,11 +19,11 @@ Partial Public Class frmNWM
     Dim MyTitle As String
 
     'Menus=======================================================
-    Private Sub mnuTimeCalc_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub mnuTimeCalc_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnuTimeCalc.Click
         TDcalc()
     End Sub
 
-    Private Sub mnuLightCalc_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub mnuLightCalc_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnuLightCalc.Click
         DLCalc()
     End Sub
 
@@ -59,12 +59,12 @@ Partial Public Class frmNWM
     End Sub
 
     'Target Table----------------------------------
-    Private Sub lblTarget_DoubleClick(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub lblTarget_DoubleClick(ByVal sender As Object, ByVal e As System.EventArgs) Handles lblTarget.DoubleClick
         frmDriftTargets.ShowDialog()
     End Sub
 
     'Main controls ===================================================================
-    Private Sub btnProcess_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub btnProcess_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnProcess.Click
         GetProcessProcedure()
     End Sub
 
@@ -133,7 +133,7 @@ Partial Public Class frmNWM
         End If
     End Sub
 
-    Private Sub btnClear_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub btnClear_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnClear.Click
         Dim Fname As String, MTitle As String
         ' File name and title are kept and put back afterwards, so clearing the plan keeps the
         ' working file whatever the New routines set.
@@ -156,7 +156,7 @@ Partial Public Class frmNWM
         End If
     End Sub
 
-    Private Sub Button1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub Button1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button1.Click
         Dim MyBox As String
         ' The box has four corners, all built around datum 1 and oriented on DriftLine(1). MyBox
         ' starts as Nothing, which VB concatenation treats as empty.
@@ -173,8 +173,6 @@ Partial Public Class frmNWM
 
 
     Public Sub SendToCoords()
-        ' This local DatBrg hides the form-level DatBrg inside this method.
-        Dim DatBrg As Single
         Dim Dstring, TempString As String
         Dim DrifLat, DriftLong As Double
         Dim DPoints(2), LongPoints(2) As Double
@@ -306,7 +304,7 @@ Partial Public Class frmNWM
         frmCoords.Show()
     End Sub
 
-    Private Sub pictSolution_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub pictSolution_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles pictSolution.Click
         StartWizard()
     End Sub
 
@@ -322,7 +320,7 @@ Partial Public Class frmNWM
     End Sub
 
 
-    Private Sub btnWizard_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub btnWizard_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnWizard.Click
         Dim Overlap As Integer
         Dim SolutionSaved As Boolean
         ' The same export-type dialog as Send to Coords sets the area shape in Solution_One(10).

@@ -349,7 +349,7 @@ Partial Public Class frmNWM
     End Sub
 
 
-    Private Sub GoogleMapsToolStripMenuItem_Click(sender As Object, e As EventArgs)
+    Private Sub GoogleMapsToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles GoogleMapsToolStripMenuItem.Click
         Dim MyVar As String
 
         'Create the populated URL.
@@ -363,7 +363,7 @@ Partial Public Class frmNWM
 
     End Sub
 
-    Private Sub mnuTxtPlot_Click(sender As Object, e As EventArgs)
+    Private Sub mnuTxtPlot_Click(sender As Object, e As EventArgs) Handles mnuTxtPlot.Click
         Try
             Call TxtPlot()
         Catch ex As Exception
@@ -371,7 +371,7 @@ Partial Public Class frmNWM
         End Try
     End Sub
 
-    Private Sub mnuPDFPlot_Click(sender As Object, e As EventArgs)
+    Private Sub mnuPDFPlot_Click(sender As Object, e As EventArgs) Handles mnuPDFPlot.Click
         Try
             ' Oceanic datum plots use PDFPlot and any other oceanic PlotType uses PDFRoutePlot.
             ' Coastal plots always use PDFCotPlot, whatever the PlotType.
@@ -390,7 +390,7 @@ Partial Public Class frmNWM
         End Try
     End Sub
 
-    Private Sub mnuPrint_Click(sender As Object, e As EventArgs)
+    Private Sub mnuPrint_Click(sender As Object, e As EventArgs) Handles mnuPrint.Click
         Try
             PrtPreview.Document = PrtDoc
             'Keep the menu form from staying above the preview.
@@ -402,11 +402,11 @@ Partial Public Class frmNWM
         End Try
     End Sub
 
-    Private Sub mnuWizard_Click(sender As Object, e As EventArgs)
+    Private Sub mnuWizard_Click(sender As Object, e As EventArgs) Handles mnuWizard.Click
         Call StartWizard()
     End Sub
 
-    Private Sub dtTarget_CloseUp(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub dtTarget_CloseUp(ByVal sender As Object, ByVal e As System.EventArgs) Handles dtTarget.CloseUp
         Dim R_Date, R_Month, R_Year, R_Time As String
         Dim inputvar As Date = dtTarget.Value
 
@@ -435,7 +435,7 @@ Partial Public Class frmNWM
         txtLKPDTG.Focus()
     End Sub
 
-    Private Sub btnRoute_Click(sender As Object, e As EventArgs)
+    Private Sub btnRoute_Click(sender As Object, e As EventArgs) Handles btnRoute.Click
         'Move form according to condition
         frmRouteEditor.Source = 1
         ' A TopMost form would sit over the modal editor, so TopMost is turned off while the

@@ -332,13 +332,13 @@ Partial Public Class frmNWM
         ' Set last. btnCoastal_Click also sets 2 before calling, so the value is 2 either way.
         CalcType = 2
     End Sub
-    Private Sub btnMaritime_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub btnMaritime_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnMaritime.Click
         CalcType = 1
         NewDriftPlan()
         ' The plan chooser is hidden only after the reset has run.
         grpNew.Visible = False
     End Sub
-    Private Sub btnCoastal_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub btnCoastal_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnCoastal.Click
         CalcType = 2
         NewDriftCotPlan()
         grpNew.Visible = False

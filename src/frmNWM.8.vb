@@ -230,8 +230,8 @@ LoadStart:
 
                 If VL = True Then
 
-                    Z = WorkLat(1)
-                    Y = WorkLong(1)
+                    Z = WorkLat(C + 1)
+                    Y = WorkLong(C + 1)
 
                 Else
 
@@ -451,7 +451,7 @@ ClearFields:
 
     End Sub
 
-    Private Sub Timer1_Tick(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub Timer1_Tick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Timer1.Tick
 
         Dim MyObject As New Random
         ' Each Next upper bound is exclusive, so every colour channel falls between 0 and 255.
@@ -459,7 +459,7 @@ ClearFields:
 
     End Sub
 
-    Private Sub btnAvgWV_Click1(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub btnAvgWV_Click1(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnAvgWV.Click, mnuWind.Click
 
         frmAvgWind.TheSource = 1
         ' TopMost is dropped while the modal dialog is shown so this form cannot sit above it,
@@ -474,12 +474,12 @@ ClearFields:
 
     End Sub
 
-    Private Sub cmbSF_SelectedIndexChanged(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub cmbSF_SelectedIndexChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles cmbSF.SelectedIndexChanged
 
         ' Only re-run once a plan has been processed successfully, so a selection change on a
         ' fresh form does nothing.
         If Processed = True Then SetTitle()
-        If Processed = True Then ProcessRoute()
+        If Processed = True Then GetProcessProcedure()
 
     End Sub
 

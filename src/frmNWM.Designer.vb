@@ -354,7 +354,7 @@ Partial Class frmNWM
         Me.Label11.Location = New System.Drawing.Point(8, 323)
         Me.lblDatum.Location = New System.Drawing.Point(104, 321)
         Me.Label12.Name = "Label12"
-        Me.Label12.Text = "Radius:"
+        Me.Label12.Text = "Area Shape:"
         Me.Label12.Size = New System.Drawing.Size(90, 13)
         Me.lblRad.Name = "lblRad"
         Me.lblRad.Text = ""

@@ -7,7 +7,7 @@ Partial Public Class frmNWM
     ''' All three are set back to 0 after the last page, so the next print job starts again at page
     ''' 1 with index 0.
     ''' </summary>
-    Private Sub PrtDoc_PrintPage(ByVal sender As Object, ByVal e As System.Drawing.Printing.PrintPageEventArgs)
+    Private Sub PrtDoc_PrintPage(ByVal sender As Object, ByVal e As System.Drawing.Printing.PrintPageEventArgs) Handles PrtDoc.PrintPage
         Dim Margines, MargRight, MargTop, MargBtm, PrintWid, PrintHeit As Integer
         Dim NoPages As Integer 'Number of pages
         Dim XPos, XPos2, XPos3, YPos As Single

@@ -21,6 +21,9 @@ Friend Module UI
         If Host Is Nothing Then
             Dim t As New Thread(Sub()
                                     AddHandler Application.ThreadException, Sub(o, ev) Thrown = ev.Exception
+                                    ' The program's folder: the tests' own, not the test host's.
+                                    MyPath = AppDomain.CurrentDomain.BaseDirectory.TrimEnd("/"c)
+                                    SARC_Map_Path = MyPath & "\SARC_Map"
                                     Host = New Control()
                                     Host.CreateControl()
                                     F.frmMenu.Show()

@@ -1,0 +1,114 @@
+Public Class DriftTests
+    ' LKP 12 30.00S 150 00.00E at 00:00, search at 06:00, wind 090/20, current 180/1, a person in water.
+    Private Shared Function Drift(oceanic As Boolean) As frmNWM
+        Dim n = NewPlan()
+        If oceanic Then n.btnMaritime.PerformClick() Else n.btnCoastal.PerformClick()
+        Assert.False(n.btnProcess.Enabled)          ' no target yet
+        UI.Raise(n.lblTarget, "OnDoubleClick", EventArgs.Empty)
+        UI.Type(n.txtLat, "12 30.00")
+        n.cmbLat.SelectedIndex = 0
+        UI.Type(n.txtLong, "150 00.00")
+        n.cmbLong.SelectedIndex = 0
+        UI.Type(n.txtLKPDTG, "12/14/2026 00:00")
+        UI.Type(n.txtStartSearch, "12/14/2026 06:00")
+        UI.Type(n.txtBrg, "090")
+        UI.Type(n.txtKts, "20")
+        UI.Type(n.txtBrg2, "180")
+        UI.Type(n.txtKts2, "1")
+        n.btnProcess.PerformClick()
+        Return n
+    End Function
+
+    ''' <summary>Opens Maritime Drift at its New choice (File, New when a plan is already there).</summary>
+    Private Shared Function NewPlan() As frmNWM
+        F.frmMenu.btnNWM.PerformClick()
+        If Not F.frmNWM.grpNew.Visible Then F.frmNWM.mnuNew.PerformClick()
+        Return F.frmNWM
+    End Function
+
+    Private Shared Sub PickPIW(dlg As Form)
+        If TypeOf dlg Is frmDriftTargets Then
+            CType(dlg, frmDriftTargets).lstTargets.Items(0).Selected = True
+            CType(dlg, frmDriftTargets).btnOK.PerformClick()
+        End If
+    End Sub
+
+    <Fact>
+    Public Sub OceanicDatumDrift()
+        Dim m = UI.Run(Sub()
+                           Dim n = Drift(True)
+                           Assert.Equal("Person in Water (PIW)", n.lblTarget.Text)
+                           Assert.Equal({"0.011", "0.07", "30"}, LR.Take(3).ToArray())
+                           ' current 1 kt x 6 h = 6 nm south; leeway (0.011 x 20 + 0.07) x 6 h = 1.74 nm downwind,
+                           ' spread +-30 deg, so 1.74 cos 30 = 1.51 nm west = 1.54' of longitude at 12.55 S
+                           Assert.Equal("12 36.00S  149 58.46E", n.lblDatum.Text)
+                           ' radius 6 nm: pi 6^2 = 113, bounded 12 x 12 = 144
+                           Assert.Equal("113 (144 Bounded)", n.lblArea.Text)
+                           Assert.True(n.mnuPDFPlot.Enabled)
+                       End Sub, AddressOf PickPIW)
+        Assert.Empty(m)
+    End Sub
+
+    <Fact>
+    Public Sub CoastalDatumDrift()
+        UI.Run(Sub()
+                   Dim n = Drift(False)
+                   Assert.Equal("COASTAL DRIFT PLOT", n.lblDriftPlanType.Text)
+                   ' the full 1.74 nm of leeway west: 1.78' of longitude
+                   Assert.Equal("12 36.00S  149 58.22E", n.lblDatum.Text)
+                   Assert.Equal("154 (196 Bounded)", n.lblArea.Text)
+               End Sub, AddressOf PickPIW)
+    End Sub
+
+    <Fact>
+    Public Sub DriftPlanSavedOpenedAndPlotted()
+        Dim file = Path.Combine(Path.GetTempPath(), "drift test.sca")
+        If IO.File.Exists(file) Then IO.File.Delete(file)
+        UI.Run(Sub()
+                   Drift(True).mnuSave.PerformClick()
+               End Sub, Sub(dlg)
+                            PickPIW(dlg)
+                            If dlg.GetType().Name = "DialogForm" Then UI.FileName(dlg, file)
+                        End Sub)
+        Assert.True(IO.File.Exists(file))
+        UI.Run(Sub()
+                   Dim n = NewPlan()
+                   n.btnCoastal.PerformClick()
+                   Assert.Equal("", n.lblDatum.Text)
+                   n.mnuOpen.PerformClick()
+                   Assert.Equal("OCEANIC DRIFT PLOT", n.lblDriftPlanType.Text)
+                   Assert.Equal("12 36.00S  149 58.46E", n.lblDatum.Text)
+                   Assert.Equal("drift test", n.Text)
+                   n.mnuPDFPlot.PerformClick()
+               End Sub, Sub(dlg) If dlg.GetType().Name = "DialogForm" Then UI.FileName(dlg, file))
+        PdfTests.AssertValidPdf(MyPath & "/Templates/Oceanic Datum Drift Plot.pdf")
+    End Sub
+
+    <Fact>
+    Public Sub AverageWindFillsTheWind()
+        UI.Run(Sub()
+                   NewPlan().btnMaritime.PerformClick()
+                   F.frmNWM.btnAvgWV.PerformClick()
+                   Assert.Equal("090", F.frmNWM.txtBrg.Text)
+                   Assert.Equal("10", F.frmNWM.txtKts.Text)     ' (10 + 10) x cos 10 / 2 = 9.85
+               End Sub, Sub(dlg)
+                            Dim w = CType(dlg, frmAvgWind)
+                            w.gridWind.Rows.Add("1", "080", "10")
+                            w.gridWind.Rows.Add("2", "100", "10")
+                            w.btnOK.PerformClick()
+                        End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub BadLatitudeAndMissingStartAreRefused()
+        Dim m = UI.Run(Sub()
+                           Dim n = NewPlan()
+                           n.btnMaritime.PerformClick()
+                           UI.Type(n.txtLat, "12 70.00")
+                           UI.Raise(n.lblTarget, "OnDoubleClick", EventArgs.Empty)
+                           n.btnProcess.PerformClick()
+                       End Sub, AddressOf PickPIW)
+        Assert.Contains(m, Function(x) x.StartsWith("Latitude 12 70.00"))
+        Assert.Contains("Please enter a Start Search Time.", m)
+    End Sub
+End Class
