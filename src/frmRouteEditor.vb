@@ -69,12 +69,14 @@ Public Class frmRouteEditor
             gridRte.Rows(1).Cells(6).ReadOnly = True
         End If
 
-        gridRte.Rows(0).Cells(1).Value = frmNWM.DRteLats(1)
-        gridRte.Rows(1).Cells(1).Value = frmNWM.DRteLats(2)
-        gridRte.Rows(0).Cells(2).Value = frmNWM.DrteLons(1)
-        gridRte.Rows(1).Cells(2).Value = frmNWM.DrteLons(2)
-        gridRte.Rows(0).Cells(3).Value = frmNWM.DRteDTG(1)
-        gridRte.Rows(1).Cells(3).Value = frmNWM.DRteDTG(2)
+        ' The route of the form that opened the editor.
+        Dim Caller As Object = If(Source = 2, CObj(frmSrchRad), CObj(frmNWM))
+        gridRte.Rows(0).Cells(1).Value = Caller.DRteLats(1)
+        gridRte.Rows(1).Cells(1).Value = Caller.DRteLats(2)
+        gridRte.Rows(0).Cells(2).Value = Caller.DrteLons(1)
+        gridRte.Rows(1).Cells(2).Value = Caller.DrteLons(2)
+        gridRte.Rows(0).Cells(3).Value = Caller.DRteDTG(1)
+        gridRte.Rows(1).Cells(3).Value = Caller.DRteDTG(2)
 
         btnApply.Enabled = False
         chkRte.Enabled = False
@@ -701,6 +703,7 @@ CalcProceed:
                     ' Track is padded to three digits, so 45.3 degrees shows as 045.
                     gridRte.Rows(0).Cells(5).Value = Format(BrgPtToPt(Lat1, Lat2, Long1, Long2), "000")
                     gridRte.Rows(0).Cells(6).Value = DistRadtoNM(Distance(Lat1, Lat2, Long1, Long2))
+                    Dist = Distance(Lat1, Lat2, Long1, Long2)
             End Select
 
             If Source = 2 Then

@@ -392,10 +392,10 @@ NoValues:
             SearchRadius(1) = Math.Ceiling(CSng(ShortRad * Val(cmbSF.SelectedItem)))
             SearchRadius(2) = Math.Ceiling(CSng(LongRad * Val(cmbSF.SelectedItem)))
 
+            srchBrg = BrgPtToPt(DatumLat(1), DatumLat(2), DatumLong(1), DatumLong(2))
             lblRad.Text = DriftedRoute(DatumLat(1), DatumLong(1), DatumLat(2), DatumLong(2), SearchRadius(1), SearchRadius(2), srchBrg, 6)
 
             area = CInt((SearchRadius(1) + SearchRadius(2)) * (Dre + SearchRadius(1) + SearchRadius(2)))
-            srchBrg = BrgPtToPt(DatumLat(1), DatumLat(2), DatumLong(1), DatumLong(2))
             Dim Cent As String = DriftedRoute(DatumLat(1), DatumLong(1), DatumLat(2), DatumLong(2), SearchRadius(1), SearchRadius(2), srchBrg, 4)
             lblArea.Text = Cent
 

@@ -169,7 +169,7 @@ Partial Public Class frmSrchRad
                     .ShowingText(1, LastRight, LastLeft - 90, 2, clsPdfWriter.pdfTrueTypeFonts.TT_Arial, 12, Color.Black, clsPdfWriter.pdfTextAlign.pdfAlignLeft)
 
                     .ShowingText(1, MyLeft, LastLeft - 120, "Route Track Miles: ", clsPdfWriter.pdfTrueTypeFonts.TT_Arial, 12, Color.Black, clsPdfWriter.pdfTextAlign.pdfAlignLeft)
-                    .ShowingText(1, LastRight, LastLeft - 120, lblRad.Text, clsPdfWriter.pdfTrueTypeFonts.TT_Arial, 12, Color.Black, clsPdfWriter.pdfTextAlign.pdfAlignLeft)
+                    .ShowingText(1, LastRight, LastLeft - 120, Format(MaxRte, "#,##0.0") & " nm", clsPdfWriter.pdfTrueTypeFonts.TT_Arial, 12, Color.Black, clsPdfWriter.pdfTextAlign.pdfAlignLeft)
 
                     .ShowingText(1, MyLeft, LastLeft - 170, "Factors", clsPdfWriter.pdfTrueTypeFonts.TT_Arial, 11, Color.Black, clsPdfWriter.pdfTextAlign.pdfAlignLeft)
                     .LineHorizontal(1, 87, LastLeft - 172, 37, Color.Black)

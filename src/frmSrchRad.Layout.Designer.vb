@@ -249,7 +249,7 @@ Partial Class frmSrchRad
         Me.numDre.Value = 10
         Me.numDre.Size = New System.Drawing.Size(55, 20)
         Me.Label5.Name = "Label5"
-        Me.Label5.Text = "nm"
+        Me.Label5.Text = "%"
         Me.Label5.AutoSize = True
         Me.btnRte.Location = New System.Drawing.Point(8, 100)
         Me.lblDre.Location = New System.Drawing.Point(104, 106)
