@@ -160,10 +160,10 @@ Partial Public Class frmCoords
 
         If Me.TopMost = True Then
             Me.TopMost = False
-            TS = InputBox("Enter Track Spacing:", "Coords", DriftLine)
+            TS = InputBox("Enter Drift Line:", "Coords", DriftLine)
             Me.TopMost = True
         Else
-            TS = InputBox("Enter Track Spacing:", "Coords", DriftLine)
+            TS = InputBox("Enter Drift Line:", "Coords", DriftLine)
         End If
 
         ' A cancelled prompt returns an empty string, which leaves the drift line unchanged.

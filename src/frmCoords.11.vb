@@ -382,14 +382,12 @@ Partial Public Class frmCoords
         Next
 
         ' The statics are reset on the last page so the next rendering starts again at page 1.
-        ' PrtList is cleared here, so mnuWptPrt_Click must rebuild it before the document is
-        ' rendered again.
+        ' PrtList is kept, so printing from the preview renders the same tables again.
         If g_pc = PrintPages Then
             e.HasMorePages = False
             g_pc = 0
             LegCnt = 0
             WptInLeg = 0
-            ReDim PrtList(0)
         Else
             e.HasMorePages = True
         End If

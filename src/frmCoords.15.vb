@@ -107,16 +107,16 @@ Partial Public Class frmCoords
 #Region ""
 
     'Delete rows from datagrid
-    Private Sub gridRteBuffer_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles gridRteBuffer.KeyDown
+    Private Sub gridRteBuffer_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles gridRteBuffer.KeyDown, gridTrkLine.KeyDown
 
         Dim result As Double
 
         If e.KeyCode = Keys.Delete Then
             ' Delete clears only cells whose value Val reads as greater than zero. Zero, negative
             ' values, or text starting with a non-digit are left as they are.
-            result = Val(gridRteBuffer.CurrentCell.Value)
+            result = Val(sender.CurrentCell.Value)
             If result > 0.0 Then
-                gridRteBuffer.CurrentCell.Value = Nothing
+                sender.CurrentCell.Value = Nothing
             End If
         End If
 

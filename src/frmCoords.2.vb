@@ -407,15 +407,14 @@ Partial Public Class frmCoords
                 txtTS.Focus()
         End Select
 
-        ' Bounded areas take no track spacing, so the spacing, legs and allocation options are
-        ' cleared and disabled for every search type.
+        ' Bounded areas take no track spacing, so the spacing and legs options are cleared and
+        ' disabled for every search type; a bounded area is allocated by sub-areas.
         If Bounded = True Then
             txtTS.Text = ""
             txtTS.Enabled = False
             TrkSpace = 0
             chkLegs.Checked = False
             chkLegs.Visible = False
-            mnuAllocation.Enabled = False
             mnuEditTS.Enabled = False
             cmbLegs.Enabled = False
         Else

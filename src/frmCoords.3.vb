@@ -64,7 +64,7 @@ Partial Public Class frmCoords
                     If Mid(Pt_str, 9, 1) = "S" Then DatumLat *= -1
 
                     DatumLong = DegToRad(ConvLonDegDec(Mid(Pt_str, Pt_len - 9, Pt_len - 9)))
-                    If Mid(Pt_str, Pt_len - 9, 1) = "W" Then DatumLong *= -1
+                    If Mid(Pt_str, 21, 1) = "W" Then DatumLong *= -1
 
                 End If
 

@@ -24,6 +24,8 @@ Partial Public Class frmCoords
                 Dim Wpts As String
                 Dim BoxO As Boolean
                 'need to setup start point, datum, dirn and orientation
+                ' A local copy: the form's start point stays as chosen for the diagram and later exports.
+                Dim StartWpt As Integer = Me.StartWpt
                 If StartWpt > 4 Then BoxO = True : StartWpt -= 4
                 Dim FirstW, LastW As Integer
                 Dim errval, Testy As Double

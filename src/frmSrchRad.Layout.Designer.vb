@@ -282,7 +282,7 @@ Partial Class frmSrchRad
         Me.lblDatum.Text = ""
         Me.lblDatum.Size = New System.Drawing.Size(200, 13)
         Me.btnExport.Name = "btnExport"
-        Me.btnExport.Text = "Send to Coords"
+        Me.btnExport.Text = "Text File..."
         Me.btnExport.Size = New System.Drawing.Size(90, 25)
         Me.lblResult3.Location = New System.Drawing.Point(8, 64)
         Me.lblDatum.Location = New System.Drawing.Point(153, 64)

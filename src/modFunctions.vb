@@ -104,6 +104,11 @@ Module modFunctions
         NwLon = Format(Val(NwLon), "000")   ' Add leading zeros if the number is less than 10
         DecPts = (Val(Mid(Lon, DecPt))) * 60
         DecPts = Format(Val(DecPts), "00.00")    ' Formats as latitude lon value to include leading zeros and 2 decimal places
+        ' Minutes that round up to 60.00 carry into the degrees, as in ConvLatDecDeg.
+        If Val(DecPts) = 60 Then
+            NwLon = Format((Val(NwLon) + 1), "000")
+            DecPts = "00.00"
+        End If
         NwLon = NwLon & " " & DecPts & HemiWE
         Return (NwLon)
     End Function

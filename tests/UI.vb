@@ -76,6 +76,8 @@ Friend Module UI
 
     ''' <summary>Answers a Save or Open file dialog with a path.</summary>
     Public Sub FileName(dlg As Form, path As String)
+        ' A file being replaced goes first, so that no overwrite question follows.
+        If dlg.Text <> "Open" AndAlso IO.File.Exists(path) Then IO.File.Delete(path)
         dlg.Controls.OfType(Of ComboBox)().First(Function(c) c.DropDownStyle = ComboBoxStyle.DropDown).Text = path
         CType(dlg.AcceptButton, Button).PerformClick()
     End Sub
