@@ -69,4 +69,16 @@ Partial Public Class frmAllocation
             Sub_Area_Coords(k, 4) = (Lat(4) + t0 * (Lat(3) - Lat(4))) & Sep & (Lon(4) + t0 * (Lon(3) - Lon(4)))
         Next
     End Sub
+
+    ''' <summary>Shows the split of a bounded area into sub-areas (its Apply and Cancel are btnBA_Apply and btnCancelBA).</summary>
+    Private Sub mnuSystemAllocate_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnuSystemAllocate.Click
+        If SrchType <> "Bounded Area" Then Exit Sub
+        cmbBA.Text = Legs_Areas
+        grpBA_Split.Visible = True
+        grpBA_Split.BringToFront()
+    End Sub
+
+    Private Sub tsMap_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles tsMap.Click
+        Create_Map_File(1)
+    End Sub
 End Class

@@ -34,7 +34,6 @@ Partial Public Class frmAllocation
         ' can be set back to no task.
         gravol = gridAcftAlloc.Columns(6)
         gravol.Items.Clear()
-        lblAssets.Text = gridAcftAlloc.RowCount
         ' LegStatus is used from index 1, so sizing it to the leg count leaves element 0 unused.
         ReDim LegStatus(Val(lblTotLegs.Text))
         Select Case SrchType
@@ -99,6 +98,7 @@ Partial Public Class frmAllocation
             gridAcftAlloc.Columns(4).Visible = False
         End If
         Call LoadAllocation()
+        Call Count_Resources()
         ' This sizing happens after LoadAllocation, so it uses whatever Legs_Areas holds at that
         ' point.
         ReDim BA_Coords(Val(Legs_Areas), 4)

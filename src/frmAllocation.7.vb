@@ -198,11 +198,11 @@ Partial Public Class frmAllocation
                 If gridAcftAlloc.Rows(MapWP(index)).Cells.Item(7).Value > "" Then
                     Dim calcLat, CalcLon As String
                     ' Column 7 is read by fixed position: latitude from characters 1-9 and
-                    ' longitude from 12-21. The letter at 9 or 20 sets the sign, so south and west
+                    ' longitude from 12-21. The letter at 9 or 21 sets the sign, so south and west
                     ' become negative.
                     calcLat = ConvLatDegDec(Mid(gridAcftAlloc.Rows(MapWP(index)).Cells.Item(7).Value, 1, 9))
                     CalcLon = ConvLonDegDec(Mid(gridAcftAlloc.Rows(MapWP(index)).Cells.Item(7).Value, 12, 10))
-                    If Mid(gridAcftAlloc.Rows(MapWP(index)).Cells.Item(7).Value, 20, 1) = "W" Then CalcLon = "-" & CalcLon
+                    If Mid(gridAcftAlloc.Rows(MapWP(index)).Cells.Item(7).Value, 21, 1) = "W" Then CalcLon = "-" & CalcLon
                     If Mid(gridAcftAlloc.Rows(MapWP(index)).Cells.Item(7).Value, 9, 1) = "S" Then calcLat = "-" & calcLat
                     s.WriteLine(calcLat & " " & CalcLon)
                 End If

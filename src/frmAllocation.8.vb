@@ -203,10 +203,10 @@ Partial Public Class frmAllocation
         ' Tasks without waypoints leave Wpts at 0; raising it to 1 still gives them one table
         ' page.
         If Wpts = 0 Then Wpts = 1
-        ' One page is counted per 30 waypoints, rounded up, plus three for the front page, map
-        ' and debrief, so 45 waypoints give 2 + 3 = 5. PageCount is set from this before any
-        ' page is drawn, and every footer reads "of NumBriefs".
-        NumBriefs = Math.Ceiling(Wpts / 30) + 3
+        ' One page is counted per 32 waypoints (the table's rows), rounded up, plus the front page,
+        ' the debrief and, when there is a snapshot, the map: 45 waypoints with a map give 2 + 3 = 5.
+        ' PageCount is set from this before any page is drawn, and every footer reads "of NumBriefs".
+        NumBriefs = Math.Ceiling(Wpts / 32) + If(File.Exists(SARC_Map_Path & "\Temp\Wizard.jpeg"), 3, 2)
         TextSize = Gfx.MeasureString("W", SarcFont)
         CharsPerLine = Math.Floor(PageWidth / CInt(TextSize.Width))
         CharWidth = TextSize.Width
@@ -260,7 +260,7 @@ Partial Public Class frmAllocation
                             .ShowingText(1, TextX + 150, TextY, gridAcftAlloc.CurrentRow.Cells(0).Value & " / " & gridAcftAlloc.CurrentRow.Cells(1).Value, clsPdfWriter.pdfTrueTypeFonts.TT_Arial_Bold, 12, Color.Black, clsPdfWriter.pdfTextAlign.pdfAlignLeft, 0)
                             ' The published time is the UTC time the brief is made, not the
                             ' task time.
-                            .ShowingText(1, TextX + 150, TextY - 20, UCase(Format(Date.UtcNow, "ddhhmm UTC MMM yyyy")), clsPdfWriter.pdfTrueTypeFonts.TT_Arial, 12, Color.Black, clsPdfWriter.pdfTextAlign.pdfAlignLeft, 0)
+                            .ShowingText(1, TextX + 150, TextY - 20, UCase(Format(Date.UtcNow, "ddHHmm UTC MMM yyyy")), clsPdfWriter.pdfTrueTypeFonts.TT_Arial, 12, Color.Black, clsPdfWriter.pdfTextAlign.pdfAlignLeft, 0)
                             .LineHorizontal(1, PageWidth - 100, TextY - 40, PageWidth - 200, Color.Black, 0)
                             .ShowingText(1, TextX, TextY - 80, "Search Summary", clsPdfWriter.pdfTrueTypeFonts.TT_Arial_Bold, 10, Color.Black, clsPdfWriter.pdfTextAlign.pdfAlignLeft, 0)
                             TempStr = GetSummary()
@@ -980,7 +980,8 @@ Partial Public Class frmAllocation
                             ' The bitmap is opened only to read its size and is disposed right
                             ' after. A Bitmap loaded from a file keeps the file locked while
                             ' it exists.
-                            Dim ActImage As New Bitmap(ImgString)
+                            ' Read through File, whose paths take the backslashes on every platform.
+                            Dim ActImage As New Bitmap(New MemoryStream(File.ReadAllBytes(ImgString)))
                             ' Only the height is limited, to PageHeight - 150 = 692. An image
                             ' 1000 high by 800 wide scales by 0.692 to 692 by 553.6, and
                             ' smaller images keep their size.

@@ -939,7 +939,7 @@ skipStartofLeg:
 
                 ' The Bitmap holds the file open until it is disposed, and the same file is
                 ' deleted once the PDF is written.
-                Dim pic As New System.Drawing.Bitmap(ImagePath)
+                Dim pic As New System.Drawing.Bitmap(New MemoryStream(File.ReadAllBytes(ImagePath)))
                 ' A landscape image is scaled to the 495-point width between the side margins. For
                 ' example, 800 x 600 becomes 495 x 371.25.
                 If pic.Height < pic.Width Then

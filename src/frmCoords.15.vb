@@ -333,6 +333,8 @@ Partial Public Class frmCoords
         stream.Close()
 
         If strType = "" Then
+            ' A dialog closed with its window's X leaves 0: cancelled, not the last choice.
+            frmAllocType.ExportType = 0
             ' TopMost is dropped for the same reason as with the help dialog, so the type picker
             ' is not hidden behind this form.
             If TopMost = True Then
