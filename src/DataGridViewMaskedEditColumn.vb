@@ -48,9 +48,10 @@ Public Class DataGridViewMaskedEditCell
         End Get
     End Property
 
+    ' The text cell's own setup expects a TextBox (Mono casts to one), so the masked box is set up here.
     Public Overrides Sub InitializeEditingControl(ByVal rowIndex As Integer, ByVal initialFormattedValue As Object, ByVal dataGridViewCellStyle As DataGridViewCellStyle)
-        MyBase.InitializeEditingControl(rowIndex, initialFormattedValue, dataGridViewCellStyle)
         Dim ctl As DataGridViewMaskedEditingControl = CType(DataGridView.EditingControl, DataGridViewMaskedEditingControl)
+        ctl.ApplyCellStyleToEditingControl(dataGridViewCellStyle)
         ctl.Mask = Mask
         ctl.ValidatingType = ValidatingType
         ctl.Text = If(Value Is Nothing, "", Value.ToString)

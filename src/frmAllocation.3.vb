@@ -1,10 +1,16 @@
 Partial Public Class frmAllocation
     Inherits System.Windows.Forms.Form
 
+    Private InCellValueChanged As Boolean
+
     '================================================================================================
     Private Sub gridAcftAlloc_CellValueChanged(ByVal sender As Object, ByVal e As System.Windows.Forms.DataGridViewCellEventArgs) _
         Handles gridAcftAlloc.CellValueChanged
         Dim Text_Layout As String
+        ' Values set below raise this event again; on Mono even an unchanged value does, so the
+        ' nested call is skipped rather than recursing without end.
+        If InCellValueChanged Then Exit Sub
+        InCellValueChanged = True
         Try
 
             Dim SavedRow As Integer = gridAcftAlloc.CurrentRow.Index
@@ -95,6 +101,8 @@ Partial Public Class frmAllocation
 
         Catch ex As Exception
 
+        Finally
+            InCellValueChanged = False
         End Try
     End Sub
 

@@ -8,6 +8,8 @@ Friend Module UI
     Private ReadOnly Ready As New ManualResetEvent(False)
     Private Host As Control
     Private Thrown As Exception
+    ''' <summary>The message boxes of the current Run, so far.</summary>
+    Public Seen As New List(Of String)
 
     Public ReadOnly Property F As Search_Area_Calculator.My.MyProject.MyForms
         Get
@@ -36,6 +38,7 @@ Friend Module UI
             Ready.WaitOne()
         End If
         Dim messages As New List(Of String)
+        Seen = messages
         Dim failure As Exception = Nothing
         Thrown = Nothing
         Host.Invoke(Sub()

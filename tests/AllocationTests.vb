@@ -1,0 +1,139 @@
+Imports System.Xml.Linq
+
+Public Class AllocationTests
+    ' A 10 x 10 nm box about 35 00S 150 00E, tracks 2 nm apart (5 legs), saved, then allocated to aircraft.
+    Private Shared Function Allocate(bounded As Boolean, scc As String) As frmAllocation
+        If F.frmAllocation.Visible Then F.frmAllocation.Close()
+        F.frmMenu.btnCoords.PerformClick()
+        Dim c = F.frmCoords
+        If Not c.pnlNew.Visible Then c.mnuNew.PerformClick()
+        c.cmbNewSearch.SelectedIndex = 0
+        UI.Type(c.txtRadLat, "35 00.00")
+        c.cmbRadLat.SelectedIndex = 0
+        UI.Type(c.txtRadLong, "150 00.00")
+        c.cmbRadLong.SelectedIndex = 0
+        UI.Type(c.txtNewRadius, "5")
+        If bounded Then c.rbRadBA.Checked = True Else c.rbRadPar.Checked = True
+        c.btnBuild.PerformClick()
+        If Not bounded Then UI.Type(c.txtTS, "2")
+        c.mnuSave.PerformClick()
+        c.mnuAllocate.PerformClick()
+        Dim a = F.frmAllocation
+        a.txtStartTime.Text = "12/14/2026 06:00"
+        a.btnTimeApply.PerformClick()
+        Return a
+    End Function
+
+    ''' <summary>Answers the dialogs: the plan's file, then (after the plan is saved) the output file.</summary>
+    Private Shared Function Dialogs(scc As String, Optional output As String = Nothing) As Action(Of Form)
+        Dim saved = False
+        Return Sub(dlg)
+                   If dlg.GetType().Name = "DialogForm" Then
+                       UI.FileName(dlg, If(saved AndAlso output IsNot Nothing, output, scc))
+                       saved = True
+                   End If
+                   If TypeOf dlg Is frmAllocType Then
+                       CType(dlg, frmAllocType).rbAir.Checked = True
+                       CType(dlg, frmAllocType).btnOK.PerformClick()
+                   End If
+               End Sub
+    End Function
+
+    ''' <summary>Types into a grid cell as a user does: the cell made current, then its value.</summary>
+    Private Shared Sub Cell(a As frmAllocation, row As Integer, col As Integer, value As Object)
+        a.gridAcftAlloc.CurrentCell = a.gridAcftAlloc.Rows(row).Cells(col)
+        a.gridAcftAlloc.CurrentCell.Value = value
+    End Sub
+
+    ''' <summary>Types into a grid cell's editing box and leaves it, so its end-of-edit checks run.</summary>
+    Private Shared Sub Typed(a As frmAllocation, row As Integer, col As Integer, value As String)
+        a.gridAcftAlloc.CurrentCell = a.gridAcftAlloc.Rows(row).Cells(col)
+        a.gridAcftAlloc.BeginEdit(True)
+        a.gridAcftAlloc.EditingControl.Text = value
+        a.gridAcftAlloc.EndEdit()
+    End Sub
+
+    <Fact>
+    Public Sub RowsGetTimeOnTaskAndTheEnduranceColour()
+        Dim scc = Path.Combine(Path.GetTempPath(), "alloc test.scc")
+        UI.Run(Sub()
+                   Dim a = Allocate(False, scc)
+                   Assert.Equal("5", a.lblTotLegs.Text)
+                   a.tsAircraft.PerformClick()
+                   Cell(a, 0, 0, "RESCUE1")
+                   Cell(a, 0, 6, "Parallel Leg")
+                   Cell(a, 0, 7, "1:3")
+                   Cell(a, 0, 3, "15")
+                   Cell(a, 0, 2, "120")
+                   ' legs 1 to 3: three 10 nm legs and two 2 nm steps = 34 nm at 120 kts = 17 minutes
+                   Assert.Equal("17", CStr(a.gridAcftAlloc.Rows(0).Cells(9).Value))
+                   Assert.Equal(Color.Red, a.gridAcftAlloc.Rows(0).Cells(9).Style.ForeColor)
+                   Cell(a, 0, 3, "30")
+                   Assert.Equal(Color.Black, a.gridAcftAlloc.Rows(0).Cells(9).Style.ForeColor)
+                   Assert.Equal("1", a.lblAssets.Text)
+                   a.tsSave.PerformClick()
+                   a.tsReload.PerformClick()
+                   Assert.Equal("RESCUE1", a.gridAcftAlloc.Rows(0).Cells(0).Value)
+                   Assert.Equal("1:3", a.gridAcftAlloc.Rows(0).Cells(7).Value)
+               End Sub, Dialogs(scc))
+    End Sub
+
+    <Fact>
+    Public Sub TaskGpxBriefAndTheOneSectorRule()
+        Dim scc = Path.Combine(Path.GetTempPath(), "alloc gpx.scc")
+        Dim gpx = Path.Combine(Path.GetTempPath(), "alloc task.gpx")
+        Dim m = UI.Run(Sub()
+                           Dim a = Allocate(False, scc)
+                           a.tsAircraft.PerformClick()
+                           Cell(a, 0, 0, "RESCUE2")
+                           Cell(a, 0, 4, "1000")
+                           Cell(a, 0, 5, "A")
+                           Cell(a, 0, 6, "Parallel Leg")
+                           Cell(a, 0, 7, "2:3")
+                           Cell(a, 0, 8, "12/14/2026 06:00")
+                           a.tsSave.PerformClick()
+                           a.gridAcftAlloc.CurrentCell = a.gridAcftAlloc.Rows(0).Cells(0)
+                           a.tsGPX.PerformClick()
+                           a.tsBrief.PerformClick()
+                           ' a bad position for a comms relay is refused
+                           a.tsAircraft.PerformClick()
+                           Cell(a, 1, 6, "Comms Relay")
+                           Typed(a, 1, 7, "99 00.00S  150 00.00E")
+                       End Sub, Dialogs(scc, gpx))
+        Dim ns As XNamespace = "http://www.topografix.com/GPX/1/1"
+        ' legs 2 and 3: their four end points
+        Assert.Equal(4, XDocument.Load(gpx).Descendants(ns + "rtept").Count())
+        PdfTests.AssertValidPdf(MyPath & "/Templates/RESCUE2 Search Brief.pdf")
+        Assert.Contains(m, Function(x) x.StartsWith("Latitude 99 00.00S"))
+    End Sub
+
+    <Fact>
+    Public Sub BoundedAreaSplitsIntoSubAreasInsideIt()
+        Dim scc = Path.Combine(Path.GetTempPath(), "alloc bounded.scc")
+        Dim gpx = Path.Combine(Path.GetTempPath(), "alloc area.gpx")
+        UI.Run(Sub()
+                   Dim a = Allocate(True, scc)
+                   Assert.Equal("Bounded Area", a.SrchType)
+                   a.mnuSystemAllocate.PerformClick()
+                   Assert.True(a.grpBA_Split.Visible)
+                   a.cmbBA.Text = "4"
+                   a.btnBA_Apply.PerformClick()
+                   Assert.Equal("4", a.lblTotLegs.Text)
+                   a.tsAircraft.PerformClick()
+                   Cell(a, 0, 0, "RESCUE3")
+                   Cell(a, 0, 6, "Bounded Area")
+                   Cell(a, 0, 7, "2:4")
+                   a.tsSave.PerformClick()
+                   a.gridAcftAlloc.CurrentCell = a.gridAcftAlloc.Rows(0).Cells(0)
+                   a.tsGPX.PerformClick()
+               End Sub, Dialogs(scc, gpx))
+        Dim ns As XNamespace = "http://www.topografix.com/GPX/1/1"
+        Dim pts = XDocument.Load(gpx).Descendants(ns + "rtept").ToList()
+        ' the second quarter of the 10 x 10 nm box (34 55S - 35 05S, 149 53.9E - 150 06.1E), closed
+        Assert.Equal(5, pts.Count)
+        For Each p In pts
+            Assert.InRange(CDbl(p.Attribute("lat").Value), -35.084, -34.916)
+            Assert.InRange(CDbl(p.Attribute("lon").Value), 149.897, 150.103)
+        Next
+    End Sub
+End Class
