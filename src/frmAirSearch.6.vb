@@ -4,7 +4,7 @@ Partial Public Class frmAirSearch
     Inherits System.Windows.Forms.Form
 
     Private Sub PrtDoc_PrintPage(ByVal sender As Object, ByVal e As PrintPageEventArgs) Handles PrtDoc.PrintPage
-        PrintWorksheet(Me, e, "Aviation Search - Worksheet " & If(WS = 0, "2/3", WS.ToString), "Search Height")
+        PrintWorksheet(Me, e, "Aviation Search - Worksheet " & If(WS = 0, "2/3", WS.ToString), "Search Height", statLBL.Text)
     End Sub
 
     Private Sub btnWizard_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnWizard.Click
@@ -13,5 +13,9 @@ Partial Public Class frmAirSearch
 
     Private Sub pictWizardBall_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles pictWizardBall.Click
         ShowWizardHelp(frmWizardHelp.pnlSearch)
+    End Sub
+
+    Private Sub ListView_ItemChecked(ByVal sender As Object, ByVal e As ItemCheckedEventArgs) Handles ListView1.ItemChecked, ListView2.ItemChecked, ListView3.ItemChecked, ListView4.ItemChecked
+        WizardRowChecked(Me, e.Item)
     End Sub
 End Class

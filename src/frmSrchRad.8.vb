@@ -58,14 +58,12 @@ Partial Public Class frmSrchRad
         If PlotType = 2 Then
             Solution_One(10) = 2
             Solution_One(9) = 4
-            ' DriftedRoute receives DriftLine(2) as it stands before the next lines overwrite it
-            ' with the bearing between the two datums. Moving this call below that assignment
-            ' changes its input.
+            ' The trapezoid's own bearing, between the two datums, goes to DriftedRoute.
+            ' The arguments are ordered lat1, lat2, lon1, lon2, not as latitude/longitude pairs.
+            DriftLine(2) = BrgPtToPt(DatumLat(1), DatumLat(2), DatumLong(1), DatumLong(2))
             Solution_One(17) = DriftedRoute(DatumLat(1), DatumLong(1), DatumLat(2), DatumLong(2), SearchRadius(1), SearchRadius(2), DriftLine(2), 4)
             Solution_One(15) = "Stage 3 Route Trapezoid"
             Solution_One(16) = 3
-            ' The arguments are ordered lat1, lat2, lon1, lon2, not as latitude/longitude pairs.
-            DriftLine(2) = BrgPtToPt(DatumLat(1), DatumLat(2), DatumLong(1), DatumLong(2))
             Solution_One(1) = DatumLat(1)
             Solution_One(2) = DatumLong(1)
             Solution_One(3) = SearchRadius(1)

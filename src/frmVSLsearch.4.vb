@@ -209,7 +209,7 @@ Partial Public Class frmVSLsearch
     End Sub
 
     Private Sub PrtDoc_PrintPage(ByVal sender As Object, ByVal e As PrintPageEventArgs) Handles PrtDoc.PrintPage
-        PrintWorksheet(Me, e, "Maritime Search - Worksheet 8", "Search Platform")
+        PrintWorksheet(Me, e, "Maritime Search - Worksheet 8", "Search Platform", statLBL.Text)
     End Sub
 
     Private Sub btnWizard_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnWizard.Click
@@ -218,5 +218,9 @@ Partial Public Class frmVSLsearch
 
     Private Sub pictWizardBall_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles pictWizardBall.Click
         ShowWizardHelp(frmWizardHelp.pnlSearch)
+    End Sub
+
+    Private Sub ListView_ItemChecked(ByVal sender As Object, ByVal e As ItemCheckedEventArgs) Handles ListView1.ItemChecked, ListView2.ItemChecked, ListView3.ItemChecked, ListView4.ItemChecked
+        WizardRowChecked(Me, e.Item)
     End Sub
 End Class

@@ -6,7 +6,7 @@ Public Class frmWizardInput
 
     Private Sub btnOK_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnOK.Click
         Dim TSC As Form = If(rbAviation.Checked, CType(frmTSC, Form), frmTSCM)
-        Hide()
+        Close()
         If rbAviation.Checked Then
             frmTSC.btnApply.Visible = False
             frmTSC.btnClose.Visible = False
@@ -23,7 +23,7 @@ Public Class frmWizardInput
     End Sub
 
     Private Sub btnCancel_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnCancel.Click
-        Hide()
+        Close()
         If frmWizard.lblType.Text = "1" Then frmNWM.Show() Else frmSrchRad.Show()
     End Sub
 End Class

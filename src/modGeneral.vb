@@ -242,23 +242,22 @@ Module modGeneral
     ''' The wizard's step on from a track space calculator: a sector search (Solution_One(10) = 3) goes
     ''' straight to Coords with the worksheet's figures, any other to the worksheet's compromise lists.
     ''' </summary>
-    Public Sub WizardNext(ByVal Sheet As Object)
+    Public Sub WizardNext(ByVal Sheet As Form)
         If Solution_One(10) = 3 Then
             Solution_Three(1) = Solution_One(3)
-            Solution_Three(2) = Sheet.lblS.Text
-            Solution_Three(3) = Sheet.lblW.Text
-            Solution_Three(4) = Sheet.lblC.Text
-            Solution_Three(5) = Sheet.lblPOD.Text
+            Solution_Three(2) = Part(Sheet, "lblS").Text
+            Solution_Three(3) = Part(Sheet, "lblW").Text
+            Solution_Three(4) = Part(Sheet, "lblC").Text
+            Solution_Three(5) = Part(Sheet, "lblPOD").Text
             WizardCoords()
             Exit Sub
         End If
-        For Each List As ListView In {Sheet.ListView1, Sheet.ListView2, Sheet.ListView3, Sheet.ListView4}
+        For Each List As ListView In Lists(Sheet)
             List.CheckBoxes = True
         Next
-        Sheet.pictWizardBall.Visible = True
-        Sheet.pictWizRtn.Visible = True
-        Sheet.btnTSC.Enabled = False
-        Sheet.btnWizard.Visible = True
+        Part(Sheet, "pictWizardBall").Visible = True
+        Part(Sheet, "pictWizRtn").Visible = True
+        Part(Sheet, "btnTSC").Enabled = False
         frmWizard.lblCompromise.ForeColor = Color.Navy
         Sheet.Show()
     End Sub
@@ -267,9 +266,9 @@ Module modGeneral
     ''' The wizard's step on from a worksheet: the ticked compromise row (area, track spacing, coverage,
     ''' POD) and the sweep width go to Solution_Three, then Coords opens on them.
     ''' </summary>
-    Public Sub WizardCompromise(ByVal Sheet As Object)
+    Public Sub WizardCompromise(ByVal Sheet As Form)
         Dim Row As ListViewItem = Nothing
-        For Each List As ListView In {Sheet.ListView1, Sheet.ListView2, Sheet.ListView3, Sheet.ListView4}
+        For Each List As ListView In Lists(Sheet)
             If List.CheckedItems.Count > 0 Then Row = List.CheckedItems(0)
         Next
         If Row Is Nothing Then
@@ -278,7 +277,7 @@ Module modGeneral
         End If
         Solution_Three(1) = Val(Row.Text.Replace(",", ""))
         Solution_Three(2) = Row.SubItems(1).Text
-        Solution_Three(3) = Sheet.lblW.Text
+        Solution_Three(3) = Part(Sheet, "lblW").Text
         Solution_Three(4) = Row.SubItems(2).Text
         Solution_Three(5) = Row.SubItems(3).Text
         Sheet.Hide()
@@ -294,6 +293,15 @@ Module modGeneral
         frmCoords.Show()
     End Sub
 
+    ''' <summary>A worksheet's control by name (Air and Maritime Search name theirs alike).</summary>
+    Private Function Part(ByVal Sheet As Form, ByVal Name As String) As Object
+        Return Sheet.Controls.Find(Name, True)(0)
+    End Function
+
+    Private Function Lists(ByVal Sheet As Form) As ListView()
+        Return {Part(Sheet, "ListView1"), Part(Sheet, "ListView2"), Part(Sheet, "ListView3"), Part(Sheet, "ListView4")}
+    End Function
+
     ''' <summary>Shows the wizard's help with one stage's panel.</summary>
     Public Sub ShowWizardHelp(ByVal Panel As Panel)
         For Each p As Panel In {frmWizardHelp.pnlTSC, frmWizardHelp.pnlSearch, frmWizardHelp.pnlCoords}
@@ -303,31 +311,30 @@ Module modGeneral
     End Sub
 
     ''' <summary>The Air or Maritime Search worksheet for the print preview: its criteria and its four tables.</summary>
-    Public Sub PrintWorksheet(ByVal Sheet As Object, ByVal e As System.Drawing.Printing.PrintPageEventArgs, ByVal Title As String, ByVal HeightCaption As String)
+    Public Sub PrintWorksheet(ByVal Sheet As Form, ByVal e As System.Drawing.Printing.PrintPageEventArgs, ByVal Title As String, ByVal HeightCaption As String, ByVal Target As String)
         Dim FntTitle As New Font("Arial", 14, FontStyle.Bold), Fnt As New Font("Arial", 10), FntBold As New Font("Arial", 10, FontStyle.Bold)
         Dim X As Single = e.MarginBounds.Left, Y As Single = e.MarginBounds.Top
         e.Graphics.DrawString(Title, FntTitle, Brushes.Black, X, Y)
         Y += 35
-        Dim Criteria(,) As String = {{"Target:", Sheet.statLBL.Text}, {HeightCaption & ":", Sheet.lblHeight.Text}, {"Sweep Width (W):", Sheet.lblW.Text}, {"Track Spacing (S):", Sheet.lblS.Text},
-            {"Coverage (C):", Sheet.lblC.Text}, {"POD:", Sheet.lblPOD.Text}, {"Search Area (SQNM):", Sheet.txtArea.Text}, {"Available Hours:", Sheet.txtAvHrs.Text}, {"Required Hours:", Sheet.lblHrs.Text}}
+        Dim Criteria(,) As String = {{"Target:", Target}, {HeightCaption & ":", Part(Sheet, "lblHeight").Text}, {"Sweep Width (W):", Part(Sheet, "lblW").Text}, {"Track Spacing (S):", Part(Sheet, "lblS").Text},
+            {"Coverage (C):", Part(Sheet, "lblC").Text}, {"POD:", Part(Sheet, "lblPOD").Text}, {"Search Area (SQNM):", Part(Sheet, "txtArea").Text}, {"Available Hours:", Part(Sheet, "txtAvHrs").Text}, {"Required Hours:", Part(Sheet, "lblHrs").Text}}
         For i As Integer = 0 To Criteria.GetUpperBound(0)
             e.Graphics.DrawString(Criteria(i, 0), Fnt, Brushes.Black, X, Y)
             e.Graphics.DrawString(Criteria(i, 1), Fnt, Brushes.Black, X + 160, Y)
             Y += 18
         Next
-        Dim Captions() As String = {Sheet.lblCompromise.Text, "Area Coverable with Available Hours", "Whole Area at Compromise Track Spacing", "Compromise Searches"}
-        Dim Lists() As ListView = {Sheet.ListView1, Sheet.ListView2, Sheet.ListView3, Sheet.ListView4}
-        Dim ColW As Single = e.MarginBounds.Width / 5
+        Dim Captions() As String = {Part(Sheet, "lblCompromise").Text, "Area Coverable with Available Hours", "Whole Area at Compromise Track Spacing", "Compromise Searches"}
+                Dim ColW As Single = e.MarginBounds.Width / 5
         For t As Integer = 0 To 3
             Y += 15
             e.Graphics.DrawString(Captions(t), FntBold, Brushes.Black, X, Y)
             Y += 20
             For c As Integer = 0 To 4
-                e.Graphics.DrawString(Lists(t).Columns(c).Text, FntBold, Brushes.Black, X + c * ColW, Y)
+                e.Graphics.DrawString(Lists(Sheet)(t).Columns(c).Text, FntBold, Brushes.Black, X + c * ColW, Y)
             Next
             e.Graphics.DrawLine(Pens.Black, X, Y + 17, X + 5 * ColW, Y + 17)
             Y += 20
-            For Each Item As ListViewItem In Lists(t).Items
+            For Each Item As ListViewItem In Lists(Sheet)(t).Items
                 For c As Integer = 0 To Math.Min(4, Item.SubItems.Count - 1)
                     e.Graphics.DrawString(Item.SubItems(c).Text, Fnt, Brushes.Black, X + c * ColW, Y)
                 Next
@@ -335,6 +342,21 @@ Module modGeneral
             Next
         Next
         e.HasMorePages = False
+    End Sub
+
+    ''' <summary>
+    ''' In the wizard's compromise step one row is the choice: ticking it unticks the others, and the
+    ''' way on (btnWizard) shows while a row is ticked.
+    ''' </summary>
+    Public Sub WizardRowChecked(ByVal Sheet As Form, ByVal Row As ListViewItem)
+        Dim Ticked As Boolean = False
+        For Each List As ListView In Lists(Sheet)
+            For Each Item As ListViewItem In List.Items
+                If Row.Checked And Item IsNot Row And Item.Checked Then Item.Checked = False
+                Ticked = Ticked Or Item.Checked
+            Next
+        Next
+        Part(Sheet, "btnWizard").Visible = WizardActive And Ticked
     End Sub
 
 End Module

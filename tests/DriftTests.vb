@@ -1,6 +1,6 @@
 Public Class DriftTests
     ' LKP 12 30.00S 150 00.00E at 00:00, search at 06:00, wind 090/20, current 180/1, a person in water.
-    Private Shared Function Drift(oceanic As Boolean) As frmNWM
+    Friend Shared Function Drift(oceanic As Boolean) As frmNWM
         Dim n = NewPlan()
         If oceanic Then n.btnMaritime.PerformClick() Else n.btnCoastal.PerformClick()
         Assert.False(n.btnProcess.Enabled)          ' no target yet
@@ -26,7 +26,7 @@ Public Class DriftTests
         Return F.frmNWM
     End Function
 
-    Private Shared Sub PickPIW(dlg As Form)
+    Friend Shared Sub PickPIW(dlg As Form)
         If TypeOf dlg Is frmDriftTargets Then
             CType(dlg, frmDriftTargets).lstTargets.Items(0).Selected = True
             CType(dlg, frmDriftTargets).btnOK.PerformClick()

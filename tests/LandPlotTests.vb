@@ -7,7 +7,7 @@ Public Class LandPlotTests
     End Function
 
     ' A datum at 35 10.00S 149 05.00E, fix errors 3 and 4 nm, safety factor 1.6.
-    Private Shared Function Datum() As frmSrchRad
+    Friend Shared Function Datum() As frmSrchRad
         Dim n = NewPlot()
         n.btnCircle.PerformClick()
         UI.Type(n.txtLat, "35 10.00")
@@ -22,7 +22,7 @@ Public Class LandPlotTests
     End Function
 
     ' A route due south from the datum, 40 nm, 10 kts from 00:00.
-    Private Shared Sub Route(dlg As Form)
+    Friend Shared Sub Route(dlg As Form)
         If Not TypeOf dlg Is frmRouteEditor Then Exit Sub
         Dim r = CType(dlg, frmRouteEditor)
         r.gridRte.Rows(0).Cells(1).Value = "35 10.00S"

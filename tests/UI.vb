@@ -77,6 +77,11 @@ Friend Module UI
         dlg.AcceptButton.PerformClick()
     End Sub
 
+    ''' <summary>Clicks a dialog's button by its caption (a message box's Yes, say).</summary>
+    Public Sub Click(dlg As Form, caption As String)
+        dlg.Controls.OfType(Of Button)().First(Function(b) b.Text.Replace("&", "") = caption).PerformClick()
+    End Sub
+
     ''' <summary>Answers a Save or Open file dialog with a path.</summary>
     Public Sub FileName(dlg As Form, path As String)
         ' A file being replaced goes first, so that no overwrite question follows.
