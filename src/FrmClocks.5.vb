@@ -318,7 +318,7 @@ Partial Public Class frmClocks
                 grpWA.Text = "S.AFRICA"
                 ToolTip1.SetToolTip(grpWA, "South Africa")
 
-                grpNT.Text = "MADAGA"
+                grpNT.Text = "MADAGAS"
                 ToolTip1.SetToolTip(grpNT, "Madagasca")
 
                 grpSA.Text = "SEYCHELL"

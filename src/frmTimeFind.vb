@@ -32,7 +32,7 @@ Public Class frmTimeFind
     End Sub
 
     Private Sub frmTimeFind_Load(sender As Object, e As System.EventArgs) Handles MyBase.Load
-        ' Region 0, or any value outside 1 to 4, keeps the designer's zone list.
+        ' Region 0, or any value outside 1 to 5, keeps the designer's zone list.
         If ClockRegion = 0 Then
         End If
 
@@ -90,6 +90,19 @@ Public Class frmTimeFind
             cmbZone.Items.Add("NIUE")
             cmbZone.Items.Add("COOK IS")
             cmbZone.Items.Add("FR POLYN")
+        End If
+        If ClockRegion = 5 Then
+            cmbZone.Items.Clear()
+
+            cmbZone.Items.Add("UTC")
+            cmbZone.Items.Add("S.AFRICA")
+            cmbZone.Items.Add("MADAGAS")
+            cmbZone.Items.Add("SEYCHELL")
+            cmbZone.Items.Add("MAURITIUS")
+            cmbZone.Items.Add("MALDIVES")
+            cmbZone.Items.Add("SRI LANKA")
+            cmbZone.Items.Add("INDIA")
+            cmbZone.Items.Add("INDON")
         End If
     End Sub
 
