@@ -340,12 +340,12 @@ Partial Public Class frmCompute
                                 qtys = Mid(txtCoord.Text, 4, 2)
                                 ' With minutes 30 and seconds 36, 30 + 36 / 60 = 30.6, and 30.6 /
                                 ' 60 = 0.51, so 12 degrees shows as 12.51.
-                                qtym = (Mid(txtCoord.Text, 7, 2)) / 60
+                                qtym = (Mid(txtCoord.Text, 8, 2)) / 60
                                 minute = qtys + qtym
                                 minute = minute / 60
                                 lblAnswer.Text = Format(Mid(txtCoord.Text, 1, 2) + minute, "00.0#####")
                                 qtys = Mid(txtCoord2.Text, 5, 2)
-                                qtym = (Mid(txtCoord2.Text, 8, 2)) / 60
+                                qtym = (Mid(txtCoord2.Text, 9, 2)) / 60
                                 minute = qtys + qtym
                                 minute = minute / 60
                                 lblAnswer2.Text = Format(Mid(txtCoord2.Text, 1, 3) + minute, "000.0######")

@@ -81,7 +81,7 @@ Partial Public Class frmCompute
     End Sub
     Public Sub TOD()
         Dim Alt1 As Integer, Alt2 As Integer, ROD As Single
-        Dim TIME As Integer, Dist As Integer, DisStart As Integer
+        Dim TIME As Double, Dist As Double, DisStart As Double
         Try
 
             ' SelectedItem is compared with these exact strings, including the trailing colon;
@@ -91,9 +91,7 @@ Partial Public Class frmCompute
 
                     Alt1 = txtTOD1.Text 'Initial Altitude (MSL)
                     Alt2 = txtTOD2.Text 'Final Altitude (MSL)
-                    ' TIME is Integer, so the entry divided by 60 is rounded to a whole number: 90
-                    ' gives 2, 150 also gives 2 (banker's rounding), and anything under 30 gives
-                    ' 0.
+                    ' TIME is the entry divided by 60: 150 kt gives 2.5 nm a minute.
                     TIME = txtTOD3.Text / 60 'Time to Altitude
                     DisStart = txtTOD4.Text 'ROD (Rate of Descent in FPM)
                     ' An empty field throws on conversion, and a zero divisor makes the Integer
@@ -103,7 +101,7 @@ Partial Public Class frmCompute
                     ' e.g. 500 fpm with TIME 1 gives (500 / 60) / 100 * 60 = 5.0.
                     ROD = (DisStart / (TIME * 60)) / 100 * 60 'Calculates the Descent Angle into FPM
 
-                    lblTOD.Text = Dist
+                    lblTOD.Text = Format(Dist, "0.#")
                     lblTOD2.Text = Format(ROD, "#.#")
 
                 Case "Descent Profile:" 'Descent Profile
@@ -116,7 +114,7 @@ Partial Public Class frmCompute
                     DisStart = Int(ROD / 60 * 100 * (TIME * 60)) 'DisStart = Distance before commencing descent
                     Dist = ((Alt1 - Alt2) / DisStart) * TIME
 
-                    lblTOD.Text = Dist
+                    lblTOD.Text = Format(Dist, "0.#")
                     lblTOD2.Text = DisStart
 
                 Case "Descent Point:"
@@ -127,12 +125,11 @@ Partial Public Class frmCompute
                     TIME = txtTOD3.Text / 60 'Time to Altitude
                     Dist = txtTOD4.Text 'Distance from Descent Point
                     ' e.g. Alt1 16000, Alt2 4000, TIME 3 and Dist 8 give 12000 / (8 / 3) = 4,500.
-                    ' Dist is Integer, so a fractional distance is rounded first, and a distance
-                    ' of 0 overflows into the Catch.
+                    ' A distance of 0 divides by zero and lands in the Catch.
                     DisStart = ((Alt1 - Alt2) / (Dist / TIME))
                     ROD = (DisStart / (TIME * 60)) / 100 * 60 'Calculates the Descent Angle into FPM
 
-                    lblTOD.Text = DisStart 'Distance before Descent is commenced (for accurate time calculation)
+                    lblTOD.Text = Format(DisStart, "0.#") 'Distance before Descent is commenced (for accurate time calculation)
                     lblTOD2.Text = Format(ROD, "#.#")
             End Select
 
@@ -294,8 +291,8 @@ Partial Public Class frmCompute
     End Sub
     Public Sub CalcArea()
         Dim side(3) As Single
-        Dim area As Integer
-        Dim AreaDb As Integer
+        Dim area As Double
+        Dim AreaDb As Double
 
         Try
             ' Any non-empty text passes; empty boxes leave their side at 0, and side(0) is never
@@ -321,9 +318,7 @@ Partial Public Class frmCompute
                 Case "Rectangle"
                     lblArea.Text = Format((side(1) * side(2)), "##,###.#")
                 Case "Trapezoid"
-                    ' AreaDb and area are Integer, so the width sum and the length are rounded
-                    ' before the area is taken: widths 2.4 and 3.4 with length 2.5 give 6 / 2 * 2
-                    ' = 6.
+                    ' Widths 2.4 and 3.4 with length 2.5 give 5.8 / 2 * 2.5 = 7.25.
                     AreaDb = (side(1) + side(2))
                     area = side(3)
                     lblArea.Text = Format(((AreaDb / 2) * area), "##,###.#")
@@ -491,7 +486,7 @@ Partial Public Class frmCompute
             Call CalcFactor()
         End If
     End Sub
-    Private Sub btnTurn_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub btnTurn_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnTurn.Click
         ClearTurn()
 
 
@@ -554,7 +549,7 @@ Partial Public Class frmCompute
         End Select
     End Sub
 
-    Private Sub txtA_KeyUp(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs)
+    Private Sub txtA_KeyUp(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles txtA.KeyUp
 
         ' Any text IsNumeric rejects, including a lone ".", is wiped on each key release.
         If Not IsNumeric(txtA.Text) Then
@@ -565,7 +560,7 @@ Partial Public Class frmCompute
 
 
     End Sub
-    Private Sub txtA_LostFocus(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub txtA_LostFocus(ByVal sender As Object, ByVal e As System.EventArgs) Handles txtA.LostFocus
         Try
             If txtA.Text > "" Then
                 ' Emptying the box does not clear ATVSdata(1); the last stored value comes back on
@@ -576,7 +571,7 @@ Partial Public Class frmCompute
             txtA.Text = ""
         End Try
     End Sub
-    Private Sub txtT_KeyUp(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs)
+    Private Sub txtT_KeyUp(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles txtT.KeyUp
         If Not IsNumeric(txtT.Text) Then
             txtT.Text = ""
         Else
@@ -584,7 +579,7 @@ Partial Public Class frmCompute
         CxIfCalc()
 
     End Sub
-    Private Sub txtT_LostFocus(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub txtT_LostFocus(ByVal sender As Object, ByVal e As System.EventArgs) Handles txtT.LostFocus
         Try
             If txtT.Text > "" Then
                 ATVSdata(2) = CSng(txtT.Text)
@@ -593,7 +588,7 @@ Partial Public Class frmCompute
             txtT.Text = ""
         End Try
     End Sub
-    Private Sub txtV_KeyUp(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs)
+    Private Sub txtV_KeyUp(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles txtV.KeyUp
 
         If Not IsNumeric(txtV.Text) Then
             txtV.Text = ""
@@ -602,7 +597,7 @@ Partial Public Class frmCompute
         CxIfCalc()
 
     End Sub
-    Private Sub txtV_LostFocus(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub txtV_LostFocus(ByVal sender As Object, ByVal e As System.EventArgs) Handles txtV.LostFocus
         Try
             If txtV.Text > "" Then
                 ATVSdata(3) = CSng(txtV.Text)

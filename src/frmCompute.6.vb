@@ -131,26 +131,26 @@ Partial Public Class frmCompute
     ' ====================================================================
     '                  CCL Calculate
     ' ====================================================================
-    Private Sub btnCCL_Click(sender As Object, e As EventArgs)
+    Private Sub btnCCL_Click(sender As Object, e As EventArgs) Handles btnCCL.Click
         ClearCCL()
         grpHzn.Visible = False : grpTurn.Visible = False : grpCCL.Visible = True
         btnCCL.ForeColor = Color.Blue : btnTurn.ForeColor = Color.Black : btnHorizon.ForeColor = Color.Black
     End Sub
 
-    Private Sub txtCCLspeed_KeyUp(sender As Object, e As KeyEventArgs)
+    Private Sub txtCCLspeed_KeyUp(sender As Object, e As KeyEventArgs) Handles txtCCLspeed.KeyUp
         Dim nonvalues As Boolean
         If txtCCLspeed.Text = "." Then Exit Sub
         ' nonvalues is never assigned, so it stays False and this line clears the box whenever the
         ' text is not numeric. A lone "." is let through above so a decimal can be started.
         If nonvalues = IsNumeric(txtCCLspeed.Text) Then txtCCLspeed.Text = ""
     End Sub
-    Private Sub txtCCLS_KeyUp(sender As Object, e As KeyEventArgs)
+    Private Sub txtCCLS_KeyUp(sender As Object, e As KeyEventArgs) Handles txtCCLS.KeyUp
         Dim nonvalues As Boolean
         If txtCCLS.Text = "." Then Exit Sub
         ' Same test as in txtCCLspeed_KeyUp: non-numeric text is cleared, a lone "." excepted.
         If nonvalues = IsNumeric(txtCCLS.Text) Then txtCCLS.Text = ""
     End Sub
-    Private Sub txtCCLleg_KeyUp(sender As Object, e As KeyEventArgs)
+    Private Sub txtCCLleg_KeyUp(sender As Object, e As KeyEventArgs) Handles txtCCLleg.KeyUp
         Dim nonvalues As Boolean
         If txtCCLleg.Text = "." Then Exit Sub
         ' Same test as in txtCCLspeed_KeyUp: non-numeric text is cleared, a lone "." excepted.
@@ -180,7 +180,7 @@ Partial Public Class frmCompute
     ''' <summary>
     ''' Effective Search Hours Button Clear & Calculated
     ''' </summary>
-    Private Sub btnEffHrs_Click(sender As Object, e As EventArgs)
+    Private Sub btnEffHrs_Click(sender As Object, e As EventArgs) Handles btnEffHrs.Click
         ClearEffHrs()
         grpATVS.Visible = False : grpCreep.Visible = False : grpEffHrs.Visible = True
         'Set Colors
@@ -273,14 +273,14 @@ Partial Public Class frmCompute
     End Sub
 #End Region
 
-    Private Sub btnClrMisc_Click(sender As Object, e As EventArgs)
+    Private Sub btnClrMisc_Click(sender As Object, e As EventArgs) Handles btnClrMisc.Click
         ' The selector buttons likewise show grpCCL, grpTurn and grpHzn one at a time.
         If grpCCL.Visible = True Then ClearCCL()
         If grpTurn.Visible = True Then ClearTurn()
         If grpHzn.Visible = True Then ClearHzn()
     End Sub
 
-    Private Sub btnCalcMisc_Click(sender As Object, e As EventArgs)
+    Private Sub btnCalcMisc_Click(sender As Object, e As EventArgs) Handles btnCalcMisc.Click
         If grpTurn.Visible = True Then Turn()
         If grpCCL.Visible = True Then CalcCCL()
         If grpHzn.Visible = True Then CalcHzn()
@@ -289,7 +289,7 @@ Partial Public Class frmCompute
     ' ====================================================================
     '                        Horizon Range
     ' ====================================================================
-    Private Sub btnHorizon_Click(sender As Object, e As EventArgs)
+    Private Sub btnHorizon_Click(sender As Object, e As EventArgs) Handles btnHorizon.Click
         ClearHzn()
         grpHzn.Visible = True : grpTurn.Visible = False : grpCCL.Visible = False
         btnCCL.ForeColor = Color.Black : btnTurn.ForeColor = Color.Black : btnHorizon.ForeColor = Color.Blue
@@ -315,7 +315,7 @@ Partial Public Class frmCompute
         NewShape = -1
     End Sub
 
-    Private Sub btnCreep_Click(sender As Object, e As EventArgs)
+    Private Sub btnCreep_Click(sender As Object, e As EventArgs) Handles btnCreep.Click
         ClearCreep()
         grpATVS.Visible = False : grpEffHrs.Visible = False : grpCreep.Visible = True
         ' Calculate is enabled at once, as for effective hours.
@@ -326,7 +326,7 @@ Partial Public Class frmCompute
         btnEffHrs.ForeColor = Color.Black
     End Sub
 
-    Private Sub txtHzn_KeyUp(sender As Object, e As KeyEventArgs)
+    Private Sub txtHzn_KeyUp(sender As Object, e As KeyEventArgs) Handles txtHzn.KeyUp
         If Not IsNumeric(txtHzn.Text) Then
             ' A lone "." is kept so a decimal can be typed from the start. IsNumeric(".") is
             ' False, so without this the box would clear on the first key.
@@ -336,12 +336,12 @@ Partial Public Class frmCompute
         End If
     End Sub
 
-    Private Sub txtAOB_KeyUp(sender As Object, e As KeyEventArgs)
+    Private Sub txtAOB_KeyUp(sender As Object, e As KeyEventArgs) Handles txtAOB.KeyUp
         ' There is no "." exemption here, so the box clears if the value is begun with a decimal
         ' point.
         If Not IsNumeric(txtAOB.Text) Then txtAOB.Text = ""
     End Sub
-    Private Sub txtTurnTAS_KeyUp(sender As Object, e As KeyEventArgs)
+    Private Sub txtTurnTAS_KeyUp(sender As Object, e As KeyEventArgs) Handles txtTurnTAS.KeyUp
         If Not IsNumeric(txtTurnTAS.Text) Then txtTurnTAS.Text = ""
     End Sub
     Private Sub txtCCLspeed_KeyUp1(sender As Object, e As KeyEventArgs)
@@ -455,38 +455,38 @@ Partial Public Class frmCompute
         Else
         End If
     End Sub
-    Private Sub txtEffEqiv_KeyUp(sender As Object, e As KeyEventArgs)
+    Private Sub txtEffEqiv_KeyUp(sender As Object, e As KeyEventArgs) Handles txtEffEqiv.KeyUp
         If Not IsNumeric(txtEffEqiv.Text) Then txtEffEqiv.Text = ""
     End Sub
-    Private Sub txtEffHr_KeyUp(sender As Object, e As KeyEventArgs)
+    Private Sub txtEffHr_KeyUp(sender As Object, e As KeyEventArgs) Handles txtEffHr.KeyUp
         If Not IsNumeric(txtEffHr.Text) Then
             If (txtEffHr.Text = ".") Then Exit Sub
             txtEffHr.Text = ""
         Else
         End If
     End Sub
-    Private Sub txtEffV_KeyUp(sender As Object, e As KeyEventArgs)
+    Private Sub txtEffV_KeyUp(sender As Object, e As KeyEventArgs) Handles txtEffV.KeyUp
         If Not IsNumeric(txtEffV.Text) Then
             If (txtEffV.Text = ".") Then Exit Sub
             txtEffV.Text = ""
         Else
         End If
     End Sub
-    Private Sub txtCreepL_KeyUp(sender As Object, e As KeyEventArgs)
+    Private Sub txtCreepL_KeyUp(sender As Object, e As KeyEventArgs) Handles txtCreepL.KeyUp
         If Not IsNumeric(txtCreepL.Text) Then
             If (txtCreepL.Text = ".") Then Exit Sub
             txtCreepL.Text = ""
         Else
         End If
     End Sub
-    Private Sub txtCreepS_KeyUp(sender As Object, e As KeyEventArgs)
+    Private Sub txtCreepS_KeyUp(sender As Object, e As KeyEventArgs) Handles txtCreepS.KeyUp
         If Not IsNumeric(txtCreepS.Text) Then
             If (txtCreepS.Text = ".") Then Exit Sub
             txtCreepS.Text = ""
         Else
         End If
     End Sub
-    Private Sub txtCreepV_KeyUp(sender As Object, e As KeyEventArgs)
+    Private Sub txtCreepV_KeyUp(sender As Object, e As KeyEventArgs) Handles txtCreepV.KeyUp
         If Not IsNumeric(txtCreepV.Text) Then
             If (txtCreepV.Text = ".") Then Exit Sub
             txtCreepV.Text = ""
@@ -497,7 +497,7 @@ Partial Public Class frmCompute
         If Not IsNumeric(txtWS.Text) Then txtWS.Text = ""
     End Sub
 
-    Private Sub mnuTopMost_Click(sender As Object, e As EventArgs)
+    Private Sub mnuTopMost_Click(sender As Object, e As EventArgs) Handles mnuTopMost.Click
         ' The menu check mark is kept in step with TopMost.
         If Me.TopMost = True Then
             Me.TopMost = False

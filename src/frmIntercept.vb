@@ -67,7 +67,7 @@ Public Class frmIntercept
         Dim GPI As String = BrgDistToCoord(TLat, TLon, TrkRad, DistNMtoRad(TarV * Tau))
         Pos = BrgDistToSrchLegWpt(TLat, TLon, TrkRad, DistNMtoRad(TarV * Tau)).Split(","c)
         lblGPI.Text = GPI
-        lblTOI.Text = Format(ETime.AddHours(Tau), "dd/MM/yyyy HH:mm") & " UTC"
+        lblTOI.Text = Format(ETime.AddHours(Tau), TTstring.Replace("hh", "HH")) & " UTC"
         lblEscort.Text = Format(BrgPtToPt(ELat, CDbl(Pos(0)), ELon, CDbl(Pos(1))), "000") & "T  " & Format(DistRadtoNM(Distance(ELat, CDbl(Pos(0)), ELon, CDbl(Pos(1)))), "0.0") & " nm"
     End Sub
 
