@@ -1,6 +1,7 @@
 Imports System.Xml.Linq
 
 Public Class AllocationTests
+    Inherits ProgramTest
     ' A 10 x 10 nm box about 35 00S 150 00E, tracks 2 nm apart (5 legs), saved, then allocated to aircraft.
     Private Shared Function Allocate(bounded As Boolean, scc As String) As frmAllocation
         If F.frmAllocation.Visible Then F.frmAllocation.Close()

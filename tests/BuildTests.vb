@@ -1,4 +1,5 @@
 Public Class CalculatorTests
+    Inherits ProgramTest
     <Fact>
     Public Sub AtvsSolvesAreaFromTimeVelocitySpacing()
         Dim msgs = UI.Run(Sub()
@@ -42,6 +43,7 @@ Public Class CalculatorTests
 End Class
 
 Public Class MenuTests
+    Inherits ProgramTest
     <Fact>
     Public Sub EveryMenuEntryOpensItsForm()
         UI.Run(Sub()

@@ -1,4 +1,5 @@
 Public Class ClockTests
+    Inherits ProgramTest
     Private Shared Sub Tick(c As frmClocks)
         UI.Raise(c.Timer1, "OnTick", EventArgs.Empty)
     End Sub

@@ -1,4 +1,5 @@
 Public Class ComputeTests
+    Inherits ProgramTest
     ''' <summary>Brings up the tab a control is on, as a user clicks the tab.</summary>
     Private Shared Sub Tab(ctl As Control)
         Dim p = ctl.Parent
@@ -98,6 +99,7 @@ Public Class ComputeTests
 End Class
 
 Public Class InterceptGridFuelTests
+    Inherits ProgramTest
     ' The target at 35 00S 150 00E heading 090 at 10 kts; the escort 60' of longitude (49.15 nm) west at 110 kts.
     Private Shared Function Intercept(wind As Boolean) As frmIntercept
         F.frmMenu.btnIntercept.PerformClick()

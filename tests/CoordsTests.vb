@@ -1,6 +1,7 @@
 Imports System.Xml.Linq
 
 Public Class CoordsTests
+    Inherits ProgramTest
     Private Shared ReadOnly WpFile As String = Path.Combine(Path.GetTempPath(), "coords test.txt")
 
     Private Shared Function NewArea(kind As Integer) As frmCoords
@@ -169,6 +170,7 @@ Public Class CoordsTests
 End Class
 
 Public Class SendToCoordsTests
+    Inherits ProgramTest
     <Fact>
     Public Sub LandPlotDatumSentToCoords()
         UI.Run(Sub()

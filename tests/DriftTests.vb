@@ -1,4 +1,5 @@
 Public Class DriftTests
+    Inherits ProgramTest
     ' LKP 12 30.00S 150 00.00E at 00:00, search at 06:00, wind 090/20, current 180/1, a person in water.
     Friend Shared Function Drift(oceanic As Boolean) As frmNWM
         Dim n = NewPlan()

@@ -1,4 +1,5 @@
 Public Class LandPlotTests
+    Inherits ProgramTest
     ''' <summary>Opens Land Plot at its New choice (File, New when a plot is already there).</summary>
     Private Shared Function NewPlot() As frmSrchRad
         F.frmMenu.btnSrchRad.PerformClick()

@@ -1,6 +1,7 @@
 Imports System.Text.RegularExpressions
 
 Public Class PdfTests
+    Inherits ProgramTest
     ''' <summary>Checks that each xref offset points at its object, startxref at "xref" and each /Length at its stream.</summary>
     Public Shared Sub AssertValidPdf(path As String)
         Dim text = File.ReadAllText(path, System.Text.Encoding.GetEncoding(28591))

@@ -1,4 +1,5 @@
 Public Class SearchTests
+    Inherits ProgramTest
     ' Sailboat 12m (target 17) from a fixed-wing aircraft at 180 kts, visibility 2, winds 15-25 kts, crew fatigued.
     Private Shared Sub TrackSpaceA(s As String)
         Dim tsc = F.frmTSC

@@ -1,4 +1,5 @@
 Public Class ToolTests
+    Inherits ProgramTest
     ' WMM 2025 test values: declination at sea level, 2025.0 and 2027.5
     <Theory>
     <InlineData(2025.0, 80, 0, 1.28)>

@@ -17,6 +17,33 @@ Friend Module UI
         End Get
     End Property
 
+    ''' <summary>
+    ''' A fresh start for each test: every form but the main menu disposed (their default instances
+    ''' are made again on first use) and the wizard and preference globals at their start values.
+    ''' </summary>
+    Public Sub Fresh()
+        Run(Sub()
+                Dim forms = Search_Area_Calculator.My.MyProject.Forms
+                For Each field In forms.GetType().GetFields(Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance)
+                    Dim frm = TryCast(field.GetValue(forms), Form)
+                    If frm IsNot Nothing AndAlso frm IsNot F.frmMenu Then
+                        frm.Dispose()
+                        field.SetValue(forms, Nothing)
+                    End If
+                Next
+                For Each dlg In Application.OpenForms.Cast(Of Form)().Where(Function(x) x IsNot F.frmMenu).ToList()
+                    dlg.Dispose()
+                Next
+                F.frmMenu.Show()
+                WizardActive = False
+                Array.Clear(Wizard, 0, Wizard.Length)
+                ClockRegion = 0
+                ClockFormat = 0
+                Hemi = 0
+                Merid = 0
+            End Sub)
+    End Sub
+
     ''' <summary>Runs act on the UI thread. Each dialog that opens goes to onDialog, or is closed;
     ''' the texts of the message boxes come back in order.</summary>
     Public Function Run(act As Action, Optional onDialog As Action(Of Form) = Nothing) As List(Of String)

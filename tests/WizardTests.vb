@@ -1,4 +1,5 @@
 Public Class WizardTests
+    Inherits ProgramTest
     ''' <summary>Answers each step's dialogs: the export type, aviation or maritime, Yes to closing the modules, No to saving, the target.</summary>
     Private Shared Function Steps(aviation As Boolean) As Action(Of Form)
         Return Sub(dlg)
