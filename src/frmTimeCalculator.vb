@@ -45,6 +45,8 @@ Public Class frmTimeCalculator
         Me.LastTime = CDate(Me.DT2.Value.Date & " " & Format(Val(Me.cmbHr2.Text), "00") & ":" & Format(Val(Me.cmbMin2.Text), "00"))
         ' Set only after both times parse, so the " *" changed marker appears only once a result
         ' exists.
+        ' A "To" time earlier than "From" is taken as the next day's.
+        If LastTime < FirstTime Then TimeCheck()
         Processed = True
         Me.Text = "Time Difference Calculator"
         lblAnswer.Text = GetResults(FirstTime, LastTime)

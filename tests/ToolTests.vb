@@ -13,3 +13,80 @@ Public Class ToolTests
         Assert.InRange(MagVar(lat * Math.PI / 180, lon * Math.PI / 180, onDate), decl - 0.1, decl + 0.1)
     End Sub
 End Class
+
+Public Class BearingLightTimeTests
+    Inherits ProgramTest
+
+    <Fact>
+    Public Sub BearingAndDistanceEachWayInNmKmTrueAndMagnetic()
+        UI.Run(Sub()
+                   F.frmMenu.btnBD.PerformClick()
+                   Dim b = F.frmBD
+                   ' two waypoints a degree of latitude apart: 180 T, 60 nm
+                   UI.Type(b.txtLat, "35 00.00")
+                   UI.Type(b.txtLong, "150 00.00")
+                   UI.Type(b.txtLat2, "36 00.00")
+                   UI.Type(b.txtLong2, "150 00.00")
+                   b.btnCalc.PerformClick()
+                   Assert.Equal("180", b.txtBrg.Text)
+                   Assert.Equal(60, Val(b.txtDist.Text))
+                   b.cmbDist.SelectedItem = "KM"
+                   Assert.Equal("111.12", b.txtDist.Text)
+                   ' magnetic = true - variation at WPT 1
+                   b.cmbBrg.SelectedItem = "M"
+                   Dim mv = Math.Round(MagVar(DegToRad(-35), DegToRad(150)), 0)
+                   Assert.Equal(Format(180 - mv, "000"), b.txtBrg.Text)
+                   ' from WPT 1, 090 T and 111.12 km (60 nm): 60 / cos 35 = 73.25' east
+                   b.cmbBrg.SelectedItem = "T"
+                   b.txtBrg.Text = "090"
+                   UI.Type(b.txtLat2, "")
+                   UI.Type(b.txtLong2, "")
+                   b.btnCalc.PerformClick()
+                   Assert.Equal("151 13.", Left(b.txtLong2.Text, 7))
+                   Assert.Equal("E", b.cmbLong2.Text)
+               End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub FirstLastLightAndTheBlankPosition()
+        Dim m = UI.Run(Sub()
+                           F.frmMenu.btnDaylight.PerformClick()
+                           Dim d = F.frmDaylight
+                           d.Calculate()
+                           UI.Type(d.txtLat, "35 00.00")
+                           d.cmbLat.SelectedItem = "S"
+                           UI.Type(d.txtLong, "150 00.00")
+                           d.cmbLong.SelectedItem = "E"
+                           d.DT1.Value = New Date(2026, 6, 21)
+                           d.btnCalc.PerformClick()
+                           ' first light (sun 6 deg down) comes before first search light, which is
+                           ' 45 minutes after sunrise; last search light 45 minutes before sunset, then last light
+                           Assert.True(FirstLight(1) < FirstLight(2) And LastLight(2) < LastLight(1))
+                           Assert.Equal(Format(FirstLight(1), "dd MMM HH:mm"), d.lblFirstLight.Text)
+                           Assert.Equal(Format(LastLight(2), "dd MMM HH:mm"), d.lblLastSearch.Text)
+                           ' winter at 35 S, 150 E: first light near 06:30 local, 20:30 UTC the day before
+                           Assert.InRange(FirstLight(1).TimeOfDay.TotalHours, 19.5, 21.0)
+                       End Sub)
+        Assert.Equal({"Please check that all fields have a value."}, m)
+    End Sub
+
+    <Fact>
+    Public Sub TimeDifferenceAcrossMidnight()
+        UI.Run(Sub()
+                   F.frmMenu.btnTimeCalculator.PerformClick()
+                   Dim t = F.frmTimeCalculator
+                   t.DT1.Value = New Date(2026, 12, 14)
+                   t.DT2.Value = New Date(2026, 12, 14)
+                   t.cmbHr.Text = "22"
+                   t.cmbMin.Text = "00"
+                   t.cmbHr2.Text = "02"
+                   t.cmbMin2.Text = "30"
+                   t.btnCalc.PerformClick()
+                   Assert.Contains("4 hours", t.lblAnswer.Text)
+                   t.chkUnit.Checked = True
+                   t.rbMinute.Checked = True
+                   t.btnCalc.PerformClick()
+                   Assert.Equal("270 minutes", t.lblAnswer.Text)
+               End Sub)
+    End Sub
+End Class
