@@ -1,6 +1,11 @@
 Public Class frmMenu
     ' The program's main window: each entry shows the default instance of its form.
 
+    Private Sub frmMenu_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
+        ' The saved preferences apply from the start, as closing Preferences applies them.
+        If IO.File.Exists(MyPath & "\Documentation\Preferences") Then frmPref.ApplySaved()
+    End Sub
+
     Private Sub btnATVS_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnATVS.Click
         frmATVS.Show()
     End Sub

@@ -19,8 +19,18 @@ Public Class frmPref
 
         ' Otherwise the live values are always reloaded from the file, so Cancel discards edits
         ' and Apply picks up what Save just wrote.
+        ApplySaved()
+        Exit Sub
+
+
+    End Sub
+
+    ''' <summary>
+    ''' The saved preferences into the live values; the program's start applies them the same way.
+    ''' </summary>
+    Public Shared Sub ApplySaved()
         Dim SR As System.IO.StreamReader
-        SR = My.Computer.FileSystem.OpenTextFileReader(Path)
+        SR = My.Computer.FileSystem.OpenTextFileReader(MyPath & "\Documentation\Preferences")
         ClockRegion = SR.ReadLine
 
         ClockFormat = SR.ReadLine
@@ -30,9 +40,6 @@ Public Class frmPref
         Merid = SR.ReadLine
 
         SR.Close()
-        Exit Sub
-
-
     End Sub
 
     Private Sub frmPref_Load(ByVal sender As Object, _

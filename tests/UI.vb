@@ -86,14 +86,26 @@ Friend Module UI
         Return messages
     End Function
 
+    ' The dialogs being answered; a dialog opened from one (a nested modal loop) is answered alone.
+    Private ReadOnly Answering As New HashSet(Of Form)
+
     Private Sub Answer(messages As List(Of String), onDialog As Action(Of Form))
-        For Each dlg As Form In Application.OpenForms.Cast(Of Form)().Where(Function(x) x.Modal).ToList()
+        For Each dlg As Form In Application.OpenForms.Cast(Of Form)().Where(Function(x) x.Modal AndAlso Not Answering.Contains(x)).ToList()
+            Answering.Add(dlg)
             If dlg.GetType().Name = "MessageBoxForm" Then
                 Dim fld = dlg.GetType().GetField("msgbox_text", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance)
                 messages.Add(CStr(fld.GetValue(dlg)))
             End If
-            If onDialog IsNot Nothing Then onDialog(dlg)
-            If dlg.Visible Then dlg.Close()
+            ' Answered after this tick returns, so that the timer also ticks in a dialog opened from it.
+            Dim answerIt As Action = Sub()
+                                         Try
+                                             If onDialog IsNot Nothing Then onDialog(dlg)
+                                             If dlg.Visible Then dlg.Close()
+                                         Finally
+                                             Answering.Remove(dlg)
+                                         End Try
+                                     End Sub
+            Host.BeginInvoke(answerIt)
         Next
     End Sub
 
