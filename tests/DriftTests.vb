@@ -113,3 +113,36 @@ Public Class DriftTests
         Assert.Contains("Please enter a Start Search Time.", m)
     End Sub
 End Class
+
+Public Class RouteDriftTests
+    Inherits ProgramTest
+
+    <Fact>
+    Public Sub RouteDriftThroughTheRouteEditor()
+        UI.Run(Sub()
+                   Dim n = DriftTests.Drift(True)
+                   n.btnRoute.PerformClick()
+                   Assert.Equal("Drifted Route", n.lblDriftType.Text)
+                   n.btnProcess.PerformClick()
+                   Assert.Equal(2, n.PlotType)
+                   ' the drifted route's area, between the two drifted datums
+                   Assert.NotEqual("", n.lblArea.Text)
+                   Assert.Equal("Trapezoid", n.lblRad.Text)
+               End Sub, Sub(dlg)
+                            DriftTests.PickPIW(dlg)
+                            If TypeOf dlg Is frmRouteEditor Then
+                                ' from the LKP 40 nm due south at 10 kts
+                                Dim r = CType(dlg, frmRouteEditor)
+                                r.gridRte.Rows(0).Cells(1).Value = "12 30.00S"
+                                r.gridRte.Rows(0).Cells(2).Value = "150 00.00E"
+                                r.gridRte.Rows(1).Cells(1).Value = "13 10.00S"
+                                r.gridRte.Rows(1).Cells(2).Value = "150 00.00E"
+                                r.gridRte.Rows(0).Cells(3).Value = "12/14/2026 00:00"
+                                r.gridRte.Rows(0).Cells(4).Value = "10"
+                                r.btnCalc.PerformClick()
+                                r.chkRte.Checked = True
+                                r.btnApply.PerformClick()
+                            End If
+                        End Sub)
+    End Sub
+End Class
