@@ -9,7 +9,6 @@ Partial Public Class frmClocks
     ''' of 100 ms, so 300 ticks is about 30 seconds.
     ''' </summary>
     Private Sub Timer1_Tick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Timer1.Tick
-        Dim OSname As String
         Dim DSToffset As Integer
         Dim MyDateFormat As String
 
@@ -48,91 +47,7 @@ Partial Public Class frmClocks
         ' Live UTC is shown as day, hour and minute in six digits: the 14th at 09:05 shows 140905.
         lblUTC.Text = Format(Date.UtcNow.Day, "00") & Format(Date.UtcNow.Hour, "00") & Format(Date.UtcNow.Minute, "00")
 
-        ' Each region reuses the same eight labels. Which zone each label shows here must match
-        ' the captions SetLabels gives the groups and the Zone cases in FindTime.
-        Select Case ClockRegion
-            Case 0 'Australia
-                OSname = "Australia"
-
-
-                lblWA.Text = Format(GetTime("W. Australia Standard Time", 480), MyDateFormat)
-                lblNT.Text = Format(GetTime("AUS Central Standard Time", 570), MyDateFormat)
-                lblSA.Text = Format(GetTime("Cen. Australia Standard Time", 570 + DSToffset), MyDateFormat)
-                lblQLD.Text = Format(GetTime("E. Australia Standard Time", 600), MyDateFormat)
-                lblNSW.Text = Format(GetTime("AUS Eastern Standard Time", 600 + DSToffset), MyDateFormat)
-                lblACT.Text = Format(GetTime("AUS Eastern Standard Time", 600 + DSToffset), MyDateFormat)
-                lblVIC.Text = Format(GetTime("AUS Eastern Standard Time", 600 + DSToffset), MyDateFormat)
-                lblTAS.Text = Format(GetTime("Tasmania Standard Time", 600 + DSToffset), MyDateFormat)
-
-            Case 1 'SRR
-                OSname = "SRR"
-
-                ' Cocos uses a fixed +390 minutes with no zone lookup, so it never follows a
-                ' daylight rule.
-                lblWA.Text = Format(DateAdd(DateInterval.Minute, 390, Date.UtcNow), MyDateFormat)
-                lblNT.Text = Format(GetTime("SE Asia Standard Time", 420), MyDateFormat)
-                lblSA.Text = Format(GetTime("W. Australia Standard Time", 480), MyDateFormat)
-                lblQLD.Text = Format(GetTime("AUS Central Standard Time", 570), MyDateFormat)
-                lblNSW.Text = Format(GetTime("E. Australia Standard Time", 600), MyDateFormat)
-                lblACT.Text = Format(GetTime("Central Pacific Standard Time", 660), MyDateFormat)
-                lblVIC.Text = Format(GetTime("Central Pacific Standard Time", 660), MyDateFormat)
-                lblTAS.Text = Format(GetTime("New Zealand Standard Time", 720 + DSToffset), MyDateFormat)
-
-            Case 2 'Regional
-                OSname = "Regional"
-
-                lblWA.Text = Format(GetTime("Mauritius Standard Time", 240), MyDateFormat)
-                lblNT.Text = Format(GetTime("Sri Lanka Standard Time", 330), MyDateFormat)
-                lblSA.Text = Format(GetTime("SE Asia Standard Time", 420), MyDateFormat)
-                ' Fixed +540 minutes with no zone lookup.
-                lblQLD.Text = Format(DateAdd(DateInterval.Minute, 540, Date.UtcNow), MyDateFormat)
-                lblNSW.Text = Format(GetTime("West Pacific Standard Time", 600), MyDateFormat)
-                lblACT.Text = Format(GetTime("AUS Eastern Standard Time", 600 + DSToffset), MyDateFormat)
-                lblVIC.Text = Format(GetTime("Central Pacific Standard Time", 660), MyDateFormat)
-                lblTAS.Text = Format(GetTime("New Zealand Standard Time", 720 + DSToffset), MyDateFormat)
-
-
-            Case 3 'Pacific Islands (1)
-                OSname = "Pacific Islands (1)"
-
-                lblWA.Text = Format(DateAdd(DateInterval.Minute, 540, Date.UtcNow), MyDateFormat)
-                lblNT.Text = Format(GetTime("West Pacific Standard Time", 600), MyDateFormat)
-                lblSA.Text = Format(GetTime("Central Pacific Standard Time", 660), MyDateFormat)
-                lblQLD.Text = Format(DateAdd(DateInterval.Minute, 660, Date.UtcNow), MyDateFormat)
-                lblNSW.Text = Format(DateAdd(DateInterval.Minute, 720, Date.UtcNow), MyDateFormat)
-                lblACT.Text = Format(DateAdd(DateInterval.Minute, 720, Date.UtcNow), MyDateFormat)
-                lblVIC.Text = Format(DateAdd(DateInterval.Minute, 720, Date.UtcNow), MyDateFormat)
-                lblTAS.Text = Format(GetTime("Fiji Standard Time", 720), MyDateFormat)
-
-
-            Case 4 'Pacific Islands (2)
-                OSname = "Pacific Islands (2)"
-
-                lblWA.Text = Format(DateAdd(DateInterval.Minute, 720, Date.UtcNow), MyDateFormat)
-                lblNT.Text = Format(DateAdd(DateInterval.Minute, 720, Date.UtcNow), MyDateFormat)
-                lblSA.Text = Format(GetTime("Tonga Standard Time", 780), MyDateFormat)
-                lblQLD.Text = Format(DateAdd(DateInterval.Minute, 780, Date.UtcNow), MyDateFormat)
-                lblNSW.Text = Format(DateAdd(DateInterval.Minute, 780 + DSToffset, Date.UtcNow), MyDateFormat)
-                ' Negative minutes put these zones behind UTC. The label shows only the time, so a
-                ' change of date is not visible.
-                lblACT.Text = Format(DateAdd(DateInterval.Minute, -660, Date.UtcNow), MyDateFormat)
-                lblVIC.Text = Format(DateAdd(DateInterval.Minute, -600, Date.UtcNow), MyDateFormat)
-                lblTAS.Text = Format(DateAdd(DateInterval.Minute, -600, Date.UtcNow), MyDateFormat)
-
-            Case 5 'Indian Ocean
-                OSname = "Indian Ocean"
-
-
-                lblWA.Text = Format(GetTime("South Africa Standard Time", 120), MyDateFormat)
-                lblNT.Text = Format(GetTime("E.Africa Standard Time", 180), MyDateFormat)
-                lblSA.Text = Format(GetTime("Mauritius Standard Time", 240), MyDateFormat)
-                lblQLD.Text = Format(GetTime("Mauritius Standard Time", 240), MyDateFormat)
-                lblNSW.Text = Format(GetTime("West Asia Standard Time", 300), MyDateFormat)
-                lblACT.Text = Format(GetTime("Sri Lanka Standard Time", 330), MyDateFormat)
-                lblVIC.Text = Format(GetTime("India Standard Time", 330), MyDateFormat)
-                lblTAS.Text = Format(GetTime("SE Asia Standard Time", 420), MyDateFormat)
-
-        End Select
+        frmClocks2.ShowZoneTimes(MyDateFormat, DSToffset, lblWA, lblNT, lblSA, lblQLD, lblNSW, lblACT, lblVIC, lblTAS)
 
     End Sub
 

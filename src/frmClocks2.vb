@@ -27,7 +27,6 @@ Public Class frmClocks2
     ''' of 100 ms, so 300 ticks is about 30 seconds.
     ''' </summary>
     Private Sub Timer1_Tick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Timer1.Tick
-        Dim OSname As String
         Dim DSToffset As Integer
         Dim MyDateFormat As String
 
@@ -65,6 +64,15 @@ Public Class frmClocks2
 
         ' Live UTC is shown as day, hour and minute in six digits: the 14th at 09:05 shows 140905.
         lblUTC.Text = Format(Date.UtcNow.Day, "00") & Format(Date.UtcNow.Hour, "00") & Format(Date.UtcNow.Minute, "00")
+
+        ShowZoneTimes(MyDateFormat, DSToffset, lblWA, lblNT, lblSA, lblQLD, lblNSW, lblACT, lblVIC, lblTAS)
+    End Sub
+
+    ''' <summary>
+    ''' Shows the region's eight zone times on the labels; frmClocks's horizontal clocks use it too.
+    ''' </summary>
+    Shared Sub ShowZoneTimes(ByVal MyDateFormat As String, ByVal DSToffset As Integer, ByVal lblWA As Label, ByVal lblNT As Label, ByVal lblSA As Label, ByVal lblQLD As Label, ByVal lblNSW As Label, ByVal lblACT As Label, ByVal lblVIC As Label, ByVal lblTAS As Label)
+        Dim OSname As String
 
         ' Each region reuses the same eight labels. Which zone each label shows here must match
         ' the captions SetLabels gives the groups and the Zone cases in FindTime.
@@ -158,7 +166,7 @@ Public Class frmClocks2
     ''' Returns the current time in the zone. If the id lookup or conversion throws, it falls back
     ''' to UTC plus GMToffset minutes; for example, 570 turns UTC 00:00 into 09:30.
     ''' </summary>
-    Function GetTime(ByVal ZoneID As String, ByVal GMToffset As Integer) As Date
+    Shared Function GetTime(ByVal ZoneID As String, ByVal GMToffset As Integer) As Date
 
         Dim Time1 As Date
         Dim ZoneKind1 As TimeZoneInfo

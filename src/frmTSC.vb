@@ -130,9 +130,6 @@ Public Class frmTSC
     ''' <summary>The wizard's way on: a sector search goes straight to Coords, otherwise to the compromise step.</summary>
     Private Sub btnWizard_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnWizard.Click
         If Not ApplyToWorksheet() Then Exit Sub
-        frmWizard.lblTrkSpace.ForeColor = Color.ForestGreen
-        frmWizard.lblTrkSpace.Cursor = Cursors.Hand
-        frmWizard.pictTick2.Visible = True
         Hide()
         WizardNext(frmAirSearch)
     End Sub

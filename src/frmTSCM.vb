@@ -115,9 +115,6 @@ Public Class frmTSCM
 
     Private Sub btnWizard_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnWizard.Click
         If Not ApplyToWorksheet() Then Exit Sub
-        frmWizard.lblTrkSpace.ForeColor = Color.ForestGreen
-        frmWizard.lblTrkSpace.Cursor = Cursors.Hand
-        frmWizard.pictTick2.Visible = True
         Hide()
         WizardNext(frmVSLsearch)
     End Sub

@@ -239,10 +239,13 @@ Module modGeneral
     End Sub
 
     ''' <summary>
-    ''' The wizard's step on from a track space calculator: a sector search (Solution_One(10) = 3) goes
+    ''' The wizard's step on from a track space calculator, with that step ticked done: a sector search (Solution_One(10) = 3) goes
     ''' straight to Coords with the worksheet's figures, any other to the worksheet's compromise lists.
     ''' </summary>
     Public Sub WizardNext(ByVal Sheet As Form)
+        frmWizard.lblTrkSpace.ForeColor = Color.ForestGreen
+        frmWizard.lblTrkSpace.Cursor = Cursors.Hand
+        frmWizard.pictTick2.Visible = True
         If Solution_One(10) = 3 Then
             Solution_Three(1) = Solution_One(3)
             Solution_Three(2) = Part(Sheet, "lblS").Text
