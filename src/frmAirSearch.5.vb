@@ -21,7 +21,7 @@ Partial Public Class frmAirSearch
 
     End Sub
 
-    Private Sub txtArea_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles txtArea.TextChanged
+    Private Sub txtArea_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles txtArea.TextChanged, lblS.TextChanged
         Dim Q1, Q2 As Single
         ' Changes count as unsaved only once Processed is set.
         If Processed = True Then SetTitle()

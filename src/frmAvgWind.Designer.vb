@@ -33,7 +33,6 @@ Partial Class frmAvgWind
         '
         Me.gridWind.Name = "gridWind"
         Me.gridWind.AllowUserToAddRows = True
-        Me.gridWind.AllowUserToAddRows = False
         Me.gridWind.ColumnHeadersHeightSizeMode = System.Windows.Forms.DataGridViewColumnHeadersHeightSizeMode.AutoSize
         Me.colNo.HeaderText = "No"
         Me.colNo.Name = "colNo"

@@ -51,18 +51,18 @@ Partial Class frmConvertHrs
         Me.Label2.Location = New System.Drawing.Point(8, 35)
         Me.txtSpeed.Location = New System.Drawing.Point(144, 32)
         Me.Label3.Name = "Label3"
-        Me.Label3.Text = "Hours at"
+        Me.Label3.Text = "Result:"
         Me.Label3.Size = New System.Drawing.Size(50, 13)
         Me.lblKts.Name = "lblKts"
-        Me.lblKts.Text = "120 kts"
-        Me.lblKts.Size = New System.Drawing.Size(50, 13)
+        Me.lblKts.Text = "= Hours @ 120 kts"
+        Me.lblKts.AutoSize = True
         Me.lblResult.Name = "lblResult"
         Me.lblResult.Text = ""
         Me.lblResult.BorderStyle = System.Windows.Forms.BorderStyle.Fixed3D
         Me.lblResult.Size = New System.Drawing.Size(60, 18)
         Me.Label3.Location = New System.Drawing.Point(8, 60)
-        Me.lblKts.Location = New System.Drawing.Point(64, 60)
-        Me.lblResult.Location = New System.Drawing.Point(120, 58)
+        Me.lblKts.Location = New System.Drawing.Point(130, 60)
+        Me.lblResult.Location = New System.Drawing.Point(64, 58)
         Me.Label4.Name = "Label4"
         Me.Label4.Text = "Drag the result into Available Hours."
         Me.Label4.AutoSize = True

@@ -1,12 +1,14 @@
 ''' <summary>
 ''' Turns actual search hours at the actual search speed into hours at the worksheet's reference speed
-''' (120 kts, or 10 kts when frmVSLsearch relabels lblKts); the result is dragged into txtAvHrs.
+''' (the number after "@" in lblKts: "= Hours @ 120 kts", or 10 kts as frmVSLsearch sets it); the
+''' result is dragged into txtAvHrs.
 ''' </summary>
 Public Class frmConvertHrs
 
     Private Sub Convert(ByVal sender As Object, ByVal e As System.EventArgs) Handles txtHrs.TextChanged, txtSpeed.TextChanged
-        If Val(txtHrs.Text) > 0 And Val(txtSpeed.Text) > 0 And Val(lblKts.Text) > 0 Then
-            lblResult.Text = Format(Val(txtHrs.Text) * Val(txtSpeed.Text) / Val(lblKts.Text), "0.0")
+        Dim Kts As Double = Val(Mid(lblKts.Text, InStr(lblKts.Text, "@") + 1))
+        If Val(txtHrs.Text) > 0 And Val(txtSpeed.Text) > 0 And Kts > 0 Then
+            lblResult.Text = Format(Val(txtHrs.Text) * Val(txtSpeed.Text) / Kts, "0.0")
         Else
             lblResult.Text = ""
         End If

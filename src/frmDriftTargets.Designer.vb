@@ -30,7 +30,7 @@ Partial Class frmDriftTargets
         Me.lstTargets.FullRowSelect = True
         Me.lstTargets.HideSelection = False
         Me.lstTargets.Columns.Add("Target", 85)
-        Me.lstTargets.Columns.Add("Slope (% of wind)", 85)
+        Me.lstTargets.Columns.Add("Slope (x wind)", 85)
         Me.lstTargets.Columns.Add("Offset (kts)", 85)
         Me.lstTargets.Columns.Add("Divergence (deg)", 85)
         Me.lstTargets.Size = New System.Drawing.Size(520, 300)

@@ -207,10 +207,10 @@ Partial Public Class frmNWM
                     lblDatum.Text = MidPt(DatumLat(2), DatumLat(1), DatumLong(2), DatumLong(1))
                 Case 1
                     'Single Circle or Square of sectors
-                    Dim Area As Integer
+                    Dim Area As Integer = SearchRadius(2) ^ 2 * Math.PI
                     lblRad.Text = "Circle or Square"
-                    ' The bounded figure is the square around the second circle, (2r)². A radius
-                    ' of 8 gives 256.
+                    ' The area is the second circle's, pi r², and the bounded figure the square
+                    ' around it, (2r)². A radius of 8 gives 201 (256 Bounded).
                     lblArea.Text = Format(Area, "#,###") & " (" & Format(SearchRadius(2) * 2 * (SearchRadius(2) * 2), "#,###") & " Bounded)"
                     lblDatum.Text = modFunctions.ConvLatDecDeg(modFunctions.RadToDeg(DatumLat(2))) & "  " & modFunctions.ConvLonDecDeg(modFunctions.RadToDeg(DatumLong(2)))
                 Case 2

@@ -448,8 +448,8 @@ Partial Public Class frmNWM
         Solution_One(16) = CalcType
 
 
-        ' Identical start and finish text is stored as a single time, not as a range.
-        If txtStartSearch.Text = txtEndSearch.Text Then
+        ' Identical start and finish text, or no finish, is stored as a single time, not as a range.
+        If txtStartSearch.Text = txtEndSearch.Text Or Val(txtEndSearch.Text) = 0 Then
             Solution_One(18) = txtStartSearch.Text & "UTC"
         Else
             Solution_One(18) = txtStartSearch.Text & "UTC to " & txtEndSearch.Text & "UTC"

@@ -151,6 +151,9 @@ Partial Public Class frmSrchRad
     End Sub
 
     Public Sub NewWS()
+        ' Closes SaveNew until the next successful calculation; cleared first, so that the reset
+        ' safety factor below does not process the emptied sheet.
+        Processed = False
         txtLat.Text = ""
         txtLong.Text = ""
         txtDTG.Text = ""
@@ -202,8 +205,6 @@ Partial Public Class frmSrchRad
         ' carried into the new worksheet.
         frmRouteEditor.Dispose()
 
-        ' Closes SaveNew until the next successful calculation.
-        Processed = False
         Me.Text = "Land Plot {WS 4}"
         PlotType = 1
         FileName = ""

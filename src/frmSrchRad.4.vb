@@ -248,7 +248,7 @@ Partial Public Class frmSrchRad
                     ' The route ends are taken from DatumLat and DatumLong at indices 1 and 2.
                     Dist = DistRadtoNM(Distance(DatumLat(1), DatumLat(2), DatumLong(1), DatumLong(2))) 'ROUTE DISTANCE
                     objWriter.WriteLine("Number of Datum Plots: 2")
-                    objWriter.WriteLine("Route Track Miles: " & lblRad.Text & vbNewLine)
+                    objWriter.WriteLine("Route Track Miles: " & Format(Dist, "#,##0.0") & " nm" & vbNewLine)
                     ' The DR error is a percentage of route distance added to the fixed errors.
                     ' For example, 1 + 1 + (50nm x 10/100) = 7nm.
                     Fact = Val(txtFEx.Text) + Val(txtFEy.Text) + (Dist * Convert.ToSingle(numDre.Value / 100))

@@ -150,7 +150,7 @@ Partial Public Class frmSrchRad
                 e.Graphics.DrawString("Number of Datum Plots: ", LkpFntCont, Brushes.Black, cx, cy + 110)
                 e.Graphics.DrawString("2", LkpFntCont, Brushes.Black, cwdth, cy + 110)
                 e.Graphics.DrawString("Route Track Miles: ", LkpFntCont, Brushes.Black, cx, cy + 140)
-                e.Graphics.DrawString(lblRad.Text, LkpFntCont, Brushes.Black, cwdth, cy + 140)
+                e.Graphics.DrawString(Format(Dist, "#,##0.0") & " nm", LkpFntCont, Brushes.Black, cwdth, cy + 140)
                 e.Graphics.DrawString("Factors", LkpFntNote, Brushes.Black, cx, cy + 190)
                 e.Graphics.DrawString("Combined Fixed Errors: ", LkpFntCont, Brushes.Black, cx, cy + 220)
 

@@ -27,6 +27,13 @@ Public Class frmTSCM
     End Property
 
     Private Sub cmbPlatform_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmbPlatform.SelectedIndexChanged
+        ' MERSHIP has no column for the last visibility, "Excellent".
+        If Merchant And cmbVis.Items.Count = 6 Then
+            If cmbVis.SelectedIndex = 5 Then cmbVis.SelectedIndex = 4
+            cmbVis.Items.RemoveAt(5)
+        ElseIf Not Merchant And cmbVis.Items.Count = 5 Then
+            cmbVis.Items.Add("Excellent")
+        End If
         cmbTarget.Items.Clear()
         If Merchant Then
             cmbTarget.Items.AddRange(MerchantTargets)

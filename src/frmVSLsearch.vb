@@ -83,7 +83,7 @@ Partial Public Class frmVSLsearch
 
     End Sub
 
-    Private Sub txtArea_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles txtArea.TextChanged
+    Private Sub txtArea_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles txtArea.TextChanged, lblS.TextChanged
         If Processed = True Then
             SetTitle()
         End If

@@ -58,6 +58,13 @@ Public Class DriftTests
                    ' the full 1.74 nm of leeway west: 1.78' of longitude
                    Assert.Equal("12 36.00S  149 58.22E", n.lblDatum.Text)
                    Assert.Equal("154 (196 Bounded)", n.lblArea.Text)
+                   ' a search window from 05:30 to 06:00: the 5.5 h circle (radius 6) lies inside
+                   ' the 6 h one (6 + 12.5% of 6.2 nm -> 7): pi 7^2 = 154
+                   UI.Type(n.txtStartSearch, "12/14/2026 05:30")
+                   UI.Type(n.txtEndSearch, "12/14/2026 06:00")
+                   n.btnProcess.PerformClick()
+                   Assert.Equal("Circle or Square", n.lblRad.Text)
+                   Assert.Equal("154 (196 Bounded)", n.lblArea.Text)
                End Sub, AddressOf PickPIW)
     End Sub
 
@@ -93,9 +100,17 @@ Public Class DriftTests
                    Assert.Equal("090", F.frmNWM.txtBrg.Text)
                    Assert.Equal("10", F.frmNWM.txtKts.Text)     ' (10 + 10) x cos 10 / 2 = 9.85
                End Sub, Sub(dlg)
+                            ' two observations, 080/10 and 100/10, typed into the grid's new row
                             Dim w = CType(dlg, frmAvgWind)
-                            w.gridWind.Rows.Add("1", "080", "10")
-                            w.gridWind.Rows.Add("2", "100", "10")
+                            For Each brg In {"080", "100"}
+                                Dim row = w.gridWind.NewRowIndex
+                                For Each col In {1, 2}
+                                    w.gridWind.CurrentCell = w.gridWind.Rows(row).Cells(col)
+                                    w.gridWind.BeginEdit(True)
+                                    w.gridWind.EditingControl.Text = If(col = 1, brg, "10")
+                                    w.gridWind.EndEdit()
+                                Next
+                            Next
                             w.btnOK.PerformClick()
                         End Sub)
     End Sub

@@ -43,16 +43,21 @@ Public Class LandPlotTests
 
     <Fact>
     Public Sub DatumPlotFromFixErrors()
-        UI.Run(Sub()
-                   Dim n = Datum()
-                   ' sqrt(3^2 + 4^2) = 5 x 1.6 = 8 nm; pi 8^2 = 201; bounded 16 x 16 = 256
-                   Assert.Equal("8nm", n.lblRad.Text)
-                   Assert.Equal("201 (256 Bounded)", n.lblArea.Text)
-               End Sub)
+        Dim m = UI.Run(Sub()
+                           Dim n = Datum()
+                           ' sqrt(3^2 + 4^2) = 5 x 1.6 = 8 nm; pi 8^2 = 201; bounded 16 x 16 = 256
+                           Assert.Equal("8nm", n.lblRad.Text)
+                           Assert.Equal("201 (256 Bounded)", n.lblArea.Text)
+                           ' Clear empties the sheet without processing it again
+                           n.btnClear.PerformClick()
+                           Assert.Equal("", n.lblArea.Text)
+                       End Sub)
+        Assert.Empty(m)
     End Sub
 
     <Fact>
     Public Sub RouteTrapezoidThroughTheRouteEditor()
+        Dim text = Path.Combine(Path.GetTempPath(), "trapezoid test.txt")
         UI.Run(Sub()
                    Dim n = Datum()
                    n.btnRte.PerformClick()
@@ -65,7 +70,13 @@ Public Class LandPlotTests
                    Assert.InRange(Val(dims(1)), 21, 22)
                    ' its centre on the route's meridian, nearer the wide far end
                    Assert.Matches("^35 3\d\.\d\dS  149 05\.00E$", n.lblDatum.Text)
-               End Sub, AddressOf Route)
+                   n.mnuTextFile.PerformClick()
+               End Sub, Sub(dlg)
+                            Route(dlg)
+                            If dlg.GetType().Name = "DialogForm" Then UI.FileName(dlg, text)
+                        End Sub)
+        ' the route's own length, 40 nm
+        Assert.Contains("Route Track Miles: 40.0 nm", IO.File.ReadAllText(text))
     End Sub
 
     <Fact>

@@ -44,6 +44,11 @@ Public Class SearchTests
                    Assert.Equal(PODideal(Val(air.lblW.Text) / 2.5), row.SubItems(3).Text)
                    Assert.Equal("90%", row.SubItems(4).Text)
                    Assert.Equal("100%", air.ListView4.Items(3).SubItems(4).Text)
+                   ' a new spacing from Track Space leaves the hours as typing the area does: 1000 / (0.5 x 120)
+                   F.frmMenu.btnTSC.PerformClick()
+                   UI.Type(F.frmTSC.txtS, "0.5")
+                   F.frmTSC.btnApply.PerformClick()
+                   Assert.Equal("16.7", air.lblHrs.Text)
                End Sub)
     End Sub
 
@@ -68,7 +73,11 @@ Public Class SearchTests
         UI.Run(Sub()
                    F.frmMenu.btnTSCM.PerformClick()
                    Dim tsc = F.frmTSCM
+                   ' merchant ships have no "Excellent" column: that choice falls back to "Good"
+                   tsc.cmbVis.SelectedIndex = 5
                    tsc.cmbPlatform.SelectedIndex = 1
+                   Assert.Equal("Good", tsc.cmbVis.Text)
+                   Assert.Equal(5, tsc.cmbVis.Items.Count)
                    tsc.cmbTarget.SelectedIndex = 0
                    tsc.cmbVis.SelectedIndex = 2
                    tsc.cmbWeather.SelectedIndex = 1
@@ -90,6 +99,17 @@ Public Class SearchTests
                    Assert.Equal("1", vsl.ListView3.Items(0).SubItems(1).Text)
                    Assert.Equal("75", vsl.ListView4.Items(0).Text)
                    Assert.Equal(".75", vsl.ListView4.Items(0).SubItems(1).Text)
+                   ' S 1 from Track Space: 100 / (1 x 10) = 10 hours, all the available hours cover
+                   F.frmMenu.btnTSCM.PerformClick()
+                   UI.Type(F.frmTSCM.txtS, "1")
+                   F.frmTSCM.btnApply.PerformClick()
+                   Assert.Equal("10", vsl.lblHrs.Text)
+                   Assert.Equal(0, vsl.ListView2.Items.Count)
+                   ' the hours converter at the worksheet's 10 kts: 4 h at 15 kts = 6 h
+                   vsl.Button2.PerformClick()
+                   UI.Type(F.frmConvertHrs.txtHrs, "4")
+                   UI.Type(F.frmConvertHrs.txtSpeed, "15")
+                   Assert.Equal("6.0", F.frmConvertHrs.lblResult.Text)
                End Sub)
     End Sub
 

@@ -100,8 +100,9 @@ Friend Module UI
             Dim answerIt As Action = Sub()
                                          Try
                                              If onDialog IsNot Nothing Then onDialog(dlg)
-                                             If dlg.Visible Then dlg.Close()
                                          Finally
+                                             ' closed even when onDialog fails, so a failing test ends
+                                             If dlg.Visible Then dlg.Close()
                                              Answering.Remove(dlg)
                                          End Try
                                      End Sub

@@ -44,6 +44,8 @@ Public Class WizardTests
                    Assert.True(WizardActive, "the wizard is active")
                    Assert.True(n.btnWizard.Visible, "the module offers the way on")
                    n.btnWizard.PerformClick()
+                   ' no search end: the data are valid for the start time alone
+                   Assert.Equal("12/14/2026 06:00UTC", Solution_One(18))
                    Dim tsc = F.frmTSC
                    Assert.True(tsc.Visible, "track spacing is next")
                    Assert.False(tsc.btnApply.Visible, "in wizard mode")
