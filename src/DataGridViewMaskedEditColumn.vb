@@ -1,7 +1,8 @@
 ''' <summary>
 ''' A grid column whose cells edit through a MaskedTextBox. The committed value is the text with the
-''' mask's literals and without prompt characters ("12 34.56S"); values set from code are shown as
-''' they are, whether or not they fit the mask.
+''' mask's literals, blanks for prompt characters and no trailing blanks ("12 34.56S"; an untouched
+''' date mask gives "  /  /       :"); values set from code are shown as they are, whether or not
+''' they fit the mask.
 ''' </summary>
 Public Class DataGridViewMaskedEditColumn
     Inherits DataGridViewColumn
@@ -72,7 +73,7 @@ Public Class DataGridViewMaskedEditingControl
 
     Public Property EditingControlFormattedValue() As Object Implements IDataGridViewEditingControl.EditingControlFormattedValue
         Get
-            Return Text.Trim()
+            Return Text.TrimEnd()
         End Get
         Set(ByVal value As Object)
             Text = If(value Is Nothing, "", value.ToString)

@@ -277,10 +277,10 @@ Partial Public Class frmAllocation
             Line = sReader.ReadLine
             For index2 = 1 To Len(Line)
                 If Mid(Line, index2, 1) = " " Then
-                    ' The loop does not exit, so the last space on the line splits it. The
-                    ' character just before that space is dropped, so "12.5, -70.3" gives "12.5"
-                    ' and "-70.3".
-                    ptX(index1) = DegToRad(Mid(Line, 1, index2 - 2)) : ptY(index1) = DegToRad(Mid(Line, index2 + 1, Len(Line) - index2))
+                    ' The loop does not exit, so the last space on the line splits it. Val reads
+                    ' the number before it with or without a comma, so "12.5, -70.3" and
+                    ' "12.5 -70.3" both give 12.5 and -70.3.
+                    ptX(index1) = DegToRad(Val(Mid(Line, 1, index2 - 1))) : ptY(index1) = DegToRad(Mid(Line, index2 + 1, Len(Line) - index2))
                 End If
             Next
         Next
@@ -364,7 +364,7 @@ Partial Public Class frmAllocation
                 segment = sReader.ReadLine
                 For index2 = 1 To Len(segment)
                     If Mid(segment, index2, 1) = " " Or Mid(segment, index2, 1) = "," Then
-                        Center_ptX(index1) = DegToRad(Mid(segment, 1, index2 - 2)) : Center_ptY(index1) = DegToRad(Mid(segment, index2 + 1, Len(segment) - index2))
+                        Center_ptX(index1) = DegToRad(Val(Mid(segment, 1, index2 - 1))) : Center_ptY(index1) = DegToRad(Mid(segment, index2 + 1, Len(segment) - index2))
                     End If
                 Next
             Next

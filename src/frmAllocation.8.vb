@@ -1156,6 +1156,12 @@ Partial Public Class frmAllocation
                 ' that file is still open.
                 Filepath = Filepath & "\" & gridAcftAlloc.CurrentRow.Cells(0).Value & " Search Brief.pdf"
                 .WritePDF(Filepath)
+                Loading = True
+                ' Cell 13 is ticked once the file is written, with Loading raised just for this
+                ' write; Save then stores it. Opening the file comes after.
+                CType(gridAcftAlloc.CurrentRow.Cells(13), DataGridViewCheckBoxCell).Value = True
+                Loading = False
+                Save()
                 StartDocument = New System.Diagnostics.Process
                 StartInfo = New System.Diagnostics.ProcessStartInfo
                 ' Starting a process on the PDF path opens it with the program Windows
@@ -1164,12 +1170,6 @@ Partial Public Class frmAllocation
                 StartDocument.StartInfo = StartInfo
                 StartDocument.Start()
             End With
-            Loading = True
-            ' Cell 13 is ticked only after the file is written and opened, with Loading raised
-            ' just for this write; Save then stores it.
-            CType(gridAcftAlloc.CurrentRow.Cells(13), DataGridViewCheckBoxCell).Value = True
-            Loading = False
-            Save()
             ' The overflow warning is shown after the brief has been saved and opened.
             If BriefWarning Then MsgBox("The brief document could not fit all of the notes entered. Please review the Search Summary, Comms Plan and Task Notes and try again." & vbNewLine & "(to avoid an error please close the PDF Brief before re-publishing)", MsgBoxStyle.Information, "SAR Calculator")
         Catch ex As Exception

@@ -62,7 +62,8 @@ Partial Public Class frmCoords
                 End If
             Case 3
                 FileWpts = SectorWPT(SearchRadius, DatumLat, DatumLong, TrkSpace * 2, SA_Orientation, Turn, 3)
-                If WizardActive = True Then SolutionPDF(FileWpts) Else WPTStoPDF(FileWpts)
+                ' The wizard's solution goes through the mapping file and the map snapshot first.
+                If WizardActive = True Then SetorWPTStoFile(2) Else WPTStoPDF(FileWpts)
             Case 4
                 PrtCoords = SectorWPT(SearchRadius, DatumLat, DatumLong, TrkSpace * 2, SA_Orientation, Turn, 4)
             Case 5

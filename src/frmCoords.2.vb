@@ -99,7 +99,8 @@ Partial Public Class frmCoords
             Case 0
                 pnlNew.Visible = True
                 ' Returns before the common steps below, so a new plan gets no Bounded handling,
-                ' no wizard handling and no RefreshCoords.
+                ' no wizard handling and no RefreshCoords; Loading is cleared here too.
+                Loading = False
                 Exit Sub
 
             Case 1 'Normal Search

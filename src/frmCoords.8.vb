@@ -256,13 +256,15 @@ Partial Public Class frmCoords
             Case 3 'Track Line
                 ' A reload leaves the loaded track grid and settings untouched.
                 If ReLoading Then Exit Sub
-                ' Confirmation is asked only when a track line is already on screen. Discarding
-                ' also forgets the file so a later save cannot overwrite it.
+                ' Confirmation is asked only when a track line is already on screen. A new track
+                ' line (not one being opened) forgets the file so a later save cannot overwrite it.
                 If pnlTrack.Visible And Not Loading Then
                     Dim answer As Integer = MsgBox("Do you want to discard the current calculation?", MsgBoxStyle.YesNo + _
                                                    MsgBoxStyle.Question, _
                                                    "SAR Calculator")
                     If answer = vbNo Then Exit Sub
+                End If
+                If Not Loading Then
                     FileName = ""
                     SavedFile = ""
                     MyTitle = ""

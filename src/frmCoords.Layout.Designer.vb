@@ -260,7 +260,7 @@ Partial Class frmCoords
         Me.Label9.Location = New System.Drawing.Point(8, 61)
         Me.rbRadPar.Location = New System.Drawing.Point(70, 59)
         Me.rbRadSec.Location = New System.Drawing.Point(205, 59)
-        Me.rbRadBA.Location = New System.Drawing.Point(280, 59)
+        Me.rbRadBA.Location = New System.Drawing.Point(360, 59)
         Me.pnlRadius.Size = New System.Drawing.Size(540, 330)
         Me.pnlRadius.Location = New System.Drawing.Point(8, 40)
         Me.pnlManual.Name = "pnlManual"
@@ -429,6 +429,8 @@ Partial Class frmCoords
         Me.Label5.Location = New System.Drawing.Point(8, 395)
         Me.pnlNew.Size = New System.Drawing.Size(560, 430)
         Me.pnlNew.Location = New System.Drawing.Point(40, 50)
+        Me.pnlNew.BackColor = System.Drawing.SystemColors.Control
+        Me.pnlNew.ForeColor = System.Drawing.SystemColors.ControlText
         Me.grpCoord.Name = "grpCoord"
         Me.grpCoord.Text = ""
         Me.grpCoord.ForeColor = System.Drawing.SystemColors.ControlText

@@ -2,7 +2,8 @@ Imports System.Xml.Linq
 
 Public Class AllocationTests
     Inherits ProgramTest
-    ' A 10 x 10 nm box about 35 00S 150 00E, tracks 2 nm apart (5 legs), saved, then allocated to aircraft.
+    ' A 10 x 10 nm box about 35 00S 150 00E, tracks 2 nm apart (5 legs), saved, then allocated to aircraft;
+    ' a bounded area is 12 x 12 nm, its corners on whole minutes (34 54S, 35 06S).
     Private Shared Function Allocate(bounded As Boolean, scc As String) As frmAllocation
         If F.frmAllocation.Visible Then F.frmAllocation.Close()
         F.frmMenu.btnCoords.PerformClick()
@@ -13,7 +14,7 @@ Public Class AllocationTests
         c.cmbRadLat.SelectedIndex = 0
         UI.Type(c.txtRadLong, "150 00.00")
         c.cmbRadLong.SelectedIndex = 0
-        UI.Type(c.txtNewRadius, "5")
+        UI.Type(c.txtNewRadius, If(bounded, "6", "5"))
         If bounded Then c.rbRadBA.Checked = True Else c.rbRadPar.Checked = True
         c.btnBuild.PerformClick()
         If Not bounded Then UI.Type(c.txtTS, "2")
@@ -96,6 +97,10 @@ Public Class AllocationTests
                            a.gridAcftAlloc.CurrentCell = a.gridAcftAlloc.Rows(0).Cells(0)
                            a.tsGPX.PerformClick()
                            a.tsBrief.PerformClick()
+                           Assert.True(CBool(a.gridAcftAlloc.Rows(0).Cells(13).Value), "published")
+                           ' an emptied ETA is no date to check
+                           Typed(a, 0, 8, "")
+                           Assert.Equal("", a.gridAcftAlloc.Rows(0).Cells(8).Value)
                            ' a bad position for a comms relay is refused
                            a.tsAircraft.PerformClick()
                            Cell(a, 1, 6, "Comms Relay")
@@ -106,6 +111,7 @@ Public Class AllocationTests
         Assert.Equal(4, XDocument.Load(gpx).Descendants(ns + "rtept").Count())
         PdfTests.AssertValidPdf(MyPath & "/Templates/RESCUE2 Search Brief.pdf")
         Assert.Contains(m, Function(x) x.StartsWith("Latitude 99 00.00S"))
+        Assert.DoesNotContain(m, Function(x) x.StartsWith("The DTG entered"))
     End Sub
 
     <Fact>
@@ -118,23 +124,32 @@ Public Class AllocationTests
                    a.mnuSystemAllocate.PerformClick()
                    Assert.True(a.grpBA_Split.Visible)
                    a.cmbBA.Text = "4"
+                   Assert.Equal("36 SQNM", a.lblBA_SQNM.Text)      ' 144 / 4
                    a.btnBA_Apply.PerformClick()
                    Assert.Equal("4", a.lblTotLegs.Text)
                    a.tsAircraft.PerformClick()
                    Cell(a, 0, 0, "RESCUE3")
                    Cell(a, 0, 6, "Bounded Area")
                    Cell(a, 0, 7, "2:4")
+                   ' a comms relay picked from the task list goes 4 nm out from the middle of the box's side
+                   a.tsAircraft.PerformClick()
+                   a.gridAcftAlloc.CurrentCell = a.gridAcftAlloc.Rows(1).Cells(6)
+                   a.gridAcftAlloc.BeginEdit(True)
+                   Dim task = CType(a.gridAcftAlloc.EditingControl, ComboBox)
+                   task.SelectedItem = "Comms Relay"
+                   UI.Raise(task, "OnSelectionChangeCommitted", EventArgs.Empty)
+                   Assert.Equal("35 00.00S  150 12.21E", CStr(a.gridAcftAlloc.Rows(1).Cells(7).Value))
                    a.tsSave.PerformClick()
                    a.gridAcftAlloc.CurrentCell = a.gridAcftAlloc.Rows(0).Cells(0)
                    a.tsGPX.PerformClick()
                End Sub, Dialogs(scc, gpx))
         Dim ns As XNamespace = "http://www.topografix.com/GPX/1/1"
         Dim pts = XDocument.Load(gpx).Descendants(ns + "rtept").ToList()
-        ' the second quarter of the 10 x 10 nm box (34 55S - 35 05S, 149 53.9E - 150 06.1E), closed
+        ' the second quarter of the 12 x 12 nm box (34 54S - 35 06S, 149 52.7E - 150 07.3E), closed
         Assert.Equal(5, pts.Count)
         For Each p In pts
-            Assert.InRange(CDbl(p.Attribute("lat").Value), -35.084, -34.916)
-            Assert.InRange(CDbl(p.Attribute("lon").Value), 149.897, 150.103)
+            Assert.InRange(CDbl(p.Attribute("lat").Value), -35.101, -34.899)
+            Assert.InRange(CDbl(p.Attribute("lon").Value), 149.877, 150.123)
         Next
     End Sub
 End Class

@@ -105,31 +105,40 @@ Public Class CoordsTests
                End Sub)
     End Sub
 
-    <Theory>
-    <InlineData(0)>
-    <InlineData(1)>
-    Public Sub TrackLineLegsAndMiles(style As Integer)
+    ' A track line from 35 00S 150 00E due south 20 nm: three legs 2 nm apart, Standard style, built.
+    Private Shared Function TrackLine() As frmCoords
+        Dim c = NewArea(3)
+        c.btnAdd.PerformClick()
+        c.btnAdd.PerformClick()
+        c.gridTrkLine.Rows(0).Cells(1).Value = "35 00.00S"
+        c.gridTrkLine.Rows(0).Cells(2).Value = "150 00.00E"
+        c.gridTrkLine.Rows(1).Cells(1).Value = "35 20.00S"
+        c.gridTrkLine.Rows(1).Cells(2).Value = "150 00.00E"
+        UI.Type(c.txtTLLegs, "3")
+        UI.Type(c.txtTLSpace, "2")
+        c.cmbTLTurn.SelectedIndex = 0
+        c.cmbTL_Style.SelectedIndex = 0
+        c.btnBuild.PerformClick()
+        Return c
+    End Function
+
+    <Fact>
+    Public Sub TrackLineLegsAndMiles()
         UI.Run(Sub()
-                   Dim c = NewArea(3)
-                   c.btnAdd.PerformClick()
-                   c.btnAdd.PerformClick()
-                   c.gridTrkLine.Rows(0).Cells(1).Value = "35 00.00S"
-                   c.gridTrkLine.Rows(0).Cells(2).Value = "150 00.00E"
-                   c.gridTrkLine.Rows(1).Cells(1).Value = "35 20.00S"
-                   c.gridTrkLine.Rows(1).Cells(2).Value = "150 00.00E"
-                   UI.Type(c.txtTLLegs, "3")
-                   UI.Type(c.txtTLSpace, "2")
-                   c.cmbTLTurn.SelectedIndex = 0
-                   c.cmbTL_Style.SelectedIndex = style
-                   c.btnBuild.PerformClick()
+                   Dim c = TrackLine()
                    ' three 20 nm legs and two 2 nm steps between them
                    Assert.Equal("64.0", c.lblTLMiles.Text)
+                   ' Offset chosen afterwards centres the legs on the route
+                   c.cmbTL_Style.SelectedIndex = 1
                    c.mnuWptTxt.PerformClick()
+                   ' a changed waypoint leaves the track line to be built again
+                   Assert.True(c.lblBuilt.Visible)
+                   c.gridTrkLine.Rows(1).Cells(1).Value = "35 30.00S"
+                   Assert.False(c.lblBuilt.Visible)
                End Sub, SaveTo(WpFile))
         Dim w = Waypoints()
         Assert.Equal(6, w.Length)
-        ' Standard: the first leg on the route; Offset: the legs centred on it
-        Assert.EndsWith(If(style = 0, "35 00.00S  150 00.00E", "35 00.00S  149 57.56E"), w(0))
+        Assert.EndsWith("35 00.00S  149 57.56E", w(0))
     End Sub
 
     <Fact>
@@ -166,6 +175,11 @@ Public Class CoordsTests
                    c.mnuWptTxt.PerformClick()
                End Sub, Sub(dlg) If dlg.GetType().Name = "DialogForm" Then UI.FileName(dlg, If(CType(dlg, Form).Text.Contains("Open"), file, WpFile)))
         Assert.Equal("WPT 1:    34 55.00S  150 04.88E", Waypoints()(0))
+        ' after File > New, a track line's Save asks for a file of its own
+        Dim track = Path.Combine(Path.GetTempPath(), "coords track.scc")
+        UI.Run(Sub() TrackLine().mnuSave.PerformClick(), SaveTo(track))
+        Assert.Equal("6", IO.File.ReadLines(track).First())
+        Assert.Equal("3", IO.File.ReadLines(file).First())
     End Sub
 End Class
 

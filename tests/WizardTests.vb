@@ -1,12 +1,13 @@
 Public Class WizardTests
     Inherits ProgramTest
     ''' <summary>Answers each step's dialogs: the export type, aviation or maritime, Yes to closing the modules, No to saving, the target.</summary>
-    Private Shared Function Steps(aviation As Boolean) As Action(Of Form)
+    Private Shared Function Steps(aviation As Boolean, Optional sector As Boolean = False) As Action(Of Form)
         Return Sub(dlg)
                    DriftTests.PickPIW(dlg)
                    LandPlotTests.Route(dlg)
                    If TypeOf dlg Is frmExportArea Then
-                       CType(dlg, frmExportArea).rbPar.Checked = True
+                       CType(dlg, frmExportArea).rbPar.Checked = Not sector
+                       CType(dlg, frmExportArea).rbSect.Checked = sector
                        CType(dlg, frmExportArea).btnOK.PerformClick()
                    ElseIf TypeOf dlg Is frmWizardInput Then
                        Dim w = CType(dlg, frmWizardInput)
@@ -73,7 +74,10 @@ Public Class WizardTests
     End Sub
 
     <Fact>
-    Public Sub FromLandPlotThroughMaritimeSearch()
+    Public Sub FromLandPlotThroughMaritimeSearchToASectorSolution()
+        Dim map = MyPath & "/SARC_Map/Temp/Wizard.scm", pdf = MyPath & "/Templates/SAR Solution.pdf"
+        If IO.File.Exists(map) Then IO.File.Delete(map)
+        If IO.File.Exists(pdf) Then IO.File.Delete(pdf)
         UI.Run(Sub()
                    Dim n = LandPlotTests.Datum()
                    n.mnuWizard.PerformClick()
@@ -84,9 +88,12 @@ Public Class WizardTests
                    UI.Type(tsc.txtS, "0.5")
                    tsc.btnWizard.PerformClick()
                    Assert.Equal("Person in Water", Solution_Two(1))
-                   Compromise(F.frmVSLsearch)
+                   ' a sector search goes straight on to Coords, then to the solution through the map
                    Assert.True(F.frmCoords.Visible, "Coords is next")
+                   F.frmCoords.btnWizard.PerformClick()
                    F.frmWizard.Close()
-               End Sub, Steps(False))
+               End Sub, Steps(False, True))
+        Assert.Equal("Sector Search Waypoints", IO.File.ReadLines(map).First())
+        PdfTests.AssertValidPdf(pdf)
     End Sub
 End Class
