@@ -414,12 +414,12 @@ Partial Public Class frmClocks
     ''' Enter converts the typed text for the zone stored in CompZone. Escape hides the box without
     ''' converting. The text is passed to FindTime unchecked.
     ''' </summary>
-    Private Sub txtTime_KeyPress(ByVal sender As System.Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles txtTime.KeyPress
-        If e.KeyChar = Chr(Keys.Enter) Then
+    Private Sub txtTime_KeyDown(ByVal sender As System.Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles txtTime.KeyDown
+        If e.KeyCode = Keys.Enter Then
             FindTime(txtTime.Text, CompZone)
             txtTime.Visible = False
         End If
-        If e.KeyChar = Chr(Keys.Escape) Then
+        If e.KeyCode = Keys.Escape Then
             ' Cancelling clears only the zone highlight and does not change the compare tooltips.
             ResetHighlight()
             txtTime.Visible = False

@@ -158,6 +158,7 @@ Public Class frmATVS
 
     Public Sub ClearATVS()
         'Clear ATVS form
+        cmbATVS.SelectedIndex = -1
         Dim ctrl As Control
         For Each ctrl In grpATVS.Controls
             If TypeOf ctrl Is TextBox Then

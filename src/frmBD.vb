@@ -417,13 +417,14 @@ Public Class frmBD
                 End If
 
                 If BrgType = "T" Then
-                    txtBrg.Text = Format(Val(txtBrg.Text) + Math.Round(MagVar(Lat1, Long1), 0), "000")
+                    Dim TrueBrg As Double = Val(txtBrg.Text) + Math.Round(MagVar(Lat1, Long1), 0)
 
                     ' This mirrors the wrap in the magnetic branch. Only values above 360 wrap, so
-                    ' 360 stays 360.
-                    If Val(txtBrg.Text) > 360 Then
-                        txtBrg.Text = Format(Val(txtBrg.Text) - 360, "000")
+                    ' 360 stays 360. It wraps before the write, as txtBrg blanks values above 360.
+                    If TrueBrg > 360 Then
+                        TrueBrg = TrueBrg - 360
                     End If
+                    txtBrg.Text = Format(TrueBrg, "000")
                 End If
             End If
         End If

@@ -443,12 +443,13 @@ Partial Public Class frmClocks
                 LightItem.Text = "ALOFI"
                 Lon = -0.3324852225049198
                 Lat = -2.965314399138366
-                ' ZCDaylight receives +11 here, and the minus sign exists only in the label text
-                ' further down. Avarua and Tahiti follow the same pattern with 10.
+                ' UTC holds the size of the offset, 11 here; these zones are west of UTC, so
+                ' ZCDaylight gets it negative and the label puts the minus sign in front.
+                ' Avarua and Tahiti follow the same pattern with 10.
                 UTC = 11
 
                 ' Call the main Daylight routine
-                Call ZCDaylight(Lon, Lat, UTC)
+                Call ZCDaylight(Lon, Lat, -UTC)
 
                 LightItem.SubItems.Add(Format(ZCFirstLight(2).Hour, "00") & Format(ZCFirstLight(2).Minute, "00") & "  {" & FormatDateTime(ZCFirstLight(1), DateFormat.ShortTime) & "}")
                 LightItem.SubItems.Add(Format(ZCLastLight(2).Hour, "00") & Format(ZCLastLight(2).Minute, "00") & "  {" & FormatDateTime(ZCLastLight(1), DateFormat.ShortTime) & "}")
@@ -475,7 +476,7 @@ Partial Public Class frmClocks
                 UTC = 10
 
                 ' Call the main Daylight routine
-                Call ZCDaylight(Lon, Lat, UTC)
+                Call ZCDaylight(Lon, Lat, -UTC)
 
                 LightItem.SubItems.Add(Format(ZCFirstLight(2).Hour, "00") & Format(ZCFirstLight(2).Minute, "00") & "  {" & FormatDateTime(ZCFirstLight(1), DateFormat.ShortTime) & "}")
                 LightItem.SubItems.Add(Format(ZCLastLight(2).Hour, "00") & Format(ZCLastLight(2).Minute, "00") & "  {" & FormatDateTime(ZCLastLight(1), DateFormat.ShortTime) & "}")
@@ -501,7 +502,7 @@ Partial Public Class frmClocks
                 UTC = 10
 
                 ' Call the main Daylight routine
-                Call ZCDaylight(Lon, Lat, UTC)
+                Call ZCDaylight(Lon, Lat, -UTC)
 
                 LightItem.SubItems.Add(Format(ZCFirstLight(2).Hour, "00") & Format(ZCFirstLight(2).Minute, "00") & "  {" & FormatDateTime(ZCFirstLight(1), DateFormat.ShortTime) & "}")
                 LightItem.SubItems.Add(Format(ZCLastLight(2).Hour, "00") & Format(ZCLastLight(2).Minute, "00") & "  {" & FormatDateTime(ZCLastLight(1), DateFormat.ShortTime) & "}")

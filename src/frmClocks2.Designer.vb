@@ -86,7 +86,7 @@ Partial Class frmClocks2
         Me.lblUTC.Location = New System.Drawing.Point(4, 16)
         Me.lblUTC.Margin = New System.Windows.Forms.Padding(2, 0, 2, 0)
         Me.lblUTC.Name = "lblUTC"
-        Me.lblUTC.Size = New System.Drawing.Size(50, 10)
+        Me.lblUTC.Size = New System.Drawing.Size(50, 12)
         Me.lblUTC.TabIndex = 0
         Me.lblUTC.Text = "00:00"
         Me.lblUTC.TextAlign = System.Drawing.ContentAlignment.MiddleCenter
@@ -113,7 +113,7 @@ Partial Class frmClocks2
         Me.lblWA.Location = New System.Drawing.Point(2, 16)
         Me.lblWA.Margin = New System.Windows.Forms.Padding(2, 0, 2, 0)
         Me.lblWA.Name = "lblWA"
-        Me.lblWA.Size = New System.Drawing.Size(55, 10)
+        Me.lblWA.Size = New System.Drawing.Size(55, 12)
         Me.lblWA.TabIndex = 1
         Me.lblWA.Text = "00:00"
         Me.lblWA.TextAlign = System.Drawing.ContentAlignment.MiddleCenter
@@ -140,7 +140,7 @@ Partial Class frmClocks2
         Me.lblNT.Location = New System.Drawing.Point(2, 16)
         Me.lblNT.Margin = New System.Windows.Forms.Padding(2, 0, 2, 0)
         Me.lblNT.Name = "lblNT"
-        Me.lblNT.Size = New System.Drawing.Size(55, 10)
+        Me.lblNT.Size = New System.Drawing.Size(55, 12)
         Me.lblNT.TabIndex = 2
         Me.lblNT.Text = "00:00"
         Me.lblNT.TextAlign = System.Drawing.ContentAlignment.MiddleCenter
@@ -167,7 +167,7 @@ Partial Class frmClocks2
         Me.lblSA.Location = New System.Drawing.Point(2, 16)
         Me.lblSA.Margin = New System.Windows.Forms.Padding(2, 0, 2, 0)
         Me.lblSA.Name = "lblSA"
-        Me.lblSA.Size = New System.Drawing.Size(55, 10)
+        Me.lblSA.Size = New System.Drawing.Size(55, 12)
         Me.lblSA.TabIndex = 3
         Me.lblSA.Text = "00:00"
         Me.lblSA.TextAlign = System.Drawing.ContentAlignment.MiddleCenter
@@ -194,7 +194,7 @@ Partial Class frmClocks2
         Me.lblQLD.Location = New System.Drawing.Point(2, 16)
         Me.lblQLD.Margin = New System.Windows.Forms.Padding(2, 0, 2, 0)
         Me.lblQLD.Name = "lblQLD"
-        Me.lblQLD.Size = New System.Drawing.Size(55, 10)
+        Me.lblQLD.Size = New System.Drawing.Size(55, 12)
         Me.lblQLD.TabIndex = 9
         Me.lblQLD.Text = "00:00"
         Me.lblQLD.TextAlign = System.Drawing.ContentAlignment.MiddleCenter
@@ -221,7 +221,7 @@ Partial Class frmClocks2
         Me.lblNSW.Location = New System.Drawing.Point(2, 16)
         Me.lblNSW.Margin = New System.Windows.Forms.Padding(2, 0, 2, 0)
         Me.lblNSW.Name = "lblNSW"
-        Me.lblNSW.Size = New System.Drawing.Size(55, 10)
+        Me.lblNSW.Size = New System.Drawing.Size(55, 12)
         Me.lblNSW.TabIndex = 9
         Me.lblNSW.Text = "00:00"
         Me.lblNSW.TextAlign = System.Drawing.ContentAlignment.MiddleCenter
@@ -248,7 +248,7 @@ Partial Class frmClocks2
         Me.lblTAS.Location = New System.Drawing.Point(2, 16)
         Me.lblTAS.Margin = New System.Windows.Forms.Padding(2, 0, 2, 0)
         Me.lblTAS.Name = "lblTAS"
-        Me.lblTAS.Size = New System.Drawing.Size(55, 10)
+        Me.lblTAS.Size = New System.Drawing.Size(55, 12)
         Me.lblTAS.TabIndex = 9
         Me.lblTAS.Text = "00:00"
         Me.lblTAS.TextAlign = System.Drawing.ContentAlignment.MiddleCenter
@@ -275,7 +275,7 @@ Partial Class frmClocks2
         Me.lblVIC.Location = New System.Drawing.Point(2, 16)
         Me.lblVIC.Margin = New System.Windows.Forms.Padding(2, 0, 2, 0)
         Me.lblVIC.Name = "lblVIC"
-        Me.lblVIC.Size = New System.Drawing.Size(55, 10)
+        Me.lblVIC.Size = New System.Drawing.Size(55, 12)
         Me.lblVIC.TabIndex = 9
         Me.lblVIC.Text = "00:00"
         Me.lblVIC.TextAlign = System.Drawing.ContentAlignment.MiddleCenter
@@ -302,7 +302,7 @@ Partial Class frmClocks2
         Me.lblACT.Location = New System.Drawing.Point(2, 16)
         Me.lblACT.Margin = New System.Windows.Forms.Padding(2, 0, 2, 0)
         Me.lblACT.Name = "lblACT"
-        Me.lblACT.Size = New System.Drawing.Size(55, 10)
+        Me.lblACT.Size = New System.Drawing.Size(55, 12)
         Me.lblACT.TabIndex = 9
         Me.lblACT.Text = "00:00"
         Me.lblACT.TextAlign = System.Drawing.ContentAlignment.MiddleCenter

@@ -554,13 +554,13 @@ Public Class frmClocks2
     ''' Escape closes the box without comparing. The box is hidden in both cases, even when FindTime
     ''' fails.
     ''' </summary>
-    Private Sub txtTime_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles txtTime.KeyPress
-        If e.KeyChar = ChrW(13) Then
+    Private Sub txtTime_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles txtTime.KeyDown
+        If e.KeyCode = Keys.Enter Then
             FindTime(txtTime.Text, CompZone)
             txtTime.Visible = False
         End If
 
-        If e.KeyChar = Chr(27) Then
+        If e.KeyCode = Keys.Escape Then
             ResetHighlight()
             txtTime.Visible = False
         End If

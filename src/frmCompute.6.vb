@@ -87,6 +87,7 @@ Partial Public Class frmCompute
     '                 ATVS CLEAR
     ' ====================================================================
     Public Sub ClearATVS()
+        cmbATVS.SelectedIndex = -1
         txtA.Text = "" : txtT.Text = "" : txtV.Text = "" : txtS.Text = ""
         lblA.Text = "" : lblA.Visible = False : lblT.Text = "" : lblT.Visible = False 'ans only
         lblV.Text = "" : lblV.Visible = False : lblS.Text = "" : lblS.Visible = False 'ans only

@@ -1,8 +1,8 @@
 Public Class frmTimeFind
 
-    Private Sub txtTime_KeyPress(sender As Object, e As System.Windows.Forms.KeyPressEventArgs) Handles txtTime.KeyPress
+    Private Sub txtTime_KeyDown(sender As Object, e As System.Windows.Forms.KeyEventArgs) Handles txtTime.KeyDown
         ' Pressing Enter in the time box applies, the same as the Apply button.
-        If e.KeyChar = Chr(13) Then
+        If e.KeyCode = Keys.Enter Then
             Call Apply()
         End If
     End Sub

@@ -31,9 +31,9 @@ Module modClocks
         ZenithTime = Today
 
         For j = 1 To 2
-            N_day = 275 * Month(ZenithTime) / 9
-            LW = (Month(ZenithTime) + 9) / 12
-            YearAdj = 1 + (Year(ZenithTime) - 4 * (Year(ZenithTime) / 4) + 2) / 3
+            N_day = 275 * Month(ZenithTime) \ 9
+            LW = (Month(ZenithTime) + 9) \ 12
+            YearAdj = 1 + (Year(ZenithTime) - 4 * (Year(ZenithTime) \ 4) + 2) \ 3
             hour_angle = N_day - LW * YearAdj + ZenithTime.Day - 30
             RAD = Math.PI / 12
             ' Longitude in hours; 0.5236 rad (30 degrees) gives 2.

@@ -154,7 +154,7 @@ Module modFunctions
         ' Returns the bearing to the second point from the first
         ' Uses formula for "Initial Bearing" or Forward Azimuth
         Dim Brg As Integer
-        Brg = Math.Atan2(Math.Sin(Lon2 - Lon1) * Math.Cos(Lat1), Math.Cos(Lat1) _
+        Brg = Math.Atan2(Math.Sin(Lon2 - Lon1) * Math.Cos(Lat2), Math.Cos(Lat1) _
                          * Math.Sin(Lat2) - Math.Sin(Lat1) * Math.Cos(Lat2) _
                          * Math.Cos(Lon2 - Lon1)) * 180 / Math.PI
         Brg = 360 + Brg
@@ -170,7 +170,7 @@ Module modFunctions
         ' Returns the bearing to the second point from the first
         ' Uses formula for "Initial Bearing" or Forward Azimuth
         Dim Brg As Integer
-        Brg = Math.Atan2(Math.Sin(Lon2 - Lon1) * Math.Cos(Lat1), Math.Cos(Lat1) _
+        Brg = Math.Atan2(Math.Sin(Lon2 - Lon1) * Math.Cos(Lat2), Math.Cos(Lat1) _
                          * Math.Sin(Lat2) - Math.Sin(Lat1) * Math.Cos(Lat2) _
                          * Math.Cos(Lon2 - Lon1)) * 180 / Math.PI
         Brg = 360 + Brg

@@ -30,10 +30,10 @@ Module modLight
                 IsSummerTime = False
         End Select
         For par = 1 To 2
-            ' Each part is rounded on assignment to Integer; L_Day is the day of the year.
-            D = 275 * Month(SunDate) / 9 'Reduced days in the year
-            M1 = (Month(SunDate) + 9) / 12 'Rounded integer reffering to leap year
-            Y = 1 + (Year(SunDate) - 4 * (Year(SunDate) / 4) + 2) / 3
+            ' Each part takes the whole part of its division (integer division); L_Day is the day of the year.
+            D = 275 * Month(SunDate) \ 9 'Reduced days in the year
+            M1 = (Month(SunDate) + 9) \ 12 'Rounded integer reffering to leap year
+            Y = 1 + (Year(SunDate) - 4 * (Year(SunDate) \ 4) + 2) \ 3
             L_Day = D - M1 * Y + SunDate.Day - 30
             RadPerHour = 15 / 180 * Math.PI
             ' Longitude in hours, e.g. 30° gives 2; it is subtracted below to turn local mean time
@@ -172,9 +172,9 @@ Module modLight
                 IsSummerTime = False
         End Select
         For par = 1 To 2
-            D = 275 * Month(SunDate) / 9 'Reduced days in the year
-            M1 = (Month(SunDate) + 9) / 12 'Rounded integer reffering to leap year
-            Y = 1 + (Year(SunDate) - 4 * (Year(SunDate) / 4) + 2) / 3
+            D = 275 * Month(SunDate) \ 9 'Reduced days in the year
+            M1 = (Month(SunDate) + 9) \ 12 'Rounded integer reffering to leap year
+            Y = 1 + (Year(SunDate) - 4 * (Year(SunDate) \ 4) + 2) \ 3
             L_Day = D - M1 * Y + SunDate.Day - 30
             RadPerHour = 15 / 180 * Math.PI
             AH1 = Longitude / RadPerHour

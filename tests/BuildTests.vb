@@ -11,6 +11,10 @@ Public Class CalculatorTests
                               UI.Type(frm.txtS, "1.5")
                               frm.btnCalc.PerformClick()
                               Assert.Equal("360", frm.lblA.Text)
+                              ' after Clear the same calculation can be chosen again
+                              frm.btnClear.PerformClick()
+                              frm.cmbATVS.SelectedIndex = 0
+                              Assert.True(frm.txtT.Enabled)
                           End Sub)
         Assert.Empty(msgs)
     End Sub

@@ -19,6 +19,19 @@ Public Class ClockTests
                    ' a zone label highlights and cancels
                    UI.Raise(c.lblWA, "OnClick", EventArgs.Empty)
                    Assert.Equal(Color.Aqua, c.lblWA.ForeColor)
+                   ' the comparison box: 09:30 typed for W.A (UTC + 8) and Enter give 01:30 UTC
+                   UI.Raise(c.lblWA, "OnDoubleClick", EventArgs.Empty)
+                   c.txtTime.Text = "0930"
+                   UI.Raise(c.txtTime, "OnKeyDown", New KeyEventArgs(Keys.Enter))
+                   Assert.Equal("0130", c.lblUTC.Text)
+                   Assert.False(c.txtTime.Visible)
+                   ' the time finder takes Enter too: 12:00 in W.A is 04:00 UTC
+                   c.ResetTimeFind()
+                   UI.Raise(c.pictCompare, "OnClick", EventArgs.Empty)
+                   F.frmTimeFind.cmbZone.SelectedItem = "W.A"
+                   F.frmTimeFind.txtTime.Text = "1200"
+                   UI.Raise(F.frmTimeFind.txtTime, "OnKeyDown", New KeyEventArgs(Keys.Enter))
+                   Assert.Equal("0400", c.lblUTC.Text)
                    ' the Indian Ocean region's captions; 12:00 in South Africa (UTC + 2) is 13:00 in Madagascar
                    ClockRegion = 5
                    c.SetLabels()
@@ -32,8 +45,33 @@ Public Class ClockTests
                    UI.Raise(c.PictureBox2, "OnClick", EventArgs.Empty)
                    Assert.True(c.grpLight.Visible)
                    Assert.Equal("CAPE TOWN", c.lstDaylight.Items(0).Text)
+                   ' Pacific Is (2): Niue (UTC - 11) sees first light 11 hours before its UTC time of day
+                   ClockRegion = 4
+                   c.LoadLight()
+                   Dim alofi = c.lstDaylight.Items.Cast(Of ListViewItem)().First(Function(i) i.Text = "ALOFI").SubItems(1).Text
+                   Dim firstUtc = Date.ParseExact(alofi.Substring(0, 4), "HHmm", Nothing)
+                   Assert.Equal(firstUtc.AddHours(-11).ToString("HH:mm"), alofi.Substring(alofi.IndexOf("{") + 1, 5))
                    c.Close()
                    ClockRegion = 0
+               End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub VerticalClocksShowTheTimeAndCompare()
+        UI.Run(Sub()
+                   ClockRegion = 0
+                   F.frmMenu.btnClocks.PerformClick()
+                   F.frmClocks.btnHorizontal.PerformClick()
+                   Dim v = F.frmClocks2
+                   ' each time label is tall enough for its font (Mono draws nothing in a shorter one)
+                   For Each lbl In {v.lblUTC, v.lblWA, v.lblNT, v.lblSA, v.lblQLD, v.lblNSW, v.lblACT, v.lblVIC, v.lblTAS}
+                       Assert.True(lbl.Height >= lbl.Font.Height, lbl.Name)
+                   Next
+                   v.grpWA_DoubleClick(v.grpWA, EventArgs.Empty)
+                   v.txtTime.Text = "0930"
+                   UI.Raise(v.txtTime, "OnKeyDown", New KeyEventArgs(Keys.Enter))
+                   Assert.Equal("0130", v.lblUTC.Text)
+                   v.Close()
                End Sub)
     End Sub
 

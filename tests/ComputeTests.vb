@@ -89,6 +89,14 @@ Public Class ComputeTests
                            UI.Type(c.txtS, "1.5")
                            c.btnCalcATVS.PerformClick()
                            Assert.Equal("360", c.lblA.Text)
+                           ' cleared, the same calculation chosen again runs again
+                           c.ClearATVS()
+                           c.cmbATVS.SelectedIndex = 0
+                           UI.Type(c.txtT, "1")
+                           UI.Type(c.txtV, "120")
+                           UI.Type(c.txtS, "1")
+                           c.btnCalcATVS.PerformClick()
+                           Assert.Equal("120", c.lblA.Text)
                            ' an empty field: the code's own message
                            Tab(c.btnHorizon)
                            c.btnHorizon.PerformClick()

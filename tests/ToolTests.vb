@@ -44,6 +44,20 @@ Public Class BearingLightTimeTests
                    b.btnCalc.PerformClick()
                    Assert.Equal("151 13.", Left(b.txtLong2.Text, 7))
                    Assert.Equal("E", b.cmbLong2.Text)
+                   ' Sydney 33 52S 151 12E to Brisbane 27 28S 153 02E: great-circle initial bearing 014.3
+                   UI.Type(b.txtLat, "33 52.00")
+                   UI.Type(b.txtLong, "151 12.00")
+                   UI.Type(b.txtLat2, "27 28.00")
+                   UI.Type(b.txtLong2, "153 02.00")
+                   b.txtBrg.Text = ""
+                   b.txtDist.Text = ""
+                   b.btnCalc.PerformClick()
+                   Assert.Equal("014", b.txtBrg.Text)
+                   ' 355 M at Sydney wraps past 360 to true
+                   b.cmbBrg.SelectedItem = "M"
+                   b.txtBrg.Text = "355"
+                   b.cmbBrg.SelectedItem = "T"
+                   Assert.Equal(Format(355 + Math.Round(MagVar(DegToRad(-33.8667), DegToRad(151.2)), 0) - 360, "000"), b.txtBrg.Text)
                End Sub)
     End Sub
 
@@ -66,6 +80,14 @@ Public Class BearingLightTimeTests
                            Assert.Equal(Format(LastLight(2), "dd MMM HH:mm"), d.lblLastSearch.Text)
                            ' winter at 35 S, 150 E: first light near 06:30 local, 20:30 UTC the day before
                            Assert.InRange(FirstLight(1).TimeOfDay.TotalHours, 19.5, 21.0)
+                           ' Greenwich, 23 Sep 2026 (almanac: first light 05:14, last light 18:29 UTC)
+                           UI.Type(d.txtLat, "51 28.60")
+                           d.cmbLat.SelectedItem = "N"
+                           UI.Type(d.txtLong, "000 00.00")
+                           d.DT1.Value = New Date(2026, 9, 23)
+                           d.btnCalc.PerformClick()
+                           Assert.Equal("23 Sep 05:13", d.lblFirstLight.Text)
+                           Assert.Equal("23 Sep 18:30", d.lblLastLight.Text)
                        End Sub)
         Assert.Equal({"Please check that all fields have a value."}, m)
     End Sub
