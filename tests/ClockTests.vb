@@ -71,6 +71,10 @@ Public Class ClockTests
                    v.txtTime.Text = "0930"
                    UI.Raise(v.txtTime, "OnKeyDown", New KeyEventArgs(Keys.Enter))
                    Assert.Equal("0130", v.lblUTC.Text)
+                   ' Escape closes the box without comparing
+                   v.grpWA_DoubleClick(v.grpWA, EventArgs.Empty)
+                   UI.Raise(v.txtTime, "OnKeyDown", New KeyEventArgs(Keys.Escape))
+                   Assert.False(v.txtTime.Visible)
                    v.Close()
                End Sub)
     End Sub
