@@ -119,7 +119,7 @@ Partial Class AboutBox1
         'btnRelease
         '
         Me.btnRelease.Enabled = False
-        Me.btnRelease.Location = New System.Drawing.Point(12, 164)
+        Me.btnRelease.Location = New System.Drawing.Point(103, 164)
         Me.btnRelease.Name = "btnRelease"
         Me.btnRelease.Size = New System.Drawing.Size(85, 23)
         Me.btnRelease.TabIndex = 16
