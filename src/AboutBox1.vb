@@ -11,6 +11,7 @@ Public NotInheritable Class AboutBox1
         ' Captured once at load so the System Info button can show it later; the Single DPI value
         ' is stored as text, e.g. "96".
         MyDPI = gfx.DpiX
+        gfx.Dispose()
 
         'Set the title of the form.
         If My.Application.Info.Title <> "" Then
