@@ -726,8 +726,8 @@ Partial Public Class frmClocks
     ''' Opens the time entry for UTC, with CompZone taken from the UTC group caption.
     ''' </summary>
     Private Sub lblUTC_DoubleClick(ByVal sender As Object, ByVal e As System.EventArgs) Handles lblUTC.DoubleClick
-        txtTime.Left = grpUTC.Left + ((grpACT.Width - txtTime.Width) / 2)
-        txtTime.Top = grpUTC.Top + ((grpACT.Height - txtTime.Height) / 1.5)
+        txtTime.Left = grpUTC.Left + ((grpUTC.Width - txtTime.Width) / 2)
+        txtTime.Top = grpUTC.Top + ((grpUTC.Height - txtTime.Height) / 1.5)
         txtTime.Text = "0000"
         txtTime.Visible = True
         txtTime.Focus()
