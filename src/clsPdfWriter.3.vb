@@ -1679,7 +1679,7 @@ Partial Public Class clsPdfWriter
             TT_Char_Width_Array(223) = 500
             TT_CharArray = TT_Char_Width_Array
 
-        Case "TT_Times_BoldItalic"
+        Case "TT_Arial_BoldItalic"
             TT_FirstChar = 32
             TT_LastChar = 255
             TT_DefWidth = 311
@@ -3795,7 +3795,7 @@ Partial Public Class clsPdfWriter
             ' Width in 1/1000 of the font size for this byte. Table index is the byte minus
             ' TT_FirstChar, so code 32 reads entry 0 in the text fonts and entry 2 in the Symbol
             ' fonts.
-            TT_OpCnt += IIf(TT_InChar >= TT_FirstChar And TT_InChar <= TT_LastChar, TT_CharArray(TT_InChar - TT_FirstChar), TT_DefWidth)
+            TT_OpCnt += If(TT_InChar >= TT_FirstChar AndAlso TT_InChar <= TT_LastChar, TT_CharArray(TT_InChar - TT_FirstChar), TT_DefWidth)
             If (TT_InChar = 32) Then
                 TT_Return += 1
             End If
