@@ -639,9 +639,12 @@ LoopEnd:
                 If CxTopMost Then
                     'This window is set to Stay on Top, any other non-TopMost item should stay beneath, so disable Always on Top temporarily
                     TopMost = False
-                    tcked = InputBox("Enter a value for the duration of the task", "ATVS")
-                    'Reset
-                    TopMost = True
+                    Try
+                        tcked = InputBox("Enter a value for the duration of the task", "ATVS")
+                    Finally
+                        'Reset
+                        TopMost = True
+                    End Try
                 Else
                     tcked = InputBox("Enter a value for the duration of the task", "ATVS")
                 End If
@@ -743,6 +746,7 @@ LoopEnd:
 
     Public Sub ShowComparison()
         ' Displays the comparison screen and allows viewing of previously completed calculations
+        Timer1.Enabled = False
         ' Disallow changing between Advanced and Basic ATVS selection
         If Me.Width < FrmW Then Me.Width = FrmW / 2
         ' (197 + 145) × 1.1 = 376.2, stored as a height of 376.
