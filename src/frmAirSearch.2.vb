@@ -224,8 +224,11 @@ FormatColumns:
                 Me.TopMost = False
                 ' Cancel returns an empty string, whose conversion throws. The empty Catch below
                 ' then leaves the increment unchanged.
-                TempInc = InputBox("Enter a value to increment the compromise calculations by;", Me.Text)
-                Me.TopMost = True
+                Try
+                    TempInc = InputBox("Enter a value to increment the compromise calculations by;", Me.Text)
+                Finally
+                    Me.TopMost = True
+                End Try
             Else
                 TempInc = InputBox("Enter a value to increment the compromise calculations by;", Me.Text)
             End If
