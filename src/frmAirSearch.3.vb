@@ -14,9 +14,10 @@ Partial Public Class frmAirSearch
             frmMenu.TopMost = False
             PrtPreview.Document = PrtDoc                                                                                                            'Displays the print preview
             PrtPreview.ShowDialog()
-            frmMenu.TopMost = True
         Catch ex As Exception
             MsgBox("An error has occured printing the solution", MsgBoxStyle.Critical, "SAR Calculator")
+        Finally
+            frmMenu.TopMost = True
         End Try
 
     End Sub
