@@ -5,7 +5,7 @@ Partial Public Class frmAirSearch
     Private Sub nuPDF_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnuPDF.Click
         Dim myPDF As New clsPdfWriter 'Define myPDF as pdfWriter Class
         Dim galley As Graphics = Me.CreateGraphics
-        Dim f1 As New Font("Aerial", 10, FontStyle.Regular)
+        Dim f1 As New Font("Arial", 10, FontStyle.Regular)
         Dim Title As String
         ' Calculate must run first because every value printed below is read back from the labels
         ' and list views it fills.
@@ -349,6 +349,10 @@ Partial Public Class frmAirSearch
             ' The message covers both empty list views and a locked output file, because both
             ' raise exceptions from the Try block above.
             MsgBox("An error has occured. Please make sure that all fields are complete before proceeding and that the file isn't already open.", MsgBoxStyle.Critical, "SAR Calculator")
+        Finally
+            Me.Cursor = Cursors.Default
+            f1.Dispose()
+            galley.Dispose()
         End Try
     End Sub
 End Class
