@@ -152,8 +152,12 @@ Partial Public Class frmAllocation
         End If
 
         Dim Msg As Integer
-        ' A confirmation is asked only when the current row has a name in column 0.
-        If gridAcftAlloc.CurrentRow.Cells(0).Value > "" Then
+        ' A confirmation is asked only when any row has a name in column 0.
+        Dim AnyNamed As Boolean = False
+        For Each AllocRow As DataGridViewRow In gridAcftAlloc.Rows
+            If AllocRow.Cells(0).Value > "" Then AnyNamed = True
+        Next
+        If AnyNamed Then
             Msg = MsgBox("Confirm that you want to clear the Allocation", MsgBoxStyle.YesNo + MsgBoxStyle.Question, "SAR Calculator")
             If Msg = MsgBoxResult.No Then Exit Sub
         End If
