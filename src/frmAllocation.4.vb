@@ -94,7 +94,7 @@ Partial Public Class frmAllocation
 
                 ComboBoxSelected.Text = Prev_Rtn
 
-                gridAcftAlloc.CurrentRow.Cells(6).Value = ""
+                gridAcftAlloc.CurrentRow.Cells(6).Value = Prev_Rtn
                 Exit Sub
 
             End If
@@ -499,7 +499,7 @@ Partial Public Class frmAllocation
                 FormatGridDTG = "00/00/0000 90:00"
                 SARC_DTG = 1
             Case "dd-MMM-yy"
-                FormatGridDTG = "00/00/0000 90:00"
+                FormatGridDTG = "00-00-0000 90:00"
                 SARC_DTG = 1
             Case "dd-MMMM-yyyy"
                 ' The separator follows the pattern only for the dashed and year-first forms. The
