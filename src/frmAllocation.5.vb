@@ -478,7 +478,7 @@ NextSec:
         Dim line As String
         ' Only tasks of the plan's own search type can be exported, because AllocGPX and the leg
         ' ranges belong to that type.
-        If gridAcftAlloc.CurrentRow.Cells(6).Value <> SrchType Then
+        If gridAcftAlloc.CurrentRow Is Nothing OrElse gridAcftAlloc.CurrentRow.Cells(6).Value <> SrchType Then
             MsgBox("GPX File not available for this task", MsgBoxStyle.Information, "SAR Calculator")
             Exit Sub
         End If
