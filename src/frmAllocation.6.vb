@@ -83,7 +83,7 @@ Partial Public Class frmAllocation
         ' Commits any cell still being edited so the values read below are current.
         gridAcftAlloc.EndEdit()
 
-        ' Any exception, such as a non-numeric speed, ends the calculation with no message and
+        ' Any exception, such as a non-numeric speed, ends the calculation with a message and
         ' leaves the cells as they were at that point.
         Try
             ' Only rows of the current search type are calculated.
@@ -196,6 +196,7 @@ Partial Public Class frmAllocation
             CheckEndurance()
 
         Catch ex As Exception
+            MsgBox("Unable to calculate the enroute time: " & ex.Message, MsgBoxStyle.Exclamation, "SAR Calculator")
         End Try
     End Sub
 #End Region
