@@ -32,6 +32,7 @@ Partial Public Class frmAllocation
             If response = 7 Then Exit Sub
         End If
         If Not R_AllocGPX = Nothing Then R_sReader = New IO.StringReader(R_AllocGPX)
+        Dim s As System.IO.StreamWriter = Nothing
 
         Try
             gridAcftAlloc.EndEdit()
@@ -55,6 +56,7 @@ Partial Public Class frmAllocation
                         'Create a directory.
                         Directory.CreateDirectory(SARC_Map_Path & "\Temp")
                     Catch e As Exception
+                        MsgBox("There was a problem creating the Mapping file.", vbOKOnly + MsgBoxStyle.Critical, "SAR Calculator")
                         Exit Sub
                     End Try
                 End If
@@ -79,7 +81,7 @@ Partial Public Class frmAllocation
 
 
             ' False overwrites an existing file instead of appending.
-            Dim s As System.IO.StreamWriter = My.Computer.FileSystem.OpenTextFileWriter(MapFile, False)
+            s = My.Computer.FileSystem.OpenTextFileWriter(MapFile, False)
             s.WriteLine("Allocation Waypoints")
             ' The header is the title, the name line, the search type, the count or spacing for
             ' that type, and then the number of mapped rows.
@@ -210,6 +212,7 @@ Partial Public Class frmAllocation
             s.Close()
             If File_Type = 1 Then MsgBox("Your Mapping file has been created.", vbOKOnly + MsgBoxStyle.Information, "SAR Calculator")
         Catch ex As Exception
+            If s IsNot Nothing Then s.Close()
             Cursor = Cursors.Default
             MsgBox("There was a problem creating the Mapping file.", vbOKOnly + MsgBoxStyle.Critical, "SAR Calculator")
             Exit Sub
@@ -307,7 +310,7 @@ Partial Public Class frmAllocation
         Legs_Areas = Val(cmbBA.Text) : Split_SQNM = (TotArea) / (Legs_Areas)
         ' ReDim(n) makes n+1 elements, so indices 1 to Legs_Areas are valid.
         ReDim LegStatus(Legs_Areas) 'set length of leg array
-        ' The old total is cut from the end using the new total's length plus the colon. With
+        ' The old total is cut from the end using its own length plus the colon. With
         ' "3:4" and a new count of "6", Mid keeps "3" and the result is "3:6".
         Dim ch2cnt As Integer = Len(cmbBA.Text)
         Dim index2 As Integer
@@ -315,6 +318,7 @@ Partial Public Class frmAllocation
             If gridAcftAlloc.Rows(index).Cells.Item(6).Value = SrchType Then
                 index2 = Len(gridAcftAlloc.Rows(index).Cells.Item(7).Value)
                 If index2 = 0 Then Continue For
+                ch2cnt = index2 - InStr(gridAcftAlloc.Rows(index).Cells.Item(7).Value, ":")
                 ' Sub-areas numbered above the new count are cleared and so become unallocated.
                 ' The rest get the new total and are counted as assigned.
                 If Val(Mid(gridAcftAlloc.Rows(index).Cells.Item(7).Value, 1, index2 - ch2cnt - 1)) > Val(Legs_Areas) Then
@@ -393,6 +397,7 @@ Partial Public Class frmAllocation
             If gridAcftAlloc.CurrentRow.Cells.Item(3).Value > "" And Val(gridAcftAlloc.CurrentRow.Cells.Item(9).Value) = 0 Then gridAcftAlloc.CurrentRow.Cells.Item(9).Value = gridAcftAlloc.CurrentRow.Cells.Item(3).Value
             Comss_ToT(gridAcftAlloc.CurrentRow.Index)
         Catch ex As Exception
+            MsgBox("There was a problem computing the relay location.", vbOKOnly + MsgBoxStyle.Critical, "SAR Calculator")
         End Try
     End Sub
 End Class
