@@ -353,9 +353,9 @@ Partial Public Class frmAllocation
         Day = Format(SelTime.Day, "00")
         Month = Format(SelTime.Month, "00")
         Year = Format(SelTime.Year, "0000")
-        ' Only the day of the month is compared with today's UTC day. When they differ, the time
+        ' The selected date is compared with today's UTC date. When they differ, the time
         ' starts at 0000; otherwise it starts at the current UTC hour and minute.
-        If SelTime.Day <> Date.UtcNow.Day Then                          'Clear UTC on date change. Set card to come up at midnight start time
+        If SelTime.Date <> Date.UtcNow.Date Then                          'Clear UTC on date change. Set card to come up at midnight start time
             Hours = "0000"
         Else
             Hours = Format(Date.UtcNow.Hour, "00")
@@ -462,7 +462,7 @@ Partial Public Class frmAllocation
                 If Lat1 = 0 Then                   'Get first step values for Track miles calc
                     For j = 1 To Len(LineIn)
                         If Mid(LineIn, j, 1) = " " Or Mid(LineIn, j, 1) = "," Then
-                            Lat1 = DegToRad(CDbl(Mid(LineIn, 1, j - 2)))
+                            Lat1 = DegToRad(CDbl(Mid(LineIn, 1, j - 1)))
                             Long1 = DegToRad(CDbl(Mid(LineIn, j + 1, Len(LineIn) - j)))
                             Exit For
                         End If
