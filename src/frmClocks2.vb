@@ -21,6 +21,10 @@ Public Class frmClocks2
     ''' Ticks elapsed in comparison mode; reaching 300 ends the comparison.
     ''' </summary>
     Dim CompareTicks As Integer
+    ''' <summary>
+    ''' Window title in force before a comparison starts; restored when comparison mode ends.
+    ''' </summary>
+    Dim NormalTitle As String
 
     ''' <summary>
     ''' Redraws every clock on each tick. The designer leaves Interval at the Windows Forms default
@@ -219,6 +223,7 @@ Public Class frmClocks2
 
         If TTtype = 1 Then
             CompareActive = False
+            If NormalTitle IsNot Nothing Then Me.Text = NormalTitle
         End If
     End Sub
 
@@ -614,6 +619,7 @@ Public Class frmClocks2
 
             ' CompareActive is set before the labels are rewritten so that Timer1_Tick stops
             ' overwriting them. It clears again after 300 ticks or on any cancel click.
+            If CompareActive = False Then NormalTitle = Me.Text
             CompareActive = True
             ' ResetTimeFind runs before the source label is turned red, so only that one zone ends
             ' up red.
@@ -1232,9 +1238,10 @@ Public Class frmClocks2
 
         Try
             ZoneKind = TimeZoneInfo.FindSystemTimeZoneById(ZoneID)
-            CTime = TimeZoneInfo.ConvertTimeFromUtc(Date.UtcNow, ZoneKind)
+            Dim NowUtc As Date = Date.UtcNow
+            CTime = TimeZoneInfo.ConvertTimeFromUtc(NowUtc, ZoneKind)
             ' DateDiff counts from CTime to UtcNow, so zones east of UTC give negative values.
-            Dim NewValue As Integer = DateDiff(DateInterval.Minute, CTime, Date.UtcNow)
+            Dim NewValue As Integer = DateDiff(DateInterval.Minute, CTime, NowUtc)
             Return NewValue
         Catch ex As Exception
             ' If the zone id lookup or conversion throws, the fixed offset is negated so its sign
