@@ -12,9 +12,8 @@ Partial Public Class frmCompute
         Dim Hdg As Object
         Dim ErrCatcher As Exception
         Try
-            ' Every step below sits inside the Try. Any exception is caught without a message, so
-            ' labels written before the failure keep their new values and the rest keep their old
-            ' ones.
+            ' Every step below sits inside the Try. Any exception clears all the result labels and
+            ' shows a message, so no earlier result stays on screen.
             ReciprocalWd = RevBrg(txtWD.Text)
             Track2 = Val(txtTrack.Text) - ReciprocalWd
             ' WS·sin(angle)/TAS is the sine of the drift angle. With WS 20, TAS 100 and a 90°
@@ -68,6 +67,12 @@ Partial Public Class frmCompute
             End If
             'Catch errors
         Catch ErrCatcher
+            lblDrift.Text = ""
+            lblHdg.Text = ""
+            lblGS.Text = ""
+            lblHWC.Text = ""
+            lblETI.Text = ""
+            MsgBox("These values cannot be calculated. Please check the inputs.", MsgBoxStyle.Exclamation, "SAR Calculator")
         End Try
     End Sub
     Private Sub btnCLear_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnCLear.Click 'Clears all the text boxes so you can re-enter values.
