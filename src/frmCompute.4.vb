@@ -80,7 +80,7 @@ Partial Public Class frmCompute
                     Case "Metre"
                         If Resolve(2) = "Inch" Then lblAnswer.Text = Format((quantity * 39.3701), "###.##")
                         If Resolve(2) = "Centimeter" Then lblAnswer.Text = Format((quantity * 100), "###.##")
-                        If Resolve(2) = "Feet" Then lblAnswer.Text = Format((quantity * 3.282), "###.##")
+                        If Resolve(2) = "Feet" Then lblAnswer.Text = Format((quantity * 3.28084), "###.##")
                         If Resolve(2) = "Fathom" Then lblAnswer.Text = Format((quantity * 0.546806649), "###.##")
 
                     Case "Fathom"
@@ -242,7 +242,7 @@ Partial Public Class frmCompute
                             time = quantity - 1000
                             ' 0500 - 1000 = -500, which becomes 1900 after adding 2400.
                             If Val(time) < 0 Then time = Format(time + 2400, "0###")
-                            lblAnswer.Text = time
+                            lblAnswer.Text = Format(time, "0000")
                         End If
 
                     Case "WST"
@@ -252,17 +252,13 @@ Partial Public Class frmCompute
                             lblAnswer.Text = Format(time, "0000")
                         End If
 
-                    Case "WST"
+                    Case "CST"
                         If Resolve(2) = "UTC" Then
                             time = quantity - 930
-                            tempStr = Val(Mid(time, Len(time) - 2, 2))
-                            If tempStr > 59 Then
-                                tempStr = Format(tempStr - 60, "00")
-                                tempInt = Mid(time, 1, 2)
-                                tempInt = tempInt + 1
-                                time = tempInt & tempStr
-                            End If
-                            If Val(time) < 0 Then time = Format(time + 2400, "0###")
+                            If Val(time) < 0 Then time = time + 2400
+                            ' The minutes borrow 60 from the hour, not 100: 1200 - 930 = 270,
+                            ' and its 70 minutes drop by 40, giving 0230.
+                            If time Mod 100 > 59 Then time = time - 40
                             lblAnswer.Text = Format(time, "0000")
                         End If
 
@@ -278,7 +274,7 @@ Partial Public Class frmCompute
 
                     Case "Fahrenheit"
                         ' 17.7778 is 32 × 5 / 9.
-                        If Resolve(2) = "Celsius" Then lblAnswer.Text = Format(quantity * 0.5558 - 17.7778, "##.##")
+                        If Resolve(2) = "Celsius" Then lblAnswer.Text = Format(quantity * 5 / 9 - 17.7778, "##.##")
                         ' 255.372 is 273.15 minus 32 × 5 / 9.
                         If Resolve(2) = "Kelvin" Then lblAnswer.Text = Format(quantity * 0.55556 + 255.372, "##.###")
 
@@ -384,19 +380,19 @@ Partial Public Class frmCompute
                                 ' For 12.5125, Mod 12 leaves 0.5125, and times 60 gives mm =
                                 ' 30.75. The second Mod leaves 0.75 of a minute, and times 60
                                 ' gives 45, shown as 12 30' 45".
-                                minute = Val(txtCoord.Text) Mod degree
+                                minute = If(degree <> 0, Val(txtCoord.Text) Mod degree, Val(txtCoord.Text))
                                 mm = minute * 60
                                 ' degree is reused here for whole minutes, so the printed degrees
                                 ' below are taken again from the text.
                                 degree = Int(mm)
-                                second = (mm Mod degree) * 60
+                                second = If(degree <> 0, mm Mod degree, mm) * 60
                                 mm = Int(mm)
                                 lblAnswer.Text = Int(txtCoord.Text) & " " & Format(mm, "00") & "' " & Format(second, "00") & """"
                                 degree = Int(Val(txtCoord2.Text))
-                                minute = Val(txtCoord2.Text) Mod degree
+                                minute = If(degree <> 0, Val(txtCoord2.Text) Mod degree, Val(txtCoord2.Text))
                                 mm = minute * 60
                                 degree = Int(mm)
-                                second = (mm Mod degree) * 60
+                                second = If(degree <> 0, mm Mod degree, mm) * 60
                                 mm = Int(mm)
                                 lblAnswer2.Text = Int(txtCoord2.Text) & " " & Format(mm, "00") & "' " & Format(second, "00") & """"
                             End If
