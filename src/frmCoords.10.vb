@@ -123,7 +123,7 @@ Partial Public Class frmCoords
 
         If AreaShape = 1 Then WPTStoTXT(2)
         If AreaShape = 2 Then WPTStoTXT(2)
-        If AreaShape = 3 Then SetorWPTStoFile(3)
+        If AreaShape = 3 Then SetorWPTStoFile(2)
 
         ' Marks the solution step of the wizard as complete.
         frmWizard.lblSolution.ForeColor = Color.ForestGreen
