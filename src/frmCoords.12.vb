@@ -310,6 +310,7 @@ Partial Public Class frmCoords
         MyTitle = Mid(FileName, 1, Length - 4)
         ' Passing False overwrites the file. The write order below must match the read order in
         ' mnuOpen_Click.
+        Try
         x = My.Computer.FileSystem.OpenTextFileWriter(SavedFile, False)
         x.WriteLine(CoordType)
         x.WriteLine(AreaShape)
@@ -350,6 +351,11 @@ Partial Public Class frmCoords
         Me.Text = MyTitle
         mnuAllocate.Enabled = True
         Me.Cursor = Cursors.Default
+        Catch ex As Exception
+            If x IsNot Nothing Then x.Close()
+            Me.Cursor = Cursors.Default
+            MsgBox("A problem occurred saving the file", MsgBoxStyle.Critical, "SAR Calculator")
+        End Try
     End Sub
 
     Sub SaveNew()
