@@ -236,7 +236,7 @@ Partial Public Class frmCoords
                         Exit Sub
                     End If
 
-                    If SavedFile > "" Then
+                    If SavedFile > "" AndAlso File.Exists(SavedFile) Then
                         'Loads the file and removes the allocation data
                         'All data before the allocation data is placed into AreaBuffer
                         MyFileR = File.OpenText(SavedFile)
