@@ -1010,6 +1010,10 @@ JPEG2Big:
             ' This restores the cursor from the wait cursor set before paging began.
             Me.Cursor = Cursors.Default
             MsgBox("An error has occured. Please make sure that the PDF SAR Solution file isn't already open.", MsgBoxStyle.Critical, "SAR Calculator")
+        Finally
+            MyGraphics.Dispose()
+            TextFont.Dispose()
+            HeadingFont.Dispose()
         End Try
 
     End Sub
