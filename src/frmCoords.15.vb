@@ -540,6 +540,10 @@ Partial Public Class frmCoords
         Dim r As Integer
         Dim i, j As Integer
 
+        If gridTrkLine.CurrentRow Is Nothing Then
+            Exit Sub
+        End If
+
         r = gridTrkLine.CurrentRow.Index
 
         gridTrkLine.Rows.Add(1)
