@@ -60,12 +60,11 @@ Partial Public Class frmCoords
             End Select
 
             'Define the pen and brushes to be used during drawing
-            Dim Pen As New Pen(Color.Blue, 1)
-            Dim Font As New Font("Arial", 9)
-            Dim Brush As New SolidBrush(Color.White)
-            Dim BrushWpt As New SolidBrush(Color.LimeGreen)
-
-            Dim Twist As New Drawing2D.Matrix
+            Using Pen As New Pen(Color.Blue, 1), _
+                Font As New Font("Arial", 9), _
+                Brush As New SolidBrush(Color.White), _
+                BrushWpt As New SolidBrush(Color.LimeGreen), _
+                Twist As New Drawing2D.Matrix
 
             'ShapeCentre is the shape's centre
             Dim ShapeCentre As New PointF(ShapeRect.Left + ShapeRect.Width \ 2, ShapeRect.Top + ShapeRect.Height \ 2)
@@ -808,6 +807,8 @@ Partial Public Class frmCoords
                 e.Graphics.DrawString(Txt, FontText, BrushText, PosX - LegCentreY, PosY)
 
             End If
+            FontText.Dispose() : BrushText.Dispose()
+            End Using
 
 
         Catch ex As Exception
