@@ -19,8 +19,8 @@ Partial Public Class frmCoords
         legPen = New Pen(Color.Yellow, 2)
 
         ' Any exception ends the drawing silently and leaves whatever is already drawn.
+        Dim Gfx As Graphics = Nothing
         Try
-            Dim Gfx As Graphics
             Dim cwHeading As Integer
             Dim side1, side2 As Integer
             Dim textwidth, textheight As Integer
@@ -47,6 +47,7 @@ Partial Public Class frmCoords
                                                                         Color.Blue, Color.Aqua)
 
             Gfx.FillEllipse(lgcb, circleArea)
+            lgcb.Dispose()
 
             'TRK Lines
 
@@ -62,6 +63,7 @@ Partial Public Class frmCoords
                     Y2 = centreY + circleSize * 0.9 * Math.Sin((DriftLine - 90) * Math.PI / 180)
 
                     Gfx.DrawLine(legPen1, X1, Y2, centreX, centreY) 'Draw drift vector
+                    legPen1.Dispose()
                 End If
             End If
 
@@ -144,7 +146,7 @@ Partial Public Class frmCoords
                             oX = centreX + (circleSize * 0.6 * Math.Sqrt(2)) * Math.Cos((SA_Orientation + cwHeading) * Math.PI / 180)
                             oY = centreY + (circleSize * 0.6 * Math.Sqrt(2)) * Math.Sin((SA_Orientation + cwHeading) * Math.PI / 180)
 
-                            Gfx.DrawString("Entry", dspFont, SRbrush, oX - textwidth / 2, oY - textheight)
+                            Gfx.DrawString("Entry", dspFont, SRbrush, oX - textwidth, oY - textheight)
 
                         End If
 
@@ -165,7 +167,7 @@ Partial Public Class frmCoords
                                 exitY = centreY + (circleSize * 0.61 * Math.Sqrt(2)) * Math.Sin((SA_Orientation + cwHeading + 180) * Math.PI / 180)
                             End If
 
-                            Gfx.DrawString("Exit", dspFont, SRbrush, exitX - textwidth / 2, exitY - textheight / 2)
+                            Gfx.DrawString("Exit", dspFont, SRbrush, exitX - textwidth, exitY - textheight)
 
                             legPen.EndCap = LineCap.NoAnchor
 
@@ -226,7 +228,7 @@ Partial Public Class frmCoords
                         If noLeg Mod 2 = 0 Then 'Set outer radius
                             If x = noLeg Then
                                 outerRad = circleSize * 0.6
-                                legPen.EndCap = LineCap.ArrowAnchor
+                                legPen.StartCap = LineCap.ArrowAnchor
                             End If
                         End If
 
@@ -237,6 +239,7 @@ Partial Public Class frmCoords
                         Gfx.DrawLine(legPen, X1, Y2, X2, Y1)
 
                         legPen.EndCap = LineCap.NoAnchor
+                        legPen.StartCap = LineCap.NoAnchor
 
                         If x = 1 Then
                             side1 = X1 : side2 = Y2
@@ -247,7 +250,7 @@ Partial Public Class frmCoords
                             oX = centreX + (circleSize * 0.6 * Math.Sqrt(2)) * Math.Cos((SA_Orientation + cwHeading) * Math.PI / 180)
                             oY = centreY + (circleSize * 0.6 * Math.Sqrt(2)) * Math.Sin((SA_Orientation + cwHeading) * Math.PI / 180)
 
-                            Gfx.DrawString("Entry", dspFont, SRbrush, oX - textwidth / 2, oY - textheight)
+                            Gfx.DrawString("Entry", dspFont, SRbrush, oX - textwidth, oY - textheight)
 
                         End If
 
@@ -265,7 +268,7 @@ Partial Public Class frmCoords
                                 exitY = centreY + (circleSize * 0.61 * Math.Sqrt(2)) * Math.Sin((SA_Orientation + cwHeading) * Math.PI / 180)
                             End If
 
-                            Gfx.DrawString("Exit", dspFont, SRbrush, exitX - textwidth / 2, exitY - textheight / 2)
+                            Gfx.DrawString("Exit", dspFont, SRbrush, exitX - textwidth, exitY - textheight)
 
                             legPen.EndCap = LineCap.NoAnchor
 
@@ -314,7 +317,15 @@ Partial Public Class frmCoords
                 textheight = Gfx.MeasureString(Note, smFont).Height / 2
                 Gfx.DrawString(Note, smFont, SRbrush1, X1 - textwidth, Y2)
             End If
+            SRbrush1.Dispose()
+            smFont.Dispose()
         Catch ex As Exception
+        Finally
+            If Gfx IsNot Nothing Then Gfx.Dispose()
+            dspFont.Dispose()
+            SRbrush.Dispose()
+            Lbrush.Dispose()
+            legPen.Dispose()
         End Try
     End Sub
 
