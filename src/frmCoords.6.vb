@@ -186,7 +186,7 @@ MISSREF:
                     Else
                         For i As Integer = 1 To 4
                             FileWrite &= RadToDeg(ManCoordsX(i)) & ", " & RadToDeg(ManCoordsY(i))
-                            If i < 4 Then FileWrite &= vbNewLine
+                            FileWrite &= vbNewLine
                         Next
                     End If
                     ' AllocWPTs gets the legs in layout 6. AllocGPX gets the corner lines followed
