@@ -378,6 +378,9 @@ Partial Public Class frmCoords
             pdfWriter.ShowingText(1, pHorizontal, Height - 110, "Total Search Track Miles: " & Area & "nm", clsPdfWriter.pdfTrueTypeFonts.TT_Arial, 12, Drawing.Color.Black, clsPdfWriter.pdfTextAlign.pdfAlignLeft, 0)
         End If
 
+        g.Dispose()
+        drFontOnePara.Dispose()
+        drFontTwoPara.Dispose()
         Me.Cursor = Cursors.Default
 
         'Generate pdf
@@ -394,6 +397,7 @@ Partial Public Class frmCoords
         ' With a file as FileName, the .NET Framework default of shell execute opens it in the
         ' associated PDF viewer.
         myProcess.Start()
+        myProcess.Dispose()
         pdfWriter = Nothing
 
     End Sub
