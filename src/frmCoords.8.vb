@@ -147,7 +147,7 @@ Partial Public Class frmCoords
             Else
                 ' The area is πr², so the radius is √(A/π). For example, an area of 314 gives a
                 ' radius of about 10.
-                If CoordType > 3 Then SearchRadius = Format(Sqrt(Val(lblArea.Text) / Math.PI), "###,###,###.##")
+                If CoordType > 3 Then SearchRadius = Format(Sqrt(Val(Replace(lblArea.Text, System.Globalization.CultureInfo.CurrentCulture.NumberFormat.NumberGroupSeparator, "")) / Math.PI), "###,###,###.##")
             End If
             ' Legs are counted only for a positive spacing on a non-bounded pattern.
             If TrkSpace > 0 And Not Bounded Then
@@ -197,6 +197,7 @@ Partial Public Class frmCoords
         Dim rectTest As New Rectangle(0, 0, pnlNew.Width, pnlNew.Height)
         lgbrBackColor1 = New LinearGradientBrush(rectTest, Color.SteelBlue, Color.LightSteelBlue, 45)
         e.Graphics.FillRectangle(lgbrBackColor1, 0, 0, pnlNew.Width, pnlNew.Height)
+        lgbrBackColor1.Dispose()
 
     End Sub
 
@@ -204,9 +205,6 @@ Partial Public Class frmCoords
     Private Sub cmbNewSearch_SelectedIndexChanged( _
   ByVal sender As System.Object, ByVal e As System.EventArgs) _
   Handles cmbNewSearch.SelectedIndexChanged
-
-        Dim pn As New Pen(Brushes.Black) With {.Width = 1.0F}
-        Dim myDotFont As New Font("Arial", 7)
 
         btnBuild.Text = "Build"
         btnCancel.Text = "Cancel"
