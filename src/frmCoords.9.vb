@@ -141,6 +141,9 @@ Partial Public Class frmCoords
             .DrawString("Datum", smallFont, Brushes.LightSteelBlue, TextX, TextY)
             .DrawString("Datum", smallFont, Brushes.Black, TextX, TextY)
         End With
+        MyGraph.Dispose()
+        SmallPen.Dispose()
+        smallFont.Dispose()
     End Sub
 
     Private Sub btnClear_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnCancel.Click
@@ -248,6 +251,9 @@ Partial Public Class frmCoords
             .DrawString("4", smallFont, Brushes.LightSteelBlue, TextX, TextY)
             .DrawString("4", smallFont, Brushes.Black, TextX, TextY)
         End With
+        MyGraph.Dispose()
+        SmallPen.Dispose()
+        smallFont.Dispose()
     End Sub
 
     Private Sub gridManual_CellEndEdit(ByVal sender As System.Object, ByVal e As System.Windows.Forms.DataGridViewCellEventArgs) Handles gridManual.CellEndEdit
