@@ -11,7 +11,6 @@ Partial Public Class frmDriftPlan
     Public Sub PDFPlot()
         Dim PDF As New clsPDFWriter, FormHeight, FormWidth As Integer, PageTop, LineHspace As Single
         Dim ForecastDTG As DateTime
-        Dim FormGraphics As Graphics = CreateGraphics()
         With PDF
             .CommentFile = False
             .pdfTitle = "Oceanic Drift Plot" 'Document Title
@@ -65,7 +64,7 @@ Partial Public Class frmDriftPlan
             .ShowingText(1, LineHspace, PageTop, lblTarget.Text, clsPdfWriter.pdfTrueTypeFonts.TT_Arial, 12, Color.Black, clsPdfWriter.pdfTextAlign.pdfAlignLeft, 0)
             ' Val returns 0 for an empty mask, so the forecast time is only worked out when an LKP
             ' date has been entered.
-            If Val(txtLKPDTG.Text) > 0 Then
+            If Val(txtLKPDTG.Text) > 0 AndAlso IsDate(txtLKPDTG.Text) Then
                 ForecastDTG = txtLKPDTG.Text
                 ' Hours are converted to minutes so fractional drift times work, e.g. 1.5 hrs adds
                 ' 90 minutes to the LKP time.
