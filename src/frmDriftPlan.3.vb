@@ -90,6 +90,7 @@ Partial Public Class frmDriftPlan
         If SaveFileDialog1.ShowDialog = Windows.Forms.DialogResult.OK Then
             ' Append is False, so an existing file of the same name is overwritten.
             plotFile = My.Computer.FileSystem.OpenTextFileWriter(SaveFileDialog1.FileName, False)
+            Try
             Select Case CalcType
                 Case 1
                     'All text for the asthetics in presenting the data and plot information for the oceanic drift plot calculations
@@ -100,7 +101,7 @@ Partial Public Class frmDriftPlan
                         plotFile.WriteLine("Calculation Type: Oceanic Drifted Route")
                     End If
                     plotFile.WriteLine("Drifted Target Type: " & lblTarget.Text)
-                    If Val(DisplayDTG) > 0 Then
+                    If DisplayDTG > Date.MinValue Then
                         plotFile.WriteLine("Data Valid for: " & Format(DisplayDTG, "dd MMM yyyy HHmm") & " UTC (" & txtHrs.Text & " hours of Drift)" & VbCrLf)
                     Else
                         plotFile.WriteLine("Data Valid for: " & txtHrs.Text & "hr Drift Position - (LKP DTG not available)" & VbCrLf)
@@ -137,13 +138,13 @@ Partial Public Class frmDriftPlan
                         plotFile.WriteLine("9. Route Datum 2: " & Latitude(6) & " " & Longitude(6))
                         plotFile.WriteLine("10. Sea Current Position: " & Latitude(7) & " " & Longitude(7) & "; BD:" & PlotBrg(5) & "/" & PlotDist(5))
                         If chkWC.Checked Then
-                            plotFile.WriteLine("11. Wind Current Position: " & Latitude(7) & " " & Longitude(7) & "; BD:" & PlotBrg(6) & "/" & PlotDist(6))
+                            plotFile.WriteLine("11. Wind Current Position: " & Latitude(8) & " " & Longitude(8) & "; BD:" & PlotBrg(6) & "/" & PlotDist(6))
                         Else
                             plotFile.WriteLine("11. Wind Current Position: Not Applied")
                         End If
-                        plotFile.WriteLine("12. Leeway Drift Left Position: " & Latitude(8) & " " & Longitude(8) & "; BD:" & PlotBrg(7) & "/" & PlotDist(7))
-                        plotFile.WriteLine("13. Leeway Drift Right Position: " & Latitude(9) & " " & Longitude(9) & "; BD:" & PlotBrg(8) & "/" & PlotDist(8))
-                        plotFile.WriteLine("14. Search Area Datum Position: " & Latitude(10) & " " & Longitude(10) & "; BD:" & PlotBrg(9) & "/" & PlotDist(9))
+                        plotFile.WriteLine("12. Leeway Drift Left Position: " & Latitude(9) & " " & Longitude(9) & "; BD:" & PlotBrg(7) & "/" & PlotDist(7))
+                        plotFile.WriteLine("13. Leeway Drift Right Position: " & Latitude(10) & " " & Longitude(10) & "; BD:" & PlotBrg(8) & "/" & PlotDist(8))
+                        plotFile.WriteLine("14. Search Area Datum Position: " & Latitude(11) & " " & Longitude(11) & "; BD:" & PlotBrg(9) & "/" & PlotDist(9))
                         plotFile.WriteLine("15. Search Radius: " & CStr(SearchRadius(2)))
                         plotFile.WriteLine("16. Search Area SQNM: " & CStr(Int(SearchRadius(2) ^ 2 * Math.PI)))
                         plotFile.WriteLine("Note: All Bearings & Distances (BD) are referenced from the Route Datum 2 coordinates (9)")
@@ -207,7 +208,7 @@ Partial Public Class frmDriftPlan
                     plotFile.WriteLine("TARGET: " & Space(25 - Len("TARGET: ")) & lblTarget.Text)
                     plotFile.WriteLine("LKP: " & Space(25 - Len("LKP: ")) & txtLat.Text & cmbLat.Text & "  " & txtLong.Text & cmbLong.Text)
                     plotFile.WriteLine("LKP DTG: " & Space(25 - Len("LKP DTG: ")) & txtLKPDTG.Text & " UTC")
-                    If Val(DisplayDTG) > 0 Then
+                    If DisplayDTG > Date.MinValue Then
                         plotFile.WriteLine("Data Valid for: " & Space(25 - Len("Data Valid for: ")) & Format(DisplayDTG, "dd MMM yyyy HHmm") & " UTC (" & txtHrs.Text & " hours of Drift)" & VbCrLf)
                     Else
                         plotFile.WriteLine("Data Valid for: " & Space(25 - Len("Data Valid for: ")) & txtHrs.Text & "hr Drift Position - (LKP DTG not available)" & VbCrLf)
@@ -253,7 +254,7 @@ Partial Public Class frmDriftPlan
                         plotFile.WriteLine("Search Area Radius: " & Space(25 - Len("Search Area Radius: ")) & CStr(SearchRadius(2)))
                         plotFile.WriteLine("Search Area Size (SQNM): " & Space(25 - Len("Search Area Size (SQNM): ")) & Format((SearchRadius(2) ^ 2) * Math.PI, "#,###,###"))
                         plotFile.WriteLine("Target Drift: " & Space(25 - Len("Target Drift: ")) & CStr(DriftLine(1)) & " deg ~ " & CStr(DriftDist(2)) & " nm")
-                        plotFile.WriteLine("Rate of Drift: " & Space(25 - Len("Rate of Drift: ")) & CStr(DriftLine(1)) & " deg @ " & Format(DriftDist(1) / Val(txtHrs.Text), "#0.##") & " kts" & vbCrLf)
+                        plotFile.WriteLine("Rate of Drift: " & Space(25 - Len("Rate of Drift: ")) & CStr(DriftLine(1)) & " deg @ " & Format(DriftDist(2) / Val(txtHrs.Text), "#0.##") & " kts" & vbCrLf)
 
                         plotFile.WriteLine("-----------------------------------------------")
                         plotFile.WriteLine("Combined Datum Area; ")
@@ -267,6 +268,9 @@ Partial Public Class frmDriftPlan
                     '================================================================================================================
                     plotFile.Close()
             End Select
+            Finally
+                plotFile.Close()
+            End Try
             ' This is only reached after OK, once the file has been written and closed.
             MsgBox("Your Drift Plot file has been created.", MsgBoxStyle.Information, "Drift Plot")
             btnFocus.Focus()
