@@ -179,7 +179,7 @@ Partial Public Class frmDriftPlan
                     SaveFileDialog1.FileName = PlotDesc
                     If SaveFileDialog1.ShowDialog() = System.Windows.Forms.DialogResult.OK Then
                         ' Passing False overwrites an existing file instead of appending to it.
-                        Dim objWriter As System.IO.StreamWriter = My.Computer.FileSystem.OpenTextFileWriter(SaveFileDialog1.FileName, False)
+                        Using objWriter As System.IO.StreamWriter = My.Computer.FileSystem.OpenTextFileWriter(SaveFileDialog1.FileName, False)
                         objWriter.WriteLine("Maritime Drift Plot")
                         ' File layout: title, PlotType, a radius and a position for each datum,
                         ' two "blank" lines for a single datum, the drift line points, then
@@ -257,6 +257,7 @@ Partial Public Class frmDriftPlan
                         objWriter.WriteLine(X)
 
                         objWriter.Close()
+                        End Using
                         MsgBox("Your Mapping file has been created.", vbInformation, "SAR Calculator")
                     End If
                 Case = 2
@@ -266,7 +267,7 @@ Partial Public Class frmDriftPlan
                     SaveFileDialog1.RestoreDirectory = True
                     SaveFileDialog1.FileName = PlotDesc
                     If SaveFileDialog1.ShowDialog() = System.Windows.Forms.DialogResult.OK Then
-                        Dim objWriter As System.IO.StreamWriter = My.Computer.FileSystem.OpenTextFileWriter(SaveFileDialog1.FileName, False)
+                        Using objWriter As System.IO.StreamWriter = My.Computer.FileSystem.OpenTextFileWriter(SaveFileDialog1.FileName, False)
                         objWriter.WriteLine("Coastal Drift Plot")
                         objWriter.WriteLine(PlotType)
 
@@ -323,6 +324,7 @@ Partial Public Class frmDriftPlan
                         objWriter.WriteLine(X)
 
                         objWriter.Close()
+                        End Using
                         MsgBox("Your Mapping file has been created.", vbInformation, "SAR Calculator")
                     End If
             End Select
@@ -399,9 +401,9 @@ Partial Public Class frmDriftPlan
         month = Format(TDate.Month, "00")
         year = Format(TDate.Year, "0000")
 
-        ' Only the day of the month is compared with the UTC date. On a match the current UTC hhmm
+        ' The whole date is compared with the UTC date. On a match the current UTC hhmm
         ' is used, otherwise 0000.
-        If TDate.Day = Date.UtcNow.Day Then
+        If TDate.Date = Date.UtcNow.Date Then
             hhmm = Format(Date.UtcNow.Hour, "00") & Format(Date.UtcNow.Minute, "00")
         Else
             hhmm = "0000"
