@@ -298,7 +298,7 @@ Partial Public Class frmDriftPlan
         ' k is 1 on the first pass and 3 on the second, so each start position uses two DriftDist
         ' slots.
         DriftDist(k) = DistRadtoNM(Distance(PtLat(j), DatumLat(Q + 1), PtLon(j), DatumLong(Q + 1)))
-        DriftDist(k + 1) = Format(DriftDist(1) / Val(Hours), "##.##")
+        DriftDist(k + 1) = Format(DriftDist(k) / Val(Hours), "##.##")
 
         ' Slots Q*5 to Q*5+4 hold the bearing and distance from the start to each of the five
         ' derived points, in the same order as Latitude.
