@@ -23,7 +23,6 @@ Partial Public Class frmDriftPlan
         Dim DTG1, DTG2, DTG3 As Date, DTGDif, drHrs As Single
         Dim X, X1 As Integer
         Dim HalfX As Integer
-        Dim Graph As Graphics
         Dim sWpt As String
         Dim Lat As Double, ARadius As Integer
         Dim LatD(), LongD() As Double
@@ -36,7 +35,6 @@ Partial Public Class frmDriftPlan
 
         ' Start a new PDF document
         Dim pdf As New clsPdfWriter
-        Graph = CreateGraphics()
 
         '-------------------------
 
@@ -79,7 +77,7 @@ Newpage:
             '-------Print Main Headings
             If STA Then
                 .ShowingText(PageNo, LMargin, A4 - 45, "Harbour Rescue Academy", clsPdfWriter.pdfTrueTypeFonts.TT_Arial_Bold, 9, Color.Black, clsPdfWriter.pdfTextAlign.pdfAlignLeft, 0)
-                .ShowingText(PageNo, LMargin, 40, "Worksheet 1", clsPdfWriter.pdfTrueTypeFonts.TT_Arial, 9, Color.Black, clsPdfWriter.pdfTextAlign.pdfAlignLeft, 0)
+                .ShowingText(PageNo, LMargin, 40, "Worksheet 1", clsPdfWriter.pdfTrueTypeFonts.TT_Arial, 9, Color.Black, clsPdfWriter.pdfTextAlign.pdfCenter, 0)
             Else
                 .ShowingText(PageNo, LMargin, A4 - 45, "Worksheet 1", clsPdfWriter.pdfTrueTypeFonts.TT_Arial_Bold, 9, Color.Black, clsPdfWriter.pdfTextAlign.pdfAlignLeft, 0)
             End If
@@ -289,6 +287,7 @@ Closer:
             Process.StartInfo = StartInfo
             ' With the default shell execute, a document path opens in its associated viewer.
             Process.Start()
+            Process.Dispose()
         End With
 
     End Sub
