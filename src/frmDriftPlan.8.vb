@@ -51,7 +51,6 @@ Partial Public Class frmDriftPlan
         Dim Hgt As Integer = 842
         Dim FName As String
         Dim Pdf As New clsPdfWriter      ' Create PDF document object
-        Dim G As Graphics = Me.CreateGraphics
 
         With Pdf
             .CommentFile = False
@@ -74,12 +73,12 @@ Partial Public Class frmDriftPlan
             .LineHorizontal(CurrentPage, Wid - 50, Hgt - 50, Wid - 100, Color.Black, 0)
             If STA Then
                 .ShowingText(CurrentPage, 50, Hgt - 45, "Example Rescue Academy", clsPdfWriter.pdfTrueTypeFonts.TT_Arial_Bold, 9, Color.Black, clsPdfWriter.pdfTextAlign.pdfAlignLeft, 0)
-                .ShowingText(CurrentPage, 50, 40, "Worksheet 1", clsPdfWriter.pdfTrueTypeFonts.TT_Arial, 9, Color.Black, clsPdfWriter.pdfTextAlign.pdfAlignLeft, 0)
+                .ShowingText(CurrentPage, 50, 40, "Worksheet 1     Created: " & Date.Today, clsPdfWriter.pdfTrueTypeFonts.TT_Arial, 9, Color.Black, clsPdfWriter.pdfTextAlign.pdfAlignLeft, 0)
             Else
                 .ShowingText(CurrentPage, 50, Hgt - 45, "Worksheet 1", clsPdfWriter.pdfTrueTypeFonts.TT_Arial_Bold, 9, Color.Black, clsPdfWriter.pdfTextAlign.pdfAlignLeft, 0)
             End If
             .ShowingText(CurrentPage, 60, Hgt - 45, "SAR Calculator", clsPdfWriter.pdfTrueTypeFonts.TT_Arial, 9, Color.Black, clsPdfWriter.pdfTextAlign.pdfAlignRight, 0)
-            .ShowingText(CurrentPage, 50, 40, "Created: " & Date.Today, clsPdfWriter.pdfTrueTypeFonts.TT_Arial, 9, Color.Black, clsPdfWriter.pdfTextAlign.pdfAlignLeft, 0)
+            If Not STA Then .ShowingText(CurrentPage, 50, 40, "Created: " & Date.Today, clsPdfWriter.pdfTrueTypeFonts.TT_Arial, 9, Color.Black, clsPdfWriter.pdfTextAlign.pdfAlignLeft, 0)
             ' PageCount is fixed at 1, so the footer always reads "Page: 1 of 1".
             .ShowingText(CurrentPage, 35, 40, "Page: " & CurrentPage & " of " & .PageCount, clsPdfWriter.pdfTrueTypeFonts.TT_Arial, 9, Color.Black, clsPdfWriter.pdfTextAlign.pdfAlignRight, 0)
         End With
@@ -177,8 +176,10 @@ Partial Public Class frmDriftPlan
             .ShowingText(1, Eps, N - 210, TGuide & " deg @ " & SSa & "kts", clsPdfWriter.pdfTrueTypeFonts.TT_Arial, 11, Color.Black, clsPdfWriter.pdfTextAlign.pdfAlignLeft, 0)
             If PlotType = 2 Then
                 ' Uses the remaining hours rather than the full drift time.
-                SSa = Format(DriftDist(2) / DDatum, "#0.##")
-                .ShowingText(1, ColMid, N - 210, TGuide & " deg  @  " & SSa & "kts", clsPdfWriter.pdfTrueTypeFonts.TT_Arial, 11, Color.Black, clsPdfWriter.pdfTextAlign.pdfAlignLeft, 0)
+                If DDatum <> 0 Then
+                    SSa = Format(DriftDist(2) / DDatum, "#0.##")
+                    .ShowingText(1, ColMid, N - 210, TGuide & " deg  @  " & SSa & "kts", clsPdfWriter.pdfTrueTypeFonts.TT_Arial, 11, Color.Black, clsPdfWriter.pdfTextAlign.pdfAlignLeft, 0)
+                End If
             End If
             ' *****************************************************************
             ' *** Write Datum Box
