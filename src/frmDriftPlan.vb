@@ -99,7 +99,7 @@ Partial Public Class frmDriftPlan
         'ADD CREATED DATE AT BOTTOM LEFT OF PAGE
         If STA Then
             e.Graphics.DrawString("Coastline Skills Institute", Body_Font_B, Brushes.Black, Left, Top + 15 - Calc_Height)
-            e.Graphics.DrawString("Worksheet 1", Body_Font, Brushes.Black, Left, Bottom + usableHeight + 5)
+            e.Graphics.DrawString("Worksheet 1", Body_Font, Brushes.Black, Left, Bottom + usableHeight + 5 + Calc_Height)
         Else
             e.Graphics.DrawString("Worksheet 1", Body_Font_B, Brushes.Black, Left, Top + 15 - Calc_Height)
         End If
@@ -124,7 +124,7 @@ Partial Public Class frmDriftPlan
                 Row = Top + 20
                 Column = usableWidth / 2 + Left
                 If PlotType = 1 Then
-                    e.Graphics.DrawString("OCEANIC DRIFT PLOT {Drifted Datum}", Body_Font_B, Brushes.Black, (Column - Calc_Width), (Row + Calc_Height))
+                    e.Graphics.DrawString("OCEANIC DRIFT PLOT {Drifted Datum}", MainTitle_Font, Brushes.Black, (Column - Calc_Width), (Row + Calc_Height))
                 Else
                     e.Graphics.DrawString("OCEANIC DRIFT PLOT {Drifted Route}", MainTitle_Font, Brushes.Black, (Column - Calc_Width), (Row + Calc_Height))
                 End If
@@ -377,8 +377,8 @@ Partial Public Class frmDriftPlan
 
                 'route drift add additional information to Def bounded area
                 If PlotType = 2 Then
-                    ' If reading or converting either route DTG throws, the valid-for line is not
-                    ' drawn and DriftHrs2 keeps its default of 0.
+                    ' If reading or converting either route DTG throws, the valid-for line notes that
+                    ' the route DTG is not available and DriftHrs2 uses the drift hours less any leg time found.
                     Try
                         'calculate how many hours betweeen Drift Route DTGs
                         DRteDTG1 = DRteDTG(1)
@@ -398,6 +398,8 @@ Partial Public Class frmDriftPlan
                         DateTmp = DateAdd(DateInterval.Minute, DriftHrs * 60, DateTmp)   'CONVERT TO HOURLY DTG
                         e.Graphics.DrawString(Format(DateTmp, "dd MMM yyyy HHmm") & " UTC (" & Format(DriftHrs, "###.#") & " hours of Drift)", TopHead_Font, Brushes.Black, Col_Mid, Row + 90)
                     Catch ex As Exception
+                        DriftHrs2 = Val(txtHrs.Text) - DRteDTGDiff
+                        e.Graphics.DrawString(txtHrs.Text & "hr Drift Position - (Route DTG not available)", TopHead_Font, Brushes.Black, Col_Mid, Row + 90)
                     End Try
                 End If
 
@@ -499,6 +501,8 @@ Partial Public Class frmDriftPlan
                 Ldx = 0
                 Bdx = 0
         End Select
+        Title_Font.Dispose() : TopHead_Font.Dispose() : Head_Font.Dispose() : Sub_Font.Dispose()
+        Body_Font.Dispose() : Body_Font_B.Dispose() : MainTitle_Font.Dispose()
 
     End Sub
 
