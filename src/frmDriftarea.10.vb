@@ -104,9 +104,9 @@ Partial Public Class frmDriftarea
         Dim myMonth As String = Format(dtTarget.Value.Month, "00")
         Dim MyYear As String = Format(dtTarget.Value.Year, "0000")
         Dim myNow As String
-        ' Only the day of the month is compared with the current UTC day. When it matches, the
+        ' The selected date is compared with the current UTC date. When it matches, the
         ' current UTC time fills HHMM; otherwise the time is 0000.
-        If dtTarget.Value.Day <> DateTime.UtcNow.Day Then
+        If dtTarget.Value.Date <> DateTime.UtcNow.Date Then
             myNow = "0000"
         Else
             myNow = Format(DateTime.UtcNow.Hour, "00") & Format(DateTime.UtcNow.Minute, "00")
@@ -131,7 +131,7 @@ Partial Public Class frmDriftarea
         Dim myMonth As String = Format(dtTarget.Value.Month, "00")
         Dim MyYear As String = Format(dtTarget.Value.Year, "0000")
         Dim myNow As String
-        If dtTarget.Value.Day <> DateTime.UtcNow.Day Then
+        If dtTarget.Value.Date <> DateTime.UtcNow.Date Then
             myNow = "0000"
         Else
             myNow = Format(DateTime.UtcNow.Hour, "00") & Format(DateTime.UtcNow.Minute, "00")
