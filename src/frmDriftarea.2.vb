@@ -484,6 +484,14 @@ Partial Public Class frmDriftarea
 
         End Select
 
+        MyFontHead.Dispose()
+        MyFontHead2.Dispose()
+        MyFontsub.Dispose()
+        MyFontSub2.Dispose()
+        mysmallfont.Dispose()
+        mysmallfont2.Dispose()
+        myfontbig.Dispose()
+
     End Sub
 
 #End Region
