@@ -17,7 +17,6 @@ Partial Public Class frmDriftarea
         Dim strText As String
         Dim blnResult As Boolean
         Dim intI, intA As Integer
-        Dim g As Graphics
         Dim vI, intH, intmax As Integer
         Dim strHdg As String
         Dim sngY, sngX As Single
@@ -26,7 +25,6 @@ Partial Public Class frmDriftarea
         Dim strLong, strLat As String
         Dim ptmStart, ptmStop As Single
 
-        g = CreateGraphics()
 
         'Declare Variables - PDF File
         Dim intWidth As Integer = 595 'A4 Width
