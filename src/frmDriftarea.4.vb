@@ -81,7 +81,7 @@ Partial Public Class frmDriftarea
                         JSF.WriteLine("Calculation Type: Oceanic Drifted Route")
                     End If
                     JSF.WriteLine("Drifted Target Type: " & lblTarget.Text)
-                    If Val(LKPDTG) > 0 Then 'put LKP DTG plus hours
+                    If LKPDTG <> Date.MinValue Then 'put LKP DTG plus hours
                         JSF.WriteLine("Data Valid for: " & Format(LKPDTG, "dd MMM yyyy HHmm") & " UTC (" & txtHrs.Text & " hours of Drift)" & vbNewLine)
                     Else
                         JSF.WriteLine("Data Valid for: " & txtHrs.Text & "hr Drift Position - (LKP DTG not available)" & vbNewLine)
