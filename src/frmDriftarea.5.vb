@@ -158,6 +158,7 @@ Partial Public Class frmDriftarea
     Dim FileName As String
     Dim PlotSta As Double
     Dim TempCoords As Double
+    Dim OpenWriter As System.IO.StreamWriter = Nothing
     Select Case CalcType
       Case 1
         If PlotType = 1 Then
@@ -185,6 +186,7 @@ Partial Public Class frmDriftarea
             Dim MyFile2 As System.IO.StreamWriter
             If .ShowDialog = Windows.Forms.DialogResult.OK Then
               MyFile2 = My.Computer.FileSystem.OpenTextFileWriter(SaveFileDialog1.FileName, False)
+              OpenWriter = MyFile2
               MyFile2.WriteLine("Maritime Drift Plot")
               MyFile2.WriteLine(PlotType)
               ' The oceanic datum centres sit at index 5 for the first datum and 11 for the
@@ -274,6 +276,7 @@ Partial Public Class frmDriftarea
             If .ShowDialog = Windows.Forms.DialogResult.OK Then
               Dim MyFile2 As System.IO.StreamWriter
               MyFile2 = My.Computer.FileSystem.OpenTextFileWriter(SaveFileDialog1.FileName, False)
+              OpenWriter = MyFile2
               MyFile2.WriteLine("Coastal Drift Plot")
               MyFile2.WriteLine(PlotType)
 
@@ -336,6 +339,12 @@ Partial Public Class frmDriftarea
           End With
       End Select
     Catch ex As Exception
+      If OpenWriter IsNot Nothing Then
+        Try
+          OpenWriter.Close()
+        Catch
+        End Try
+      End If
       MsgBox("An error has occured generating the Mapping file.", MsgBoxStyle.Critical, "SAR Calculator")
     End Try
 
