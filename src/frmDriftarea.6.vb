@@ -264,7 +264,7 @@ Partial Public Class frmDriftarea
                 DatumLong(lop + 1) = lon1
                 DriftLine(lop + 1) = Format(BrgPtToPt(LLatDD(LoopCount), DatumLat(lop + 1), LLonDD(LoopCount), DatumLong(lop + 1)), "000")
                 DriftDist(d) = DistRadtoNM(Distance(LLatDD(LoopCount), DatumLat(lop + 1), LLonDD(LoopCount), DatumLong(lop + 1)))
-                DriftDist(d + 1) = Format(DriftDist(1) / Val(LKPtime), "##.##")
+                DriftDist(d + 1) = Format(DriftDist(d) / Val(LKPtime), "##.##")
                 '5 plot lines needed
                 PlotBrg(lop * 5 + 0) = Format(BrgPtToPt(LLatDD(LoopCount), LLatDD(LoopCount + 1), LLonDD(LoopCount), LLonDD(LoopCount + 1)), "000")
                 PlotBrg(lop * 5 + 1) = Format(BrgPtToPt(LLatDD(LoopCount), LLatDD(LoopCount + 2), LLonDD(LoopCount), LLonDD(LoopCount + 2)), "000")
