@@ -9,7 +9,6 @@ Partial Public Class frmDriftarea
     ''' </summary>
     Public Sub PDFRoutePlot()
         Dim MyPDF As New clsPdfWriter
-        Dim PlotDC As Graphics
         Dim Page As Integer
         Dim LineTop, LineCent As Single
         Dim LineTxt As String
@@ -27,7 +26,6 @@ Partial Public Class frmDriftarea
         Dim Datum As String
         Dim FileName As String
 
-        PlotDC = Me.CreateGraphics
         ReDim Lats(2)
         ReDim Lons(2)
 
@@ -66,7 +64,7 @@ Partial Public Class frmDriftarea
                 If STA = True Then
                     ' *** Add the Training Header ***
                     .ShowingText(Page, 50, PageHeight - 45, "Harbour Rescue School", clsPdfWriter.pdfTrueTypeFonts.TT_Arial_Bold, 9, Color.Black, clsPdfWriter.pdfTextAlign.pdfAlignLeft, 0)
-                    .ShowingText(Page, 50, 40, "Worksheet 1", clsPdfWriter.pdfTrueTypeFonts.TT_Arial, 9, Color.Black, clsPdfWriter.pdfTextAlign.pdfAlignLeft, 0)
+                    .ShowingText(Page, 50, 40, "Worksheet 1", clsPdfWriter.pdfTrueTypeFonts.TT_Arial, 9, Color.Black, clsPdfWriter.pdfTextAlign.pdfCenter, 0)
                 Else
                     ' *** Add Worksheet 1 ***
                     .ShowingText(Page, 50, PageHeight - 45, "Worksheet 1", clsPdfWriter.pdfTrueTypeFonts.TT_Arial_Bold, 9, Color.Black, clsPdfWriter.pdfTextAlign.pdfAlignLeft, 0)
@@ -341,6 +339,7 @@ Partial Public Class frmDriftarea
             ' The PDF path is started as a document, so Windows opens it with whatever program is
             ' associated with .pdf. With no association, Start throws.
             proc.Start()
+            proc.Dispose()
 
 
         End With
