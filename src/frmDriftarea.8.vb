@@ -165,8 +165,8 @@ Partial Public Class frmDriftarea
 
                 'Convert incoming values to radians in preparation
                 If boolzero = True Then
-                    FinalLat = LatInRad(1)
-                    FinalLon = LonInRad(1)
+                    FinalLat = LatInRad(j + 1)
+                    FinalLon = LonInRad(j + 1)
                 Else
                     ' The second leg's speed is a linear function of the entered speed, using
                     ' LR(0) as slope and LR(1) as offset. Its bearing also goes through RevBrg,
