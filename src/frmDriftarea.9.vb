@@ -10,7 +10,6 @@ Partial Public Class frmDriftarea
   ''' </summary>
   Public Sub PDFCotPlot()
     Dim PDF As New clsPdfWriter
-    Dim g As Graphics = Me.CreateGraphics
     Dim dblOrigin(2) As Double
     Dim dblTarget(2) As Double
     Dim pagewidth As Integer = 595
@@ -61,12 +60,12 @@ Partial Public Class frmDriftarea
 
     If STA Then
       PDF.ShowingText(Page, 50, pageheight - 45, "Northwind Rescue School", clsPdfWriter.pdfTrueTypeFonts.TT_Arial_Bold, 9, Color.Black, clsPdfWriter.pdfTextAlign.pdfAlignLeft, 0)
-      PDF.ShowingText(Page, 50, 40, "Worksheet 1", clsPdfWriter.pdfTrueTypeFonts.TT_Arial, 9, Color.Black, clsPdfWriter.pdfTextAlign.pdfAlignLeft, 0)
+      PDF.ShowingText(Page, 50, 40, "Worksheet 1    Created: " & Date.Today, clsPdfWriter.pdfTrueTypeFonts.TT_Arial, 9, Color.Black, clsPdfWriter.pdfTextAlign.pdfAlignLeft, 0)
     Else
       PDF.ShowingText(Page, 50, pageheight - 45, "Worksheet 1", clsPdfWriter.pdfTrueTypeFonts.TT_Arial_Bold, 9, Color.Black, clsPdfWriter.pdfTextAlign.pdfAlignLeft, 0)
     End If
     PDF.ShowingText(Page, 60, pageheight - 45, "SAR Calculator", clsPdfWriter.pdfTrueTypeFonts.TT_Arial, 9, Color.Black, clsPdfWriter.pdfTextAlign.pdfAlignRight, 0)
-    PDF.ShowingText(Page, 50, 40, "Created: " & Date.Today, clsPdfWriter.pdfTrueTypeFonts.TT_Arial, 9, Color.Black, clsPdfWriter.pdfTextAlign.pdfAlignLeft, 0)
+    If Not STA Then PDF.ShowingText(Page, 50, 40, "Created: " & Date.Today, clsPdfWriter.pdfTrueTypeFonts.TT_Arial, 9, Color.Black, clsPdfWriter.pdfTextAlign.pdfAlignLeft, 0)
     PDF.ShowingText(Page, 35, 40, "Page: " & Page & " of " & PDF.PageCount, clsPdfWriter.pdfTrueTypeFonts.TT_Arial, 9, Color.Black, clsPdfWriter.pdfTextAlign.pdfAlignRight, 0)
     ' End of Header
 
@@ -133,6 +132,7 @@ Partial Public Class frmDriftarea
         PDF.ShowingText(Page, xDat, yOur - (20 * 3), Format(DD, "dd MMM yyyy HHmm") & " UTC (" & Format(hrs, "###.#") & " hours of Drift)", clsPdfWriter.pdfTrueTypeFonts.TT_Arial, 12, Color.Black, clsPdfWriter.pdfTextAlign.pdfAlignLeft, 0)
 
       Catch ex As Exception
+        PDF.ShowingText(Page, xDat, yOur - (20 * 3), txtHrs.Text & "hr Drift Position - (Route DTG not available)", clsPdfWriter.pdfTrueTypeFonts.TT_Arial, 11, Color.Black, clsPdfWriter.pdfTextAlign.pdfAlignLeft, 0)
       End Try
     End If
 
@@ -192,7 +192,7 @@ Partial Public Class frmDriftarea
     If PlotType = 2 Then
       ' The second column's rate uses only the second waypoint's drift hours, not the full hours.
       ' For example, 9nm over 4.5 hours gives "2".
-      bsp = Format(DriftDist(2) / DtaVal, "#0.##")
+      If DtaVal <> 0 Then bsp = Format(DriftDist(2) / DtaVal, "#0.##") Else bsp = "--"
       PDF.ShowingText(1, xOur2, yOur - (20 * 10.5), faz & " deg  @  " & bsp & "kts", clsPdfWriter.pdfTrueTypeFonts.TT_Arial, 11, Color.Black, clsPdfWriter.pdfTextAlign.pdfAlignLeft, 0)
     End If
 
@@ -279,6 +279,7 @@ Partial Public Class frmDriftarea
     StartInfo.FileName = File
     p.StartInfo = StartInfo
     p.Start()
+    p.Dispose()
 
     PDF = Nothing
 
