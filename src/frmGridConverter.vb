@@ -63,7 +63,8 @@ Public Class frmGridConverter
             Me.lblGrid.Text = myUTM.Latitude.ToString & "   " & myUTM.Longitude.ToString
 
         Catch ex As System.Exception
-
+            Me.lblGrid.Text = ""
+            MsgBox(ex.Message, MsgBoxStyle.Exclamation, "SAR Calculator")
         End Try
 
     End Sub
@@ -119,7 +120,8 @@ Public Class frmGridConverter
             Me.lblGrid.Text = "Zone: " & Zone & Hemi & ",   " & "E " & Eastings & "   " & "N " & Northings
 
         Catch ex As System.Exception
-
+            Me.lblGrid.Text = ""
+            MsgBox(ex.Message, MsgBoxStyle.Exclamation, "SAR Calculator")
         End Try
 
     End Sub
