@@ -127,7 +127,7 @@ Partial Public Class frmNWM
             ' Estimate the drifted position using:
             '	• Course:  "Bearing of drift" value
             '	• Distance:  travel time multiplied by the drift rate (radians)
-            TwoNMDist = 0.0002908882086657216 * Val(txtKts2.Text * TotalDist(N))
+            TwoNMDist = 0.0002908882086657216 * Val(txtKts2.Text) * TotalDist(N)
             Tpoint = 0.017453292519943295 * Val(txtBrg2.Text)  '0.017453292519943295 is pi/180.
 
             'Convert vessel's starting position to radians.
@@ -299,7 +299,7 @@ Partial Public Class frmNWM
             T = 7
             Q = 5
 
-            If N = 1 And bEvening = False Then
+            If N = 0 And bEvening = False Then
                 V = 2
             End If
             If N = 2 And bEvening = True Then
