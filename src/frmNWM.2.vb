@@ -47,8 +47,6 @@ Partial Public Class frmNWM
         Dim PlotNo As Integer = 1
         Dim DLine As Integer
         Dim pdfDocument As New clsPdfWriter
-        Dim MyGraphic As Graphics
-        MyGraphic = Me.CreateGraphics()
         Dim PageWidth As Integer = 595
         Dim PageHeight As Integer = 842
         Dim SheetNo As String
@@ -74,6 +72,7 @@ Partial Public Class frmNWM
         Dim CoordStr As String
         Dim DecLat, DecLong As Double
         Dim Count1, Count2 As Integer
+        Dim NoHeadings As Boolean
 
         ' A search window adds a second page for the end-of-search datum.
         If SearchWindow = True Then PageCount = 2
@@ -230,6 +229,7 @@ Partial Public Class frmNWM
                 Case 1
 
 
+                    NoHeadings = True
                     For Count1 = 1 To 4
 
                         DLCoords &= modFunctions.BoxCoords(DatumLat(2), DatumLong(2), SearchRadius(2), DriftLine(1), Count1) & vbCrLf
@@ -266,6 +266,11 @@ Partial Public Class frmNWM
 
                 r = r - 390
                 LineRow = 0
+                If NoHeadings Then
+                    LineRow = 2
+                    r = r - 45
+                    X = X + 10
+                End If
 
                 While True
                     DLCoords = strIn.ReadLine
