@@ -16,7 +16,7 @@ Partial Public Class frmNWM
         'Established variables
         Dim VarCount, GetFile, i, GridCount, MapCorner, Deg1, Deg2, BrgDistPos, Deg1Pos, Deg2Pos, grid As Integer
         Dim SaveFileName As String
-        Dim MyMapFile As IO.StreamWriter
+        Dim MyMapFile As IO.StreamWriter = Nothing
         Dim Coastline As String
         Dim Lat, [Long] As Double
 
@@ -342,6 +342,7 @@ Partial Public Class frmNWM
         Catch ex As Exception
             ' Any failure in the dialog, the writing or the geometry shows this one message. Lines
             ' written before the failure stay in the file.
+            If MyMapFile IsNot Nothing Then MyMapFile.Close()
             MsgBox("An error has occured generating the Mapping file.", 16, "SAR Calculator")
         End Try
 
@@ -415,9 +416,9 @@ Partial Public Class frmNWM
         R_Date = Format(inputvar.Day, "00")
         R_Month = Format(inputvar.Month, "00")
         R_Year = Format(inputvar.Year, "0000")
-        ' Only the day of the month is compared with today's UTC day. Any picked date with the
-        ' same day number gets the current UTC hour and minute, and every other date gets 0000.
-        If inputvar.Day = DateTime.UtcNow.Day Then
+        ' The picked date is compared with today's UTC date. A picked date equal to today gets
+        ' the current UTC hour and minute, and every other date gets 0000.
+        If inputvar.Date = DateTime.UtcNow.Date Then
             R_Time = Format(DateTime.UtcNow.Hour, "00") & Format(DateTime.UtcNow.Minute, "00") 'Zulu Time 
         Else
             R_Time = "0000"
