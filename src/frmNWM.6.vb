@@ -487,6 +487,7 @@ NoRoute:
         lblArea.Text = ""
         lblDatum.Text = ""
         mnuSave.Enabled = False
+        mnuSaveAs.Enabled = False
         mnuPrint.Enabled = False
         mnuTxtPlot.Enabled = False
         mnuPDFPlot.Enabled = False
