@@ -34,14 +34,13 @@ Partial Public Class frmNWM
         Dim SDTG, EDTG, daxTime As Date
         Dim WantedHeight, LaneSpg As Single, InitLn As Single
         Dim sDTG_Old As Date
-        Dim LaneLines, lineCount As Integer, mDraw As Graphics
+        Dim LaneLines, lineCount As Integer
         Dim Y As Integer, Xtra As String, Lane1, Lane2 As Single
         Dim StartBrg, EndBrg As Single, Title As String
         Dim scrnHeight, MyLines, iLoop As Integer
         Dim Category As String
         Dim hValue, VValue As Double()
         Dim pdf As New clsPdfWriter
-        mDraw = Me.CreateGraphics
         ReDim hValue(2), VValue(2)
         ' 595 x 842 points is A4 at 72 points per inch: 210 mm / 25.4 * 72 = 595.3 and 297 mm /
         ' 25.4 * 72 = 841.9.
@@ -226,6 +225,7 @@ Partial Public Class frmNWM
         s.FileName = MyFile
         p.StartInfo = s
         p.Start()
+        p.Dispose()
         'Release the PDF writer
         pdf = Nothing
     End Sub
