@@ -20,9 +20,7 @@ Partial Public Class frmNWM
         Dim dtTime1 As Date
         Dim dblDiff1, dblDiff2 As Single
         Dim strRate As String
-        Dim Graphic As System.Drawing.Graphics
         Dim PDFDoc As New clsPdfWriter 'Assign PdfWriter Class object
-        Graphic = Me.CreateGraphics
         Dim strDrift As String
         Dim PageWidth As Integer = 595
         Dim PageHeight As Integer = 842
@@ -189,14 +187,14 @@ Partial Public Class frmNWM
 
                 ' Val turns the bearing text into a number, and "000" pads it to three digits, so
                 ' 45 prints as "045".
-                strDrift = Format(Val(DriftLine(1)), "000")
+                strDrift = Format(Val(DriftLine(wp)), "000")
                 .ShowingText(PageNum, xPos1, yPos - 190, "Target Drift: ", clsPdfWriter.pdfTrueTypeFonts.TT_Arial, 11, Color.Black, clsPdfWriter.pdfTextAlign.pdfAlignLeft, 0)
                 .ShowingText(PageNum, xPos2, yPos - 190, strDrift & " deg  -  " & DriftDist(wp) & "nm", clsPdfWriter.pdfTrueTypeFonts.TT_Arial, 11, Color.Black, clsPdfWriter.pdfTextAlign.pdfAlignLeft, 0)
                 If PlotType = 2 Or SearchWindow Then
                     ' The second drift column is printed only when the second drift rate is above
                     ' zero.
                     If Val(DriftRate(2)) > 0 Then
-                        .ShowingText(PageNum, xPos3, yPos - 190, strDrift & " deg  -  " & DriftDist(wp2) & "nm", clsPdfWriter.pdfTrueTypeFonts.TT_Arial, 11, Color.Black, clsPdfWriter.pdfTextAlign.pdfAlignLeft, 0)
+                        .ShowingText(PageNum, xPos3, yPos - 190, Format(Val(DriftLine(wp2)), "000") & " deg  -  " & DriftDist(wp2) & "nm", clsPdfWriter.pdfTrueTypeFonts.TT_Arial, 11, Color.Black, clsPdfWriter.pdfTextAlign.pdfAlignLeft, 0)
                     End If
                 End If
 
