@@ -126,7 +126,7 @@ Partial Public Class frmNWM
                 If PlotType = 1 Then
                     e.Graphics.DrawString("1. Target (LKP): ", FntHdr2, Brushes.Black, XPos, YPos + 80)
                 Else
-                    e.Graphics.DrawString("1. Route WPT " & q & ":", FntHdr2, Brushes.Black, XPos, YPos + 80)
+                    e.Graphics.DrawString("1. Route WPT " & ((q - 1) Mod 2 + 1) & ":", FntHdr2, Brushes.Black, XPos, YPos + 80)
                 End If
                 e.Graphics.DrawString("2. Sea Current Position: ", FntHdr2, Brushes.Black, XPos, YPos + 110)
                 e.Graphics.DrawString("3. Wind Current Position: ", FntHdr2, Brushes.Black, XPos, YPos + 140)
@@ -451,6 +451,14 @@ Partial Public Class frmNWM
                     t = 4
                 End If
         End Select
+
+        FntTitle1.Dispose()
+        FntHdr.Dispose()
+        FntTitle2.Dispose()
+        FntHdr2.Dispose()
+        FontL1.Dispose()
+        FontL1B.Dispose()
+        FntTitle3.Dispose()
 
     End Sub
 End Class
