@@ -73,6 +73,9 @@ Partial Public Class frmSrchRad
                 End If
                 i -= 1
             Loop
+            iLen = Len(FileName)
+            MyTitle = Mid(FileName, 1, iLen - 4)
+            Me.Text = MyTitle
             mnuSaveAs.Enabled = True
             BoolDirty = False
             Me.Cursor = Cursors.Default
@@ -93,7 +96,7 @@ Partial Public Class frmSrchRad
                 Dim Extension As Object = System.IO.Path.GetExtension(OpenFileDialog1.FileName)
 
                 ' Any other extension the dialog allows is loaded as a route buffer.
-                If Extension = ".scb" Then
+                If LCase(Extension) = ".scb" Then
                     ' NewWS resets PlotType to 1, so the PlotType tests below see whatever
                     ' OpenFile4 loads.
                     NewWS()
@@ -370,8 +373,8 @@ NoValues:
                 GoTo NoValues
             End If
 
-            If Not CheckLongitude(DatumLong(1), DrteLons(1)) Then Exit Sub
-            If Not CheckLongitude(DatumLong(2), DrteLons(2)) Then Exit Sub
+            If Not CheckLongitude(RadToDeg(DatumLong(1)), DrteLons(1)) Then GoTo NoValues
+            If Not CheckLongitude(RadToDeg(DatumLong(2)), DrteLons(2)) Then GoTo NoValues
 
             If txtLKPDTG.Text = "" Then
                 GoTo NoValues
