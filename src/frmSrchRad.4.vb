@@ -213,6 +213,7 @@ Partial Public Class frmSrchRad
         If Me.SaveFileDialog1.ShowDialog() = System.Windows.Forms.DialogResult.OK Then
             ' False means an existing file is overwritten, not appended to.
             objWriter = My.Computer.FileSystem.OpenTextFileWriter(SaveFileDialog1.FileName, False)
+            Try
 
             Select Case PlotType
                 Case 1
@@ -332,7 +333,9 @@ Partial Public Class frmSrchRad
 
             End Select
 
-            objWriter.Close()
+            Finally
+                objWriter.Close()
+            End Try
 
             MsgBox("Your Search " & PlotName & " file has been created.", MsgBoxStyle.Information, "SAR Calculator")
 
