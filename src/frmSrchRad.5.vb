@@ -7,13 +7,13 @@ Partial Public Class frmSrchRad
     ''' this page.
     ''' </summary>
     Private Sub PrtDoc_PrintPage(sender As Object, e As System.Drawing.Printing.PrintPageEventArgs) Handles PrtDoc.PrintPage
-        Dim LkpFnt As Font = New Font("Aerial", 12, FontStyle.Underline)
-        Dim LkpFntCont As Font = New Font("Aerial", 12, FontStyle.Regular)
-        Dim LkpFntNote As Font = New Font("Aerial", 12, FontStyle.Underline)
-        Dim CaFnt As Font = New Font("Aerial", 11, FontStyle.Regular)
-        Dim HeadFntLight As Font = New Font("Aerial", 9, FontStyle.Regular)
-        Dim HeadFntBold As Font = New Font("Aerial", 9, FontStyle.Bold)
-        Dim PlotTypeFnt As Font = New Font("Aerial", 14, FontStyle.Regular)
+        Dim LkpFnt As Font = New Font("Arial", 12, FontStyle.Underline)
+        Dim LkpFntCont As Font = New Font("Arial", 12, FontStyle.Regular)
+        Dim LkpFntNote As Font = New Font("Arial", 12, FontStyle.Underline)
+        Dim CaFnt As Font = New Font("Arial", 11, FontStyle.Regular)
+        Dim HeadFntLight As Font = New Font("Arial", 9, FontStyle.Regular)
+        Dim HeadFntBold As Font = New Font("Arial", 9, FontStyle.Bold)
+        Dim PlotTypeFnt As Font = New Font("Arial", 14, FontStyle.Regular)
         Dim cx, cy, cwdth As Single
         Dim MyBrush As New SolidBrush(Color.Black)
         Dim LatS As String
@@ -271,5 +271,14 @@ Partial Public Class frmSrchRad
                 Next
                 e.Graphics.DrawString("4) " & LatConv & "   " & LongConv, LkpFntCont, Brushes.Black, cx, cy + 330)
         End Select
+
+        LkpFnt.Dispose()
+        LkpFntCont.Dispose()
+        LkpFntNote.Dispose()
+        CaFnt.Dispose()
+        HeadFntLight.Dispose()
+        HeadFntBold.Dispose()
+        PlotTypeFnt.Dispose()
+        MyBrush.Dispose()
     End Sub
 End Class
