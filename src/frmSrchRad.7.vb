@@ -280,9 +280,9 @@ Partial Public Class frmSrchRad
         myDay = Format(myDate.Day, "00")
         myMonth = Format(myDate.Month, "00")
         Dim myYear As String = Format(myDate.Year, "0000")
-        ' Only the day of the month is compared. On a match the current UTC hour and minute are
+        ' The whole date is compared with today's UTC date. On a match the current UTC hour and minute are
         ' used. Otherwise hr stays Nothing and joins as empty, so the time part is "0000".
-        If myDate.Day = DateTime.UtcNow.Day Then
+        If myDate.Date = DateTime.UtcNow.Date Then
             hr = Format(DateTime.UtcNow.Hour, "00")
             min = Format(DateTime.UtcNow.Minute, "00")
         Else
