@@ -53,6 +53,7 @@ Public Class frmTimeCalculator
         Exit Sub
 L0:
         lblAnswer.Text = "No Result"
+        btnCopy.Enabled = False
         Exit Sub
     End Sub
     ''' <summary>
@@ -69,8 +70,9 @@ L0:
     Private Sub frmTimeCalculator_Paint(ByVal sender As System.Object, ByVal e As System.Windows.Forms.PaintEventArgs) Handles Me.Paint
         'Paint background gradiant
         Dim rect As New System.Drawing.Rectangle(0, 0, Me.Width, Me.Height)
-        Dim gradientBrush As New System.Drawing.Drawing2D.LinearGradientBrush(rect, System.Drawing.Color.SteelBlue, System.Drawing.Color.LightSteelBlue, 45)
-        e.Graphics.FillRectangle(gradientBrush, 0, 0, Me.Width, Me.Height)
+        Using gradientBrush As New System.Drawing.Drawing2D.LinearGradientBrush(rect, System.Drawing.Color.SteelBlue, System.Drawing.Color.LightSteelBlue, 45)
+            e.Graphics.FillRectangle(gradientBrush, 0, 0, Me.Width, Me.Height)
+        End Using
     End Sub
 
     Private Sub btnNowTo_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnNowTo.Click
@@ -116,8 +118,10 @@ L0:
 
         'Get Year annd Month
         R = DateDiff(DateInterval.Year, Me.FirstTime, Me.LastTime)
+        If DateAdd(DateInterval.Year, R, Me.FirstTime) > Me.LastTime Then R = R - 1
         M = DateDiff(DateInterval.Month, Me.FirstTime, Me.LastTime)
-        W = DateDiff(DateInterval.WeekOfYear, Me.FirstTime, Me.LastTime)
+        If DateAdd(DateInterval.Month, M, Me.FirstTime) > Me.LastTime Then M = M - 1
+        W = DateDiff(DateInterval.Weekday, Me.FirstTime, Me.LastTime)
         D = DateDiff(DateInterval.Day, Me.FirstTime, Me.LastTime)
         H = DateDiff(DateInterval.Hour, Me.FirstTime, Me.LastTime)
         Y = DateDiff(DateInterval.Minute, Me.FirstTime, Me.LastTime)
@@ -141,8 +145,7 @@ L0:
                 TempDate = DateAdd(DateInterval.Month, -1, TempDate)
                 M = M - 1
             End If
-            ' Weekday here gives whole weeks (days divided by 7), not week boundaries like
-            ' WeekOfYear above.
+            ' Weekday here gives whole weeks (days divided by 7).
             W = DateDiff(DateInterval.Weekday, TempDate, Me.LastTime)
             TempDate = DateAdd(DateInterval.WeekOfYear, W, TempDate)
             If TempDate > Me.LastTime Then
