@@ -271,6 +271,11 @@ Partial Public Class frmVSLsearch
             ' list, a file in use or a failure to start the viewer.
             MsgBox("An error has occured. Please make sure that all fields are complete before proceeding" & _
                    " and that the file isn't already open.", MsgBoxStyle.Critical, "SAR Calculator")
+        Finally
+            'Reset the cursor and release the drawing objects
+            Me.Cursor = Cursors.Default
+            f.Dispose()
+            gr.Dispose()
         End Try
     End Sub
 
