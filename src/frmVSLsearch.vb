@@ -201,7 +201,7 @@ Partial Public Class frmVSLsearch
             LI.SubItems.Add(lblPOD.Text)
             ' The whole-area row always shows 100% coverage.
             Dim PCI As Single = Area / Area
-            LI.SubItems.Add(LI.SubItems.Add(Format(PCI * 100, "###") + "%"))
+            LI.SubItems.Add(Format(PCI * 100, "###") + "%")
 
             ListView1.Items.Add(LI)
 
@@ -235,7 +235,7 @@ Partial Public Class frmVSLsearch
             LI.SubItems.Add(lblPOD.Text)
 
             PCI = Val(txtAvHrs.Text * Val(lblS.Text) * 10) / Area
-            LI.SubItems.Add(LI.SubItems.Add(Format(PCI * 100, "###") + "%"))
+            LI.SubItems.Add(Format(PCI * 100, "###") + "%")
             ListView2.Items.Add(LI)
 
             LI = New System.Windows.Forms.ListViewItem
