@@ -138,12 +138,7 @@ Module modFiles
                 If Val(.txtLKPDTG.Text) > 0 And Val(.txtEndSearch.Text) > 0 Then
                     TimDif1 = .txtLKPDTG.Text
                     TimeDIF2 = .txtEndSearch.Text
-                    ' This string comparison is true for any non-empty start value.
-                    If strTime > "" Then
-                        strTime = strTime & ", " & DateDiff(DateInterval.Minute, TimDif1, TimeDIF2) / 60
-                    Else
-                        strTime = strTime & ","
-                    End If
+                    strTime = strTime & ", " & DateDiff(DateInterval.Minute, TimDif1, TimeDIF2) / 60
                 End If
 
                 WriteData.WriteLine(strTime)
@@ -358,6 +353,7 @@ Module modFiles
             Dim i As Integer
             Dim LkpDateTime, StartDateTime, EndDateTime As Date
             ReadData = .OpenTextFileReader(Filename)
+            Try
             With frmNWM
                 .CalcType = (ReadData.ReadLine())
                 If .CalcType = 1 Then
@@ -388,8 +384,8 @@ Module modFiles
                             If Mid(ts_LKP_Hrs, i, 1) = "," Then
                                 ' Hours become whole minutes, and the Integer assignment rounds.
                                 ' So "1.25" gives 75 and "0.01" gives 1.
-                                si_LKP_Hrs = (Mid(ts_LKP_Hrs, 1, i - 1) * 60)
-                                sf_LKP_Hrs = (Mid(ts_LKP_Hrs, i + 1, Len(ts_LKP_Hrs) - i) * 60)
+                                si_LKP_Hrs = (Val(Mid(ts_LKP_Hrs, 1, i - 1)) * 60)
+                                sf_LKP_Hrs = (Val(Mid(ts_LKP_Hrs, i + 1, Len(ts_LKP_Hrs) - i)) * 60)
                                 StartDateTime = DateAdd(DateInterval.Minute, si_LKP_Hrs, LkpDateTime)
                                 EndDateTime = DateAdd(DateInterval.Minute, sf_LKP_Hrs, LkpDateTime)
                                 ' SARC_DTG picks the display order: 1 is day-month-year, 2 is
@@ -443,8 +439,10 @@ Exit_For_Loop:
                 .DRteDTG(1) = ReadData.ReadLine()
                 .DRteDTG(2) = ReadData.ReadLine()
             End With
+            Finally
+                ReadData.Close()
+            End Try
         End With
-        ReadData.Close()
 
 
     End Sub
@@ -587,7 +585,7 @@ Exit_For_Loop:
                     ' Each line is split at its first space or comma, and the text after it
                     ' becomes the longitude. A line with neither is skipped and not counted.
                     If Mid(Line, i, 1) = " " Or Mid(Line, i, 1) = "," Then
-                        tempTXT = Trim(Mid(Line, 1, i))
+                        tempTXT = Trim(Mid(Line, 1, i - 1))
                         tempTXT2 = Trim(Mid(Line, i + 1, Len(Line) - (i - 1)))
                         ' Cntr is still 0 only for the first point written, so that point is kept
                         ' to close the area.
@@ -621,10 +619,11 @@ Leave1:
             outputFile.WriteLine("</rte>")
             outputFile.WriteLine("</gpx>")
             outputFile.Close()
-            ' Any exception ends the export without a message. This box appears only after every
+            ' Any exception ends the export and shows its message. This box appears only after every
             ' line has been written.
             MsgBox("Your GPX file has been created.", MsgBoxStyle.Information, "SAR Calculator")
         Catch ex As Exception
+            MsgBox(ex.Message, MsgBoxStyle.Exclamation, "SAR Calculator")
         End Try
     End Sub
 
