@@ -225,13 +225,14 @@ Module modGeneral
 
         Select Case shortDatePattern
             Case "d/MM/yyyy", "d/MM/yy", "d/M/yy", "d/M/yyyy", "dd/MM/yy", _
-                "dd/MM/yyyy", "d MMM yyyy", "d.M.yy", "dd-MMM-yy", "dd-MMM-yy", "dd-MMMM-yyyy"
+                "dd/MM/yyyy", "d MMM yyyy", "d.M.yy", "dd-MMM-yy", "dd-MM-yyyy", "dd-MMMM-yyyy", _
+                "d-M-yy", "d-MM-yy"
                 ShortDateFormat = 1
 
             Case "MM/dd/yy", "MM/dd/yyyy", "M/d/yyyy", "M/d/yy", "MMM-dd-yyyy", "MMM-dd-yy"
                 ShortDateFormat = 2
 
-            Case "yyyy-MMM-dd", "yyyy-MM-dd", "yy/MM/dd", "yyyy/MM/dd"
+            Case "yyyy-MMM-dd", "yyyy-MM-dd", "yy/MM/dd", "yyyy/MM/dd", "yyyy MMM d"
                 ShortDateFormat = 3
 
         End Select
