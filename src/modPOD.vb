@@ -19,11 +19,12 @@ Module modPOD
             POD = 0
         ElseIf Coverage > 10 Then
             POD = 1
+            ErrPOD = 0
         Else
             x = Math.Sqrt(Math.PI) / 2 * Coverage
             t = 1 / (1 + 0.5 * x)
-            ' ErrPOD keeps the complementary error function of x for PODc to read. The two edge
-            ' branches above do not update it.
+            ' ErrPOD keeps the complementary error function of x for PODc to read. The branch
+            ' for coverage of zero or less does not update it.
             ErrPOD = t * Math.Exp(-(x * x) - 1.26551223 + t * (1.00002368 + t * (0.37409196 + t * (0.09678418 + t * (-0.18628806 + t * (0.27886807 + t * (-1.13520398 + t * (1.48851587 + t * (-0.82215223 + t * 0.17087277)))))))))
             POD = 1 - ErrPOD
         End If
