@@ -1531,7 +1531,7 @@ Module modSweepWidth
                 Case 4 'GOOD
                     If Platform = 1 Then
                         SweepWidth(0) = 10.0
-                        SweepWidth(1) = 10.9
+                        SweepWidth(1) = 10.0
                         SweepWidth(2) = 10.1
                         SweepWidth(3) = 10.1
                     Else
