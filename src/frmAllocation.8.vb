@@ -1169,12 +1169,15 @@ Partial Public Class frmAllocation
                 StartInfo.FileName = Filepath
                 StartDocument.StartInfo = StartInfo
                 StartDocument.Start()
+                StartDocument.Dispose()
             End With
             ' The overflow warning is shown after the brief has been saved and opened.
             If BriefWarning Then MsgBox("The brief document could not fit all of the notes entered. Please review the Search Summary, Comms Plan and Task Notes and try again." & vbNewLine & "(to avoid an error please close the PDF Brief before re-publishing)", MsgBoxStyle.Information, "SAR Calculator")
         Catch ex As Exception
             Me.Cursor = Cursors.Default
             MsgBox("An error has occured. Please make sure that all fields are complete before proceeding and that the file isn't already open.", MsgBoxStyle.Critical, "SAR Calculator")
+        Finally
+            Gfx.Dispose() : SarcFont.Dispose() : SmallFont.Dispose()
         End Try
 
     End Sub

@@ -180,7 +180,7 @@ Partial Public Class frmCompute
         Dim myRect As New Rectangle
 
         ' Cleared to white first so the previous shape does not stay under the new one.
-        PictureBox1.CreateGraphics().Clear(Color.White)
+        myGraphic.Clear(Color.White)
 
         Dim TextLength As Integer
 
@@ -284,6 +284,7 @@ Partial Public Class frmCompute
 
 
         End Select
+        myGraphic.Dispose() : RedPen.Dispose() : BlackPen.Dispose() : BlackFont.Dispose() : BlackBrush.Dispose()
     End Sub
 
     Private Sub btnCalcArea_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnCalcArea.Click
@@ -345,8 +346,9 @@ Partial Public Class frmCompute
         txtSide3.Visible = False
         lblArea.Text = ""
 
-        Dim myGraphic As Graphics = PictureBox1.CreateGraphics
-        PictureBox1.CreateGraphics().Clear(Color.White)
+        Using myGraphic As Graphics = PictureBox1.CreateGraphics
+            myGraphic.Clear(Color.White)
+        End Using
 
         cmbShape.Items.Clear()
         cmbShape.Items.Add("Square")
@@ -369,8 +371,9 @@ Partial Public Class frmCompute
         txtSide3.Visible = False
         lblArea.Text = ""
 
-        Dim myGraphic As Graphics = PictureBox1.CreateGraphics
-        PictureBox1.CreateGraphics().Clear(Color.White)
+        Using myGraphic As Graphics = PictureBox1.CreateGraphics
+            myGraphic.Clear(Color.White)
+        End Using
     End Sub
     Private Sub btnClearArea_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnClearArea.Click
         Reset()

@@ -391,6 +391,8 @@ Partial Public Class frmCoords
         Else
             e.HasMorePages = True
         End If
+        fntHead1.Dispose() : fntHead2.Dispose() : fntHead3.Dispose() : fntNormal1.Dispose() : fntNormal2.Dispose() : fntBold2.Dispose()
+        wptHead.Dispose() : tblHead.Dispose() : fntRegular.Dispose() : fntBold.Dispose() : BldBrush.Dispose() : g.Dispose()
 
     End Sub
 

@@ -64,6 +64,7 @@ Partial Public Class frmCoords
         e.Graphics.DrawString("1", smallFont, Brushes.Black, Left + 14, Top + 22)
         e.Graphics.DrawString("2", smallFont, Brushes.Black, Right - 24, Top + 22)
         e.Graphics.DrawString("Buffer", smallFont, Brushes.Black, Right + 4, Top + 2)
+        smallFont.Dispose()
     End Sub
 
     ''' <summary>Opens the New panel on the current area, so that it is changed and built again.</summary>

@@ -329,6 +329,7 @@ Partial Public Class frmNWM
         myProcessStartInfo.FileName = PdfFile
         myProcess.StartInfo = myProcessStartInfo
         myProcess.Start()
+        myProcess.Dispose()
         pdfDocument = Nothing
     End Sub
 #End Region

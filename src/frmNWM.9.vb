@@ -355,6 +355,7 @@ Partial Public Class frmNWM
             psInfo.FileName = sFilePath
             pProcess.StartInfo = psInfo
             pProcess.Start()
+            pProcess.Dispose()
         End With
 
     End Sub

@@ -36,7 +36,6 @@ Partial Public Class frmSrchRad
         Dim m As Point
         Dim b As New clsPdfWriter
         Dim Total As Integer
-        Dim x As System.Drawing.Graphics = Me.CreateGraphics()
         Dim PaperHeight As Integer
         Dim PaperWidth As Integer
         Dim vHour As Integer
@@ -375,6 +374,7 @@ Partial Public Class frmSrchRad
             myProcessStartInfo.FileName = FName
             myProcess.StartInfo = myProcessStartInfo
             myProcess.Start()
+            myProcess.Dispose()
         End With
 
     End Sub

@@ -346,6 +346,7 @@ Module modGeneral
             Next
         Next
         e.HasMorePages = False
+        FntTitle.Dispose() : Fnt.Dispose() : FntBold.Dispose()
     End Sub
 
     ''' <summary>
