@@ -74,18 +74,18 @@ Partial Public Class frmCoords
         Static WptInLeg As Integer
 
         'Fonts for main text
-        Dim fntHead1 As New Font("Aerial", 12, FontStyle.Underline)
-        Dim fntHead2 As New Font("Aerial", 12, FontStyle.Regular)
-        Dim fntHead3 As New Font("Aerial", 12, FontStyle.Underline)
-        Dim fntNormal1 As New Font("Aerial", 11, FontStyle.Regular)
-        Dim fntNormal2 As New Font("Aerial", 9, FontStyle.Regular)
-        Dim fntBold2 As New Font("Aerial", 9, FontStyle.Bold)
+        Dim fntHead1 As New Font("Arial", 12, FontStyle.Underline)
+        Dim fntHead2 As New Font("Arial", 12, FontStyle.Regular)
+        Dim fntHead3 As New Font("Arial", 12, FontStyle.Underline)
+        Dim fntNormal1 As New Font("Arial", 11, FontStyle.Regular)
+        Dim fntNormal2 As New Font("Arial", 9, FontStyle.Regular)
+        Dim fntBold2 As New Font("Arial", 9, FontStyle.Bold)
 
         'Fonts for waypoints
-        Dim wptHead As New Font("Aerial", 12, FontStyle.Regular)
+        Dim wptHead As New Font("Arial", 12, FontStyle.Regular)
 
         'Fonts for table
-        Dim tblHead As Font = New Font("Aerial", 10, FontStyle.Regular)
+        Dim tblHead As Font = New Font("Arial", 10, FontStyle.Regular)
 
         'Variables
         Dim BldBrush As New SolidBrush(Color.Black)

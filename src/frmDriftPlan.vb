@@ -58,13 +58,13 @@ Partial Public Class frmDriftPlan
         Dim Cnt As Integer
         Dim DefArea As Integer
 
-        Dim Title_Font As New Font("Aerial", 12, FontStyle.Underline)
-        Dim TopHead_Font As New Font("Aerial", 12, FontStyle.Regular)
-        Dim Head_Font As New Font("Aerial", 11, FontStyle.Underline)
-        Dim Sub_Font As New Font("Aerial", 11, FontStyle.Regular)
-        Dim Body_Font As New Font("Aerial", 9, FontStyle.Regular)
-        Dim Body_Font_B As New Font("Aerial", 9, FontStyle.Bold)
-        Dim MainTitle_Font As New Font("Aerial", 14, FontStyle.Regular)
+        Dim Title_Font As New Font("Arial", 12, FontStyle.Underline)
+        Dim TopHead_Font As New Font("Arial", 12, FontStyle.Regular)
+        Dim Head_Font As New Font("Arial", 11, FontStyle.Underline)
+        Dim Sub_Font As New Font("Arial", 11, FontStyle.Regular)
+        Dim Body_Font As New Font("Arial", 9, FontStyle.Regular)
+        Dim Body_Font_B As New Font("Arial", 9, FontStyle.Bold)
+        Dim MainTitle_Font As New Font("Arial", 14, FontStyle.Regular)
         Dim f2_params(2) As Double                  'FUNCTION PARAMETER
         Dim f3_params(2) As Double                  'RESULT
         Dim strDriftRoute As String

@@ -91,14 +91,14 @@ Partial Public Class frmDriftarea
 
         '-- Initialise print paper and font
 
-        MyFontHead = New Font("Aerial", 12, FontStyle.Underline)
-        MyFontHead2 = New Font("Aerial", 12, FontStyle.Regular)
+        MyFontHead = New Font("Arial", 12, FontStyle.Underline)
+        MyFontHead2 = New Font("Arial", 12, FontStyle.Regular)
 
-        MyFontsub = New Font("Aerial", 11, FontStyle.Underline)
-        MyFontSub2 = New Font("Aerial", 11, FontStyle.Regular)
-        mysmallfont = New Font("Aerial", 9, FontStyle.Regular)
-        mysmallfont2 = New Font("Aerial", 9, FontStyle.Bold)
-        myfontbig = New Font("Aerial", 14, FontStyle.Regular)
+        MyFontsub = New Font("Arial", 11, FontStyle.Underline)
+        MyFontSub2 = New Font("Arial", 11, FontStyle.Regular)
+        mysmallfont = New Font("Arial", 9, FontStyle.Regular)
+        mysmallfont2 = New Font("Arial", 9, FontStyle.Bold)
+        myfontbig = New Font("Arial", 14, FontStyle.Regular)
         '-- End initialise
 
         j = j + 1

@@ -13,13 +13,13 @@ Partial Public Class frmNWM
         Dim XPos, XPos2, XPos3, YPos As Single
         Dim LKPDTG, StartDTG, EndDTG, WPT1DTG, WPT2DTG, LKPDTG2 As Date
         Dim NoOfHrs, NoOfHrs2 As Single
-        Dim FntTitle1 As New System.Drawing.Font("Aerial", 12, System.Drawing.FontStyle.Underline)
-        Dim FntHdr As New System.Drawing.Font("Aerial", 12, System.Drawing.FontStyle.Regular)
-        Dim FntTitle2 As New System.Drawing.Font("Aerial", 11, System.Drawing.FontStyle.Underline)
-        Dim FntHdr2 As New System.Drawing.Font("Aerial", 11, System.Drawing.FontStyle.Regular)
-        Dim FontL1 As New System.Drawing.Font("Aerial", 9, System.Drawing.FontStyle.Regular)
-        Dim FontL1B As New System.Drawing.Font("Aerial", 9, System.Drawing.FontStyle.Bold)
-        Dim FntTitle3 As New System.Drawing.Font("Aerial", 14, System.Drawing.FontStyle.Regular)
+        Dim FntTitle1 As New System.Drawing.Font("Arial", 12, System.Drawing.FontStyle.Underline)
+        Dim FntHdr As New System.Drawing.Font("Arial", 12, System.Drawing.FontStyle.Regular)
+        Dim FntTitle2 As New System.Drawing.Font("Arial", 11, System.Drawing.FontStyle.Underline)
+        Dim FntHdr2 As New System.Drawing.Font("Arial", 11, System.Drawing.FontStyle.Regular)
+        Dim FontL1 As New System.Drawing.Font("Arial", 9, System.Drawing.FontStyle.Regular)
+        Dim FontL1B As New System.Drawing.Font("Arial", 9, System.Drawing.FontStyle.Bold)
+        Dim FntTitle3 As New System.Drawing.Font("Arial", 14, System.Drawing.FontStyle.Regular)
         Dim PrintedText, TimeText, ORText, DriftDir, DriftRt, CoordText As String
         Dim textheight, textwidth, AreaSq, cnt As Integer
         Dim ptlat, ptlong As Double

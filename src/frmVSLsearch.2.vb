@@ -12,7 +12,7 @@ Partial Public Class frmVSLsearch
 
         Dim pdfW As New clsPdfWriter 'The class which wraps the PDF functionalities
         Dim gr As Graphics = Me.CreateGraphics 'Instance of System.Drawing.Graphics. This is useful when build a report manually
-        Dim f As Font = New Font("Aerial", 10, FontStyle.Regular) 'Instance of System.Drawing.Font
+        Dim f As Font = New Font("Arial", 10, FontStyle.Regular) 'Instance of System.Drawing.Font
         Dim col1, col2, col3 As Single 'X coordinate of the page
         Dim linesY As Single 'The line to draw on the page
         Dim PAGE_WIDTH, PAGE_HEIGHT As Integer
