@@ -58,10 +58,11 @@ Partial Public Class frmCoords
             ' It is restored afterwards.
             frmMenu.TopMost = False
             prtPreview.ShowDialog()             'Print
-            frmMenu.TopMost = True
         Catch ex As Exception
             Me.Cursor = Cursors.Default
             MsgBox("An error has occured. Please make sure that all fields are complete before proceeding", MsgBoxStyle.Critical, "SAR Calculator")
+        Finally
+            frmMenu.TopMost = True
         End Try
     End Sub
 

@@ -55,10 +55,11 @@ Partial Public Class frmCoords
             ' restored afterwards.
             frmMenu.TopMost = False
             prtPreview.ShowDialog()
-            frmMenu.TopMost = True
         Catch ex As Exception
             Cursor = Cursors.Default
             MsgBox("An error has occured. Please make sure that all fields are complete before proceeding", MsgBoxStyle.Critical, "SAR Calculator")
+        Finally
+            frmMenu.TopMost = True
         End Try
 
     End Sub

@@ -397,9 +397,10 @@ Partial Public Class frmNWM
             'Keep the menu form from staying above the preview.
             frmMenu.TopMost = False
             PrtPreview.ShowDialog()
-            frmMenu.TopMost = True
         Catch ex As Exception
             MsgBox("An error has occured printing the solution", MsgBoxStyle.Critical, "SAR Calculator")
+        Finally
+            frmMenu.TopMost = True
         End Try
     End Sub
 

@@ -253,9 +253,10 @@ Partial Public Class frmSrchRad
             ' The menu form is lowered while the preview is open so the preview shows above it.
             frmMenu.TopMost = False
             PrtPreview.ShowDialog()
-            frmMenu.TopMost = True
         Catch ex As Exception
             MsgBox("An error has occured printing the solution", MsgBoxStyle.Critical, "SAR Calculator")
+        Finally
+            frmMenu.TopMost = True
         End Try
     End Sub
     Private Sub mnuWizard_Click(sender As Object, e As EventArgs) Handles mnuWizard.Click

@@ -182,8 +182,11 @@ Partial Public Class frmVSLsearch
         Try
             If Me.TopMost Then
                 Me.TopMost = False
-                TempInc = InputBox("Enter a value to increment the compromise calculations by;", Me.Text)
-                Me.TopMost = True
+                Try
+                    TempInc = InputBox("Enter a value to increment the compromise calculations by;", Me.Text)
+                Finally
+                    Me.TopMost = True
+                End Try
             Else
                 TempInc = InputBox("Enter a value to increment the compromise calculations by;", Me.Text)
             End If
@@ -202,9 +205,10 @@ Partial Public Class frmVSLsearch
             frmMenu.TopMost = False
             PrtPreview.Document = PrtDoc
             PrtPreview.ShowDialog()
-            frmMenu.TopMost = True
         Catch ex As Exception
             MsgBox("An error has occured printing the solution", MsgBoxStyle.Critical, "SAR Calculator")
+        Finally
+            frmMenu.TopMost = True
         End Try
     End Sub
 
