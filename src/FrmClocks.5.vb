@@ -678,8 +678,9 @@ Partial Public Class frmClocks
         Dim GMT As Date
         Try
             Dim TZ As TimeZoneInfo = TimeZoneInfo.FindSystemTimeZoneById(ZoneID) ' Get Time Zone Information
-            GMT = TimeZoneInfo.ConvertTimeFromUtc(Date.UtcNow, TZ)
-            TimeOffset = DateDiff(DateInterval.Minute, GMT, Date.UtcNow)
+            Dim NowUtc As Date = Date.UtcNow
+            GMT = TimeZoneInfo.ConvertTimeFromUtc(NowUtc, TZ)
+            TimeOffset = DateDiff(DateInterval.Minute, GMT, NowUtc)
             Return TimeOffset
         Catch ex As Exception  'catches non existing time zones
             ' The fallback is negated so it keeps the same sign as the computed value: GMToffset

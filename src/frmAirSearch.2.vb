@@ -61,7 +61,7 @@ Partial Public Class frmAirSearch
             ItemX.SubItems.Add(lblC.Text)
             ItemX.SubItems.Add(lblPOD.Text)
             UnitsArray = TMPAreaKM / TMPAreaKM
-            ItemX.SubItems.Add(ItemX.SubItems.Add(Format(UnitsArray * 100, "###") & "%"))
+            ItemX.SubItems.Add(Format(UnitsArray * 100, "###") & "%")
             ListView1.Items.Add(ItemX)
 
 
@@ -90,7 +90,7 @@ Partial Public Class frmAirSearch
             ItemX.SubItems.Add(lblC.Text)
             ItemX.SubItems.Add(lblPOD.Text)
             UnitsArray = Val(txtAvHrs.Text * Val(lblS.Text) * 120) / TMPAreaKM
-            ItemX.SubItems.Add(ItemX.SubItems.Add(Format(UnitsArray * 100, "###") & "%"))
+            ItemX.SubItems.Add(Format(UnitsArray * 100, "###") & "%")
             ListView2.Items.Add(ItemX)
 
             ItemX = New ListViewItem

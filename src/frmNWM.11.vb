@@ -380,6 +380,7 @@ ErrorHandler:
         lblArea.Text = ""
         lblDatum.Text = ""
         mnuSave.Enabled = False
+        mnuSaveAs.Enabled = False
         mnuPrint.Enabled = False
         mnuTxtPlot.Enabled = False
         mnuPDFPlot.Enabled = False
