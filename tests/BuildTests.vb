@@ -30,6 +30,11 @@ Public Class CalculatorTests
                    frm.btnCalcM.PerformClick()
                    ' erf(0.443) = 0.469 a search; 1 - 0.531^4 = 92 %
                    Assert.Equal("92%", frm.lblPODm.Text)
+                   ' then a coverage beyond 10 a search: certain detection
+                   UI.Type(frm.txtCF, "12")
+                   UI.Type(frm.txtSrch, "2")
+                   frm.btnCalcM.PerformClick()
+                   Assert.Equal("100%", frm.lblPODm.Text)
                End Sub)
         Assert.Empty(m)
         ' Two searches added one by one through the input box: aggregate 1.5, average 0.75.

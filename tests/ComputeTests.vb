@@ -25,6 +25,14 @@ Public Class ComputeTests
                            c.btnCalcUnit.PerformClick()
                            Assert.Equal("12.51", c.lblAnswer.Text)
                            Assert.Equal("150.51", c.lblAnswer2.Text)
+                           ' and back, under one degree: 0.5125 = 0 30' 45"
+                           c.cmbConvF.SelectedItem = "Deg Dec"
+                           c.cmbConvT.SelectedItem = "Deg Min Sec"
+                           c.txtCoord.Text = "00.512500"
+                           c.txtCoord2.Text = "150.512500"
+                           c.btnCalcUnit.PerformClick()
+                           Assert.Equal("0 30' 45""", c.lblAnswer.Text)
+                           Assert.Equal("150 30' 45""", c.lblAnswer2.Text)
                            ' top of descent, descent profile: 3 deg at 150 kt (2.5 nm a minute)
                            Tab(c.btnTOD)
                            c.btnTOD.PerformClick()

@@ -46,6 +46,12 @@ Public Class DriftTests
                            ' radius 6 nm: pi 6^2 = 113, bounded 12 x 12 = 144
                            Assert.Equal("113 (144 Bounded)", n.lblArea.Text)
                            Assert.True(n.mnuPDFPlot.Enabled)
+                           ' a search window to 12:00 with the current left blank: leeway alone
+                           n.txtKts2.Text = ""
+                           UI.Type(n.txtEndSearch, "12/14/2026 12:00")
+                           n.btnProcess.PerformClick()
+                           ' the start (6 nm) and end (7 nm) circles bound 203 sqnm together
+                           Assert.Equal("203", n.lblArea.Text)
                        End Sub, AddressOf PickPIW)
         Assert.Empty(m)
     End Sub

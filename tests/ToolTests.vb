@@ -109,6 +109,12 @@ Public Class BearingLightTimeTests
                    t.rbMinute.Checked = True
                    t.btnCalc.PerformClick()
                    Assert.Equal("270 minutes", t.lblAnswer.Text)
+                   ' four and a half hours into the new year are no whole year
+                   t.DT1.Value = New Date(2026, 12, 31)
+                   t.DT2.Value = New Date(2026, 12, 31)
+                   t.rbYear.Checked = True
+                   t.btnCalc.PerformClick()
+                   Assert.Equal("No Results", t.lblAnswer.Text)
                End Sub)
     End Sub
 End Class
