@@ -1,4 +1,0 @@
-Partial Class frmClocks
-    Inherits System.Windows.Forms.Form
-
-End Class

@@ -1,3 +1,0 @@
-Partial Public Class frmCompute
-    Inherits System.Windows.Forms.Form
-End Class
