@@ -2,7 +2,7 @@ Partial Public Class frmAirSearch
     Inherits Form
 
     'Function to create worksheet
-    Private Sub nuPDF_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnuPDF.Click
+    Private Sub mnuPDF_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnuPDF.Click
         Dim myPDF As New clsPdfWriter 'Define myPDF as pdfWriter Class
         Dim galley As Graphics = Me.CreateGraphics
         Dim f1 As New Font("Arial", 10, FontStyle.Regular)

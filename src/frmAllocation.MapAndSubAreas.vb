@@ -395,7 +395,7 @@ Partial Public Class frmAllocation
             segment = (BrgDistToCoord(Center_ptX(1), Center_ptY(1), DegToRad(bearing), DistNMtoRad(4)))
             gridAcftAlloc.CurrentRow.Cells.Item(7).Value = segment
             If gridAcftAlloc.CurrentRow.Cells.Item(3).Value > "" And Val(gridAcftAlloc.CurrentRow.Cells.Item(9).Value) = 0 Then gridAcftAlloc.CurrentRow.Cells.Item(9).Value = gridAcftAlloc.CurrentRow.Cells.Item(3).Value
-            Comss_ToT(gridAcftAlloc.CurrentRow.Index)
+            Comms_ToT(gridAcftAlloc.CurrentRow.Index)
         Catch ex As Exception
             MsgBox("There was a problem computing the relay location.", vbOKOnly + MsgBoxStyle.Critical, "SAR Calculator")
         End Try

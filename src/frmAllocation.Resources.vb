@@ -25,7 +25,7 @@ Partial Public Class frmAllocation
     ''' Time on task for a Comms Relay or OSC row, which has no legs: the endurance when blank,
     ''' coloured against it.
     ''' </summary>
-    Public Sub Comss_ToT(ByVal Row As Integer)
+    Public Sub Comms_ToT(ByVal Row As Integer)
         With gridAcftAlloc.Rows(Row)
             If .Cells(9).Value = "" Then .Cells(9).Value = .Cells(3).Value
             If Val(.Cells(9).Value) > Val(.Cells(3).Value) Then

@@ -122,7 +122,7 @@ Partial Public Class frmAllocation
                     If Rtn = vbYes Then
                         Comms_Location()
                     Else
-                        Comss_ToT(gridAcftAlloc.CurrentRow.Index)
+                        Comms_ToT(gridAcftAlloc.CurrentRow.Index)
                     End If
                 Else
                     Comms_Location()

@@ -27,7 +27,7 @@ Partial Public Class frmCoords
         Try
             If AreaShape = 1 Then WPTStoTXT(4)  'Convert Box coords to TXT file
             If AreaShape = 2 Then WPTStoTXT(4)  'Convert parallelogram coords to TXT file
-            If AreaShape = 3 Then SetorWPTStoFile(4)     'Convert Coords to TXT file
+            If AreaShape = 3 Then SectorWPTStoFile(4)     'Convert Coords to TXT file
             Dim file As New StringReader(PrtCoords)     'Read whole TXT file
 
             Do Until True = False

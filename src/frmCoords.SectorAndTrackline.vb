@@ -8,7 +8,7 @@ Partial Public Class frmCoords
     ''' temporary mapping file, the map viewer and the solution PDF), 3 PDF, 4 PrtCoords, 5 GPX,
     ''' 6 the allocation fields. Legs are 2 × TrkSpace apart at the rim, as DrawSector and TotalLegs.
     ''' </summary>
-    Public Sub SetorWPTStoFile(ByVal FileType As Integer)
+    Public Sub SectorWPTStoFile(ByVal FileType As Integer)
         Dim FileWpts, FileWrite As String
         Dim FileS As StreamWriter
         Dim Turn As Integer = cmbSectorTurn.SelectedIndex
@@ -63,7 +63,7 @@ Partial Public Class frmCoords
             Case 3
                 FileWpts = SectorWPT(SearchRadius, DatumLat, DatumLong, TrkSpace * 2, SA_Orientation, Turn, 3)
                 ' The wizard's solution goes through the mapping file and the map snapshot first.
-                If WizardActive = True Then SetorWPTStoFile(2) Else WPTStoPDF(FileWpts)
+                If WizardActive = True Then SectorWPTStoFile(2) Else WPTStoPDF(FileWpts)
             Case 4
                 PrtCoords = SectorWPT(SearchRadius, DatumLat, DatumLong, TrkSpace * 2, SA_Orientation, Turn, 4)
             Case 5

@@ -28,7 +28,7 @@ Partial Public Class frmCoords
             ' Shapes 1 and 2 share one exporter. Any other AreaShape exports nothing.
             If AreaShape = 1 Then WPTStoTXT(1)
             If AreaShape = 2 Then WPTStoTXT(1)
-            If AreaShape = 3 Then SetorWPTStoFile(1)
+            If AreaShape = 3 Then SectorWPTStoFile(1)
 
         Catch ex As Exception
             ' Puts the default cursor back so a failed export does not leave another cursor
@@ -60,7 +60,7 @@ Partial Public Class frmCoords
 
             If AreaShape = 1 Then WPTStoTXT(3)
             If AreaShape = 2 Then WPTStoTXT(3)
-            If AreaShape = 3 Then SetorWPTStoFile(3)
+            If AreaShape = 3 Then SectorWPTStoFile(3)
         Catch ex As Exception
             Me.Cursor = Cursors.Default
             MsgBox("An error has occured. Please make sure that all fields are complete before proceeding and that the PDF file isn't already open.", MsgBoxStyle.Critical, "SAR Calculator")
@@ -79,7 +79,7 @@ Partial Public Class frmCoords
             ' Unlike the text and PDF exports, the mapping file does not require a track spacing.
             If AreaShape = 1 Then WPTStoTXT(2)
             If AreaShape = 2 Then WPTStoTXT(2)
-            If AreaShape = 3 Then SetorWPTStoFile(2)
+            If AreaShape = 3 Then SectorWPTStoFile(2)
         Catch ex As Exception
             Me.Cursor = Cursors.Default
             MsgBox("An error has occured. Please make sure that all fields are complete.", MsgBoxStyle.Critical, "SAR Calculator - Waypoints")
@@ -123,7 +123,7 @@ Partial Public Class frmCoords
 
         If AreaShape = 1 Then WPTStoTXT(2)
         If AreaShape = 2 Then WPTStoTXT(2)
-        If AreaShape = 3 Then SetorWPTStoFile(2)
+        If AreaShape = 3 Then SectorWPTStoFile(2)
 
         ' Marks the solution step of the wizard as complete.
         frmWizard.lblSolution.ForeColor = Color.ForestGreen

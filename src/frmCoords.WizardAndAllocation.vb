@@ -194,7 +194,7 @@ Partial Public Class frmCoords
                     WPTStoTXT(5)
                 End If
                 If AreaShape = 3 Then
-                    SetorWPTStoFile(5)
+                    SectorWPTStoFile(5)
                 End If
 
             Catch ex As Exception
@@ -299,7 +299,7 @@ Partial Public Class frmCoords
                     frmAllocation.lblTotLegs.Text = NoOfLegs
                     frmAllocation.lblUnallocLegs.Text = NoOfLegs
                     frmAllocation.SrchType = "Sector Search"
-                    SetorWPTStoFile(6)
+                    SectorWPTStoFile(6)
 
             End Select
         End If

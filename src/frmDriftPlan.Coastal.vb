@@ -317,7 +317,7 @@ NoProcess:
 
     End Sub
 
-    Private Sub btnAvgWV_Click1(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub btnAvgWV_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
         frmAvgWind.TheSource = 1
         ' TopMost is dropped while the dialog is open so the modal window is not hidden behind
         ' this form, then restored.

@@ -352,7 +352,7 @@ Salamander:
         lblDriftPlanType.ForeColor = c
     End Sub
 
-    Private Sub btnAvgWV_Click1(ByVal sender As System.Object, _
+    Private Sub btnAvgWV_Click(ByVal sender As System.Object, _
         ByVal e As System.EventArgs)
         frmAvgWind.TheSource = 1
         ' TopMost is dropped while the dialog is open so it is not hidden behind this form. It is

@@ -459,7 +459,7 @@ ClearFields:
 
     End Sub
 
-    Private Sub btnAvgWV_Click1(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnAvgWV.Click, mnuWind.Click
+    Private Sub btnAvgWV_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnAvgWV.Click, mnuWind.Click
 
         frmAvgWind.TheSource = 1
         ' TopMost is dropped while the modal dialog is shown so this form cannot sit above it,

@@ -7,7 +7,7 @@ Partial Public Class frmNWM
     ''' radius, names the combined shape and enables the exports. Any failure clears the results and
     ''' turns the exports off.
     ''' </summary>
-    Public Sub CoastalMulitDatum()
+    Public Sub CoastalMultiDatum()
         Try
             If txtStartSearch.Text = "" Then
                 MsgBox("Please check that all fields have a value.", MsgBoxStyle.Exclamation, "SAR Calculator")
@@ -399,7 +399,7 @@ Invalid:
                         k = 1
                         ' Coastal track is slots 0 to 2 then 3 to 5, the LKP and the two drifted
                         ' points of each pass. These are filled only by a successful
-                        ' CoastalMulitDatum, which is the only place this menu item is enabled.
+                        ' CoastalMultiDatum, which is the only place this menu item is enabled.
                         Do Until k = 3
                             mylen = 1
                             Do Until mylen = 4

@@ -127,7 +127,7 @@ Partial Public Class frmNWM
                 If PlotType = 2 Then ProcessRoute()
             End If
             If CalcType = 2 Then
-                If PlotType = 1 Then CoastalMulitDatum()
+                If PlotType = 1 Then CoastalMultiDatum()
                 If PlotType = 2 Then ProcessCoastal()
             End If
         End If

@@ -213,7 +213,7 @@ Partial Public Class frmSrchRad
 
     End Sub
 
-    Private Sub mnuMaps_Click_1(sender As Object, e As EventArgs) Handles mnuMaps.Click
+    Private Sub mnuMaps_Click(sender As Object, e As EventArgs) Handles mnuMaps.Click
         Dim strURL As String
         Try
             ' Only the datum plot builds a link. For other types strURL stays unset and the Catch
