@@ -671,25 +671,6 @@ Partial Public Class frmClocks
     End Function
 
     ''' <summary>
-    ''' Returns UTC minus local time in minutes, so zones east of UTC give negative values. A zone
-    ''' at UTC+10 gives -600.
-    ''' </summary>
-    Public Function TimeOffset(ByVal ZoneID As String, ByVal GMToffset As Integer) As Integer
-        Dim GMT As Date
-        Try
-            Dim TZ As TimeZoneInfo = TimeZoneInfo.FindSystemTimeZoneById(ZoneID) ' Get Time Zone Information
-            Dim NowUtc As Date = Date.UtcNow
-            GMT = TimeZoneInfo.ConvertTimeFromUtc(NowUtc, TZ)
-            TimeOffset = DateDiff(DateInterval.Minute, GMT, NowUtc)
-            Return TimeOffset
-        Catch ex As Exception  'catches non existing time zones
-            ' The fallback is negated so it keeps the same sign as the computed value: GMToffset
-            ' 600 returns -600.
-            Return GMToffset * -1
-        End Try
-    End Function
-
-    ''' <summary>
     ''' The vertical window is hidden, not closed, so its region and format state remain when it is
     ''' shown again.
     ''' </summary>

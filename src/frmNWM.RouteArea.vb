@@ -47,7 +47,7 @@ Partial Public Class frmNWM
         DistBrg(4) = modFunctions.BrgPtToPt(DatumLat(3), DatumLat(4), DatumLong(3), DatumLong(4))
 
         'Average Drift Direction  = (Drift Line Direction + Drift Average Direction)/2
-        DistBrg(3) = ((DistBrg(3) + DistBrg(4) + If(Abs(DistBrg(3) - DistBrg(4)) > 180, 360, 0)) / 2) Mod 360
+        DistBrg(3) = MeanBrg(DistBrg(3), DistBrg(4))
 
         'Drift Angle Computations
         'Initialize Variable
@@ -243,7 +243,7 @@ Partial Public Class frmNWM
         DistBrg(4) = modFunctions.BrgPtToPt(DatumLat(3), DatumLat(4), DatumLong(3), DatumLong(4))
 
         'Average Drift Direction  = (Drift Line Direction + Drift Average Direction)/2
-        DistBrg(3) = ((DistBrg(3) + DistBrg(4) + If(Abs(DistBrg(3) - DistBrg(4)) > 180, 360, 0)) / 2) Mod 360
+        DistBrg(3) = MeanBrg(DistBrg(3), DistBrg(4))
 
         'Drift Angle Computations
         'Initialize Variable

@@ -13,6 +13,31 @@ Module modClocks
     Public ZCLastLight(2) As Date
 #End Region
 
+    ''' <summary>
+    ''' Returns the minutes to add to a zone's local time to reach UTC, which is the negative of the
+    ''' zone's offset. For a zone at UTC+10 the converted time is 600 minutes ahead of UtcNow, so
+    ''' the result is -600. The offset used is the one in force now, not at any time being compared.
+    ''' </summary>
+    Public Function TimeOffset(ByVal ZoneID As String, ByVal GMToffset As Integer) As Integer
+
+        Dim CTime As Date
+        Dim ZoneKind As TimeZoneInfo
+
+        Try
+            ZoneKind = TimeZoneInfo.FindSystemTimeZoneById(ZoneID)
+            Dim NowUtc As Date = Date.UtcNow
+            CTime = TimeZoneInfo.ConvertTimeFromUtc(NowUtc, ZoneKind)
+            ' DateDiff counts from CTime to UtcNow, so zones east of UTC give negative values.
+            Dim NewValue As Integer = DateDiff(DateInterval.Minute, CTime, NowUtc)
+            Return NewValue
+        Catch ex As Exception
+            ' If the zone id lookup or conversion throws, the fixed offset is negated so its sign
+            ' matches the lookup path. For example, 570 becomes -570.
+            Return GMToffset * -1
+        End Try
+
+    End Function
+
 #Region "Daylight - Zulu"
     ''' <summary>
     ''' Lattitude and Longitude are in radians; TimeZone is in hours from UTC.

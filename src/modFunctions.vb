@@ -163,6 +163,13 @@ Module modFunctions
     End Function
 
     ''' <summary>
+    ''' The mean of two bearings taken the short way round, so 350 and 10 give 0 rather than 180.
+    ''' </summary>
+    Function MeanBrg(ByVal Brg1 As Single, ByVal Brg2 As Single) As Single
+        Return ((Brg1 + Brg2 + If(Math.Abs(Brg1 - Brg2) > 180, 360, 0)) / 2) Mod 360
+    End Function
+
+    ''' <summary>
     ''' Same bearing as BrgPtToPt but without the final wrap, so the result runs from 180 to 540; 90
     ''' degrees comes back as 450.
     ''' </summary>
