@@ -312,7 +312,7 @@ Partial Public Class frmAllocation
         ReDim LegStatus(Legs_Areas) 'set length of leg array
         ' The old total is cut from the end using its own length plus the colon. With
         ' "3:4" and a new count of "6", Mid keeps "3" and the result is "3:6".
-        Dim ch2cnt As Integer = Len(cmbBA.Text)
+        Dim ch2cnt As Integer
         Dim index2 As Integer
         For index = 0 To gridAcftAlloc.RowCount - 1
             If gridAcftAlloc.Rows(index).Cells.Item(6).Value = SrchType Then

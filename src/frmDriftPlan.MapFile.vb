@@ -256,7 +256,6 @@ Partial Public Class frmDriftPlan
                         End If
                         objWriter.WriteLine(X)
 
-                        objWriter.Close()
                         End Using
                         MsgBox("Your Mapping file has been created.", vbInformation, "SAR Calculator")
                     End If
@@ -323,7 +322,6 @@ Partial Public Class frmDriftPlan
 
                         objWriter.WriteLine(X)
 
-                        objWriter.Close()
                         End Using
                         MsgBox("Your Mapping file has been created.", vbInformation, "SAR Calculator")
                     End If

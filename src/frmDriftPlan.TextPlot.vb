@@ -192,7 +192,6 @@ Partial Public Class frmDriftPlan
                         plotFile.WriteLine(vbCrLf & "COMBINED DATUM BOUNDED AREA" & vbCrLf & "Orientation: " & CStr(DriftLine(1)) & " degrees (aligned with target drift)" & vbCrLf & PlotText)
                     End If
                     'End of code to write the datum drift coordinates
-                    plotFile.Close()
                 Case 2
                     ' Text information for the coastal drift plot calculated positions
                     '================================================================================================================
@@ -266,7 +265,6 @@ Partial Public Class frmDriftPlan
                     End If
                     'End of text information for the coastal drift plot search area coordinates
                     '================================================================================================================
-                    plotFile.Close()
             End Select
             Finally
                 plotFile.Close()
