@@ -257,7 +257,10 @@ Public Class frmBD
                     If BrgType = "M" Then
                         ' BrgPtToPt gives a true bearing, so a magnetic result subtracts the
                         ' variation rounded to a whole degree. The variation is taken at WPT 1.
-                        txtBrg.Text = Format(Val(txtBrg.Text) - Math.Round(MagVar(Lat1, Long1), 0), "000")
+                        ' A result above 360 wraps before the write, as txtBrg blanks such values.
+                        Brg = Val(txtBrg.Text) - Math.Round(MagVar(Lat1, Long1), 0)
+                        If Brg > 360 Then Brg = Brg - 360
+                        txtBrg.Text = Format(Brg, "000")
 
                         ' Bearings are kept in the range 001-360, so a result of zero or below
                         ' wraps upward. For example, true 005 with a variation of 10 gives -5,
@@ -409,7 +412,11 @@ Public Class frmBD
                     ' The variation is rounded so the bearing stays a whole number under the "000"
                     ' format.
                     MV = Math.Round(MagVar(Lat1, Long1), 0)
-                    txtBrg.Text = Format(Val(txtBrg.Text) - MV, "000")
+                    ' A westerly (negative) variation can take it above 360, so it wraps before
+                    ' the write, as txtBrg blanks values above 360.
+                    Dim MagBrg As Double = Val(txtBrg.Text) - MV
+                    If MagBrg > 360 Then MagBrg = MagBrg - 360
+                    txtBrg.Text = Format(MagBrg, "000")
 
                     If Val(txtBrg.Text) < 1 Then
                         txtBrg.Text = Format(Val(txtBrg.Text) + 360, "000")
@@ -419,11 +426,13 @@ Public Class frmBD
                 If BrgType = "T" Then
                     Dim TrueBrg As Double = Val(txtBrg.Text) + Math.Round(MagVar(Lat1, Long1), 0)
 
-                    ' This mirrors the wrap in the magnetic branch. Only values above 360 wrap, so
-                    ' 360 stays 360. It wraps before the write, as txtBrg blanks values above 360.
+                    ' This mirrors the wraps in the magnetic branch, so 360 stays 360 and a westerly
+                    ' variation below 001 wraps up. It wraps before the write, as txtBrg blanks
+                    ' values above 360.
                     If TrueBrg > 360 Then
                         TrueBrg = TrueBrg - 360
                     End If
+                    If TrueBrg < 1 Then TrueBrg = TrueBrg + 360
                     txtBrg.Text = Format(TrueBrg, "000")
                 End If
             End If

@@ -58,6 +58,28 @@ Public Class BearingLightTimeTests
                    b.txtBrg.Text = "355"
                    b.cmbBrg.SelectedItem = "T"
                    Assert.Equal(Format(355 + Math.Round(MagVar(DegToRad(-33.8667), DegToRad(151.2)), 0) - 360, "000"), b.txtBrg.Text)
+                   ' near New York the variation is westerly: 356 T comes out above 360 in magnetic and wraps,
+                   ' each way and when calculated
+                   For Each c In {b.cmbLat, b.cmbLat2}
+                       c.SelectedItem = "N"
+                   Next
+                   For Each c In {b.cmbLong, b.cmbLong2}
+                       c.SelectedItem = "W"
+                   Next
+                   UI.Type(b.txtLat, "40 00.00")
+                   UI.Type(b.txtLong, "074 00.00")
+                   UI.Type(b.txtLat2, "41 00.00")
+                   UI.Type(b.txtLong2, "074 05.00")
+                   b.txtBrg.Text = ""
+                   b.txtDist.Text = ""
+                   b.cmbBrg.SelectedItem = "M"
+                   b.btnCalc.PerformClick()
+                   Dim magnetic = Format(356 - Math.Round(MagVar(DegToRad(40), DegToRad(-74)), 0) - 360, "000")
+                   Assert.Equal(magnetic, b.txtBrg.Text)
+                   b.cmbBrg.SelectedItem = "T"
+                   Assert.Equal("356", b.txtBrg.Text)
+                   b.cmbBrg.SelectedItem = "M"
+                   Assert.Equal(magnetic, b.txtBrg.Text)
                End Sub)
     End Sub
 
