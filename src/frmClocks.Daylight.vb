@@ -33,8 +33,8 @@ Partial Public Class frmClocks
         ZCLastLight(1) = Now()
 
         ' This checks the computer's own time zone at this moment, not the zone of any listed
-        ' city. SavingTime is only used in the Apia, Canberra, Auckland, Adelaide, Sydney,
-        ' Melbourne and Hobart rows.
+        ' city. SavingTime is only used in the Canberra, Auckland, Adelaide, Sydney, Melbourne
+        ' and Hobart rows.
         DST = TimeZoneInfo.Local.IsDaylightSavingTime(Now())
         If DST Then
             SavingTime = 60
@@ -414,10 +414,9 @@ Partial Public Class frmClocks
                 LightItem.Text = "APIA"
                 Lon = -0.24137903555081577
                 Lat = -2.997602990300261
-                ' Apia's offset is worked out here without TimeOffset: (780 + 0) / 60 = 13
-                ' normally, and (780 + 60) / 60 = 14 when the computer's own zone is in daylight
-                ' saving.
-                UTC = (780 + SavingTime) / 60
+                ' Samoa keeps UTC + 13 all year, so Apia takes its zone's own offset, not the
+                ' computer's daylight saving.
+                UTC = TimeOffset("West Samoa Standard Time", 780) * -1 / 60
 
                 ' Call the main Daylight routine
                 Call ZCDaylight(Lon, Lat, UTC)

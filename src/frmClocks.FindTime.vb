@@ -49,7 +49,7 @@ Partial Public Class frmClocks
             Dim DayLightSavings As Boolean = System.TimeZoneInfo.Local.IsDaylightSavingTime(Now)
             If DayLightSavings = True Then
                 ' The 60 minutes goes only into the second TimeOffset argument of zones that
-                ' observe daylight saving, such as S.A, NSW, TAS, NZ and SAMOA. Those zones follow
+                ' observe daylight saving, such as S.A, NSW, TAS and NZ. Those zones follow
                 ' this computer's daylight saving state.
                 filterDayLight = 60  'Minutes to adjust daylight difference
             Else
@@ -440,7 +440,7 @@ Partial Public Class frmClocks
                             MyTime = EastportConvert
                             lblQLD.ForeColor = Color.Red
                         Case "SAMOA"
-                            mydelay = TimeOffset("West Samoa Standard Time", 780 + filterDayLight)
+                            mydelay = TimeOffset("West Samoa Standard Time", 780)
                             EastportConvert = DateAdd(DateInterval.Minute, mydelay, MyTime)
                             MyTime = EastportConvert
                             lblNSW.ForeColor = Color.Red
@@ -482,7 +482,7 @@ Partial Public Class frmClocks
                     EastportConvert = DateAdd(DateInterval.Minute, (mydelay * -1), MyTime)
                     lblQLD.Text = Format(EastportConvert, Formatted)
 
-                    mydelay = TimeOffset("West Samoa Standard Time", 780 + filterDayLight)
+                    mydelay = TimeOffset("West Samoa Standard Time", 780)
                     EastportConvert = DateAdd(DateInterval.Minute, (mydelay * -1), MyTime)
                     lblNSW.Text = Format(EastportConvert, Formatted)
 

@@ -170,7 +170,7 @@ Partial Public Class frmClocks
                         .Rows(c4 - 1).Cells(2).Value = Format(DateAdd(DateInterval.Minute, 720, start), "HHmm")
                         .Rows(c4 - 1).Cells(3).Value = Format(DateAdd(DateInterval.Minute, TimeOffset("Tonga Standard Time", 780) * -1, start), "HHmm")
                         .Rows(c4 - 1).Cells(4).Value = Format(DateAdd(DateInterval.Minute, 780, start), "HHmm")
-                        .Rows(c4 - 1).Cells(5).Value = Format(DateAdd(DateInterval.Minute, 780 + utc, start), "HHmm")
+                        .Rows(c4 - 1).Cells(5).Value = Format(DateAdd(DateInterval.Minute, 780, start), "HHmm")
                         ' A negative offset goes back past midnight. At 0000 UTC, -660 shows 1300
                         ' of the previous day.
                         .Rows(c4 - 1).Cells(6).Value = Format(DateAdd(DateInterval.Minute, -660, start), "HHmm")

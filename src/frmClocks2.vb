@@ -142,7 +142,7 @@ Public Class frmClocks2
                 lblNT.Text = Format(DateAdd(DateInterval.Minute, 720, Date.UtcNow), MyDateFormat)
                 lblSA.Text = Format(GetTime("Tonga Standard Time", 780), MyDateFormat)
                 lblQLD.Text = Format(DateAdd(DateInterval.Minute, 780, Date.UtcNow), MyDateFormat)
-                lblNSW.Text = Format(DateAdd(DateInterval.Minute, 780 + DSToffset, Date.UtcNow), MyDateFormat)
+                lblNSW.Text = Format(DateAdd(DateInterval.Minute, 780, Date.UtcNow), MyDateFormat)
                 ' Negative minutes put these zones behind UTC. The label shows only the time, so a
                 ' change of date is not visible.
                 lblACT.Text = Format(DateAdd(DateInterval.Minute, -660, Date.UtcNow), MyDateFormat)
@@ -980,9 +980,7 @@ Public Class frmClocks2
                             lblQLD.ForeColor = Color.Red
 
                         Case "SAMOA"
-                            ' As in Timer1_Tick, the fallback adds 60 minutes when the local
-                            ' machine is in daylight time.
-                            ZoneOffset = TimeOffset("West Samoa Standard Time", 780 + DSToffset)
+                            ZoneOffset = TimeOffset("West Samoa Standard Time", 780)
                             CompDate = DateAdd(DateInterval.Minute, ZoneOffset, CompDate)
                             lblNSW.ForeColor = Color.Red
 
@@ -1020,7 +1018,7 @@ Public Class frmClocks2
                     ZoneOffset = TimeOffset("TOKELAU Standard Time", 780)
                     lblQLD.Text = Format(DateAdd(DateInterval.Minute, ZoneOffset * -1, CompDate), MyDateFormat2)
 
-                    ZoneOffset = TimeOffset("West Samoa Standard Time", 780 + DSToffset)
+                    ZoneOffset = TimeOffset("West Samoa Standard Time", 780)
                     lblNSW.Text = Format(DateAdd(DateInterval.Minute, ZoneOffset * -1, CompDate), MyDateFormat2)
 
                     ZoneOffset = TimeOffset("NIUE Standard Time", -660)

@@ -94,14 +94,15 @@ Module modClocks
             RAZO = RAA + RAV - 0.06571 * t - 6.622
             H = RAZO - L1
             ' Wraps by editing the text of H, so this relies on "." as the decimal separator; a
-            ' whole number has no "." and is left as it is.
+            ' whole number has no "." and is left as it is. Below zero the fraction counts back
+            ' from the hour, so -3.25 becomes 21 - 0.25 = 20.75.
             If Val(H) < 0 Then
                 GMTZ = Len(H)
                 For i As Object = 1 To GMTZ
                     If Mid(H, i, 1) = "." Then
                         HHour = Mid(H, 1, i - 1) + 24
                         HFrac = Mid(H, i + 1, GMTZ - i)
-                        H = HHour & "." & HFrac
+                        H = HHour - Val("." & HFrac)
                         Exit For
                     End If
                 Next
@@ -124,7 +125,7 @@ Module modClocks
                     If Mid(RAZFT, i, 1) = "." Then
                         RAZHour = Mid(RAZFT, 1, i - 1) + 24
                         RAZFrac = Mid(RAZFT, i + 1, RAZLen - i)
-                        RAZFT = RAZHour & "." & RAZFrac
+                        RAZFT = RAZHour - Val("." & RAZFrac)
                         Exit For
                     End If
                 Next
@@ -172,21 +173,18 @@ Module modClocks
             RAT2 = Val(Mid(RAZFT, Lcount + 1, 2))
             RAZLTmin = Format(RAT2 / 100 * 60, "00")
             RAZFT = RAZLT & ":" & RAZLTmin
+            ' The local times fall on the zone's own date, the one it is now there.
             If j = 1 Then
-                ZCFirstLight(1) = Now.Date & " " & RAZFT
+                ZCFirstLight(1) = DateAdd(DateInterval.Minute, TimeZone * 60, Date.UtcNow).Date & " " & RAZFT
                 ZCFirstLight(2) = Now.Date & " " & H
             End If
             If j = 2 Then
-                ZCLastLight(1) = Now.Date & " " & RAZFT
+                ZCLastLight(1) = DateAdd(DateInterval.Minute, TimeZone * 60, Date.UtcNow).Date & " " & RAZFT
                 ZCLastLight(2) = Now.Date & " " & H
             End If
             ' Daylight left needs both passes, so it is worked out only once last light is known.
             If j = 2 Then
-                If TimeZone < 0 Then
-                    RAZotime = Format(DateAdd(DateInterval.Minute, 1440 + TimeZone * 60, Date.UtcNow), "")
-                Else
-                    RAZotime = Format(DateAdd(DateInterval.Minute, TimeZone * 60, Date.UtcNow), "")
-                End If
+                RAZotime = Format(DateAdd(DateInterval.Minute, TimeZone * 60, Date.UtcNow), "")
                 LightRemain = LightRemaining(TimeZone * 60, RAZLT, RAZLTmin)
                 ' Outside first to last light no daylight is left, so the LightRemaining result is
                 ' dropped.

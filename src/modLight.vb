@@ -91,11 +91,11 @@ Module modLight
                 RLen = Len(Remainder)
                 For i = 1 To RLen
                     If Mid(CStr(Remainder), i, 1) = "." Then
-                        ' Wraps the hour into range by changing only the whole-hour digits and
-                        ' keeping the fraction text, e.g. 25.5 becomes "1.5".
+                        ' Wraps the hour into range by changing the whole-hour digits, with the
+                        ' fraction counted back from them, e.g. -3.25 becomes 21 - 0.25 = 20.75.
                         AH2 = Mid(CStr(Remainder), 1, i - 1) + 24
                         Fraction = Mid(CStr(Remainder), i + 1, RLen - i)
-                        Remainder = AH2 & "." & Fraction
+                        Remainder = AH2 - Val("." & Fraction)
                         Exit For
                     End If
                 Next i
@@ -222,7 +222,7 @@ Module modLight
                     If Mid(CStr(Remainder), i, 1) = "." Then
                         AH2 = Mid(CStr(Remainder), 1, i - 1) + 24
                         Fraction = Mid(CStr(Remainder), i + 1, RLen - i)
-                        Remainder = AH2 & "." & Fraction
+                        Remainder = AH2 - Val("." & Fraction)
                         Exit For
                     End If
                 Next i

@@ -4,6 +4,19 @@ Public Class ClockTests
         UI.Raise(c.Timer1, "OnTick", EventArgs.Empty)
     End Sub
 
+    ''' <summary>Runs act as on a computer set to the given time zone.</summary>
+    Private Shared Sub InZone(zone As String, act As Action)
+        Dim was = Environment.GetEnvironmentVariable("TZ")
+        Environment.SetEnvironmentVariable("TZ", zone)
+        TimeZoneInfo.ClearCachedData()
+        Try
+            act()
+        Finally
+            Environment.SetEnvironmentVariable("TZ", was)
+            TimeZoneInfo.ClearCachedData()
+        End Try
+    End Sub
+
     <Fact>
     Public Sub ClocksTickRegionsCompareAndLight()
         UI.Run(Sub()
@@ -51,6 +64,23 @@ Public Class ClockTests
                    Dim alofi = c.lstDaylight.Items.Cast(Of ListViewItem)().First(Function(i) i.Text = "ALOFI").SubItems(1).Text
                    Dim firstUtc = Date.ParseExact(alofi.Substring(0, 4), "HHmm", Nothing)
                    Assert.Equal(firstUtc.AddHours(-11).ToString("HH:mm"), alofi.Substring(alofi.IndexOf("{") + 1, 5))
+                   Dim row = Function(city As String) c.lstDaylight.Items.Cast(Of ListViewItem)().First(Function(i) i.Text = city)
+                   ' Samoa keeps UTC + 13 all year, also while this computer is on daylight saving
+                   Dim dst = If(TimeZoneInfo.FindSystemTimeZoneById("Australia/Sydney").IsDaylightSavingTime(Date.UtcNow), "Australia/Sydney", "Europe/London")
+                   InZone(dst, Sub()
+                                   c.LoadLight()
+                                   Assert.Equal("UTC + 13", row("APIA").SubItems(4).Text)
+                                   c.SetToolTip(1)     ' the comparison above ends
+                                   Tick(c)
+                                   Assert.Equal(Format(Date.UtcNow.AddHours(13), "HH:mm"), c.lblNSW.Text)
+                               End Sub)
+                   ' on a computer west of UTC as well, Niue has daylight left between its first and last light
+                   InZone("Pacific/Niue", Sub()
+                                              c.LoadLight()
+                                              Dim local = Function(i As Integer) TimeSpan.Parse(row("ALOFI").SubItems(i).Text.Split("{"c)(1).Substring(0, 5))
+                                              Dim now = Date.UtcNow.AddHours(-11).TimeOfDay
+                                              Assert.Equal(now > local(1) And now < local(2), row("ALOFI").SubItems(3).Text <> "0:00")
+                                          End Sub)
                    c.Close()
                    ClockRegion = 0
                End Sub)
