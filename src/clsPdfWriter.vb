@@ -200,10 +200,9 @@ Partial Public Class clsPdfWriter
             ' from the right edge.
             Case pdfTextAlign.pdfAlignRight
                 sngHorzOffSet = intPageWidth - (sngHorzOffSet + strTextToShow.Length * Fontsize)
-            ' The text starts at the page middle plus the offset. The text width is not subtracted
-            ' here.
+            ' The text is centred on the page middle plus the offset, with the same width estimate.
             Case pdfTextAlign.pdfAlignCenter
-                sngHorzOffSet = intPageWidth / 2 + sngHorzOffSet
+                sngHorzOffSet = intPageWidth / 2 + sngHorzOffSet - strTextToShow.Length * Fontsize / 2
         End Select
         Dim strText As String
         Dim dblRad As Double
@@ -214,7 +213,7 @@ Partial Public Class clsPdfWriter
             dicFontsUsed.Add("pdfStandardFonts." & FontName.ToString, intFontCount)
         End If
         strText = ""
-        strText = strText & Color.R.ToString & " " & Color.G.ToString & " " & Color.B.ToString & " rg" & vbCrLf
+        strText = strText & Str(Color.R / 255) & Str(Color.G / 255) & Str(Color.B / 255) & " rg" & vbCrLf
         strText &= "BT" & vbCrLf
         strText = strText & "/F" & dicFontsUsed("pdfStandardFonts." & FontName.ToString).ToString & " " & Fontsize.ToString & " Tf" & vbCrLf
         If Rotate <> 0 Then
@@ -265,7 +264,7 @@ Partial Public Class clsPdfWriter
             dicFontsUsed.Add("pdfTrueTypeFonts." & FontName.ToString, intFontCount)
         End If
         strText = ""
-        strText = strText & Color.R.ToString & " " & Color.G.ToString & " " & Color.B.ToString & " rg" & vbCrLf
+        strText = strText & Str(Color.R / 255) & Str(Color.G / 255) & Str(Color.B / 255) & " rg" & vbCrLf
         strText &= "BT" & vbCrLf
         strText = strText & "/F" & dicFontsUsed("pdfTrueTypeFonts." & FontName.ToString).ToString & " " & FontSize.ToString & " Tf" & vbCrLf
         If Rotate <> 0 Then
@@ -293,7 +292,7 @@ Partial Public Class clsPdfWriter
         If _pdfCommentFile Then strComment = "% Comment- Call to LineHorizontal " & vbCrLf
         strLine = strComment
         strFmt = "000.###"
-        strLine = strLine & LineColor.R.ToString & " " & LineColor.G.ToString & " " & LineColor.B.ToString & " RG" & vbCrLf
+        strLine = strLine & Str(LineColor.R / 255) & Str(LineColor.G / 255) & Str(LineColor.B / 255) & " RG" & vbCrLf
         ' Sets the line width in points.
         strLine = strLine & intThickness.ToString & " w" & vbCrLf
         strLine = strLine & sngHorzOffSet.ToString(strFmt) & " " & sngVertOffSet.ToString(strFmt) & " m" & vbCrLf
@@ -314,7 +313,7 @@ Partial Public Class clsPdfWriter
         If _pdfCommentFile Then strComment = "% Comment- Call to LineVertical " & vbCrLf
         strLine = strComment
         strFmt = "000.###"
-        strLine = strLine & LineColor.R.ToString & " " & LineColor.G.ToString & " " & LineColor.B.ToString & " RG" & vbCrLf
+        strLine = strLine & Str(LineColor.R / 255) & Str(LineColor.G / 255) & Str(LineColor.B / 255) & " RG" & vbCrLf
         strLine = strLine & intThickness.ToString & " w" & vbCrLf
         strLine = strLine & sngHorzOffSet.ToString(strFmt) & " " & sngVertOffSet.ToString(strFmt) & " m" & vbCrLf
         sngEnd = sngVertOffSet - LineLength
@@ -384,7 +383,7 @@ Partial Public Class clsPdfWriter
         sngKappa = 0.55
         strCircle = strComment
         strFmt = "000.###"
-        strCircle = strCircle & LineColor.R.ToString & " " & LineColor.G.ToString & " " & LineColor.B.ToString & " RG" & vbCrLf
+        strCircle = strCircle & Str(LineColor.R / 255) & Str(LineColor.G / 255) & Str(LineColor.B / 255) & " RG" & vbCrLf
         ' Coordinates are rounded to whole points by CInt. Centre (200, 300) with radius 100
         ' starts at (200, 200), and the first control point is (255, 200).
         ptStart = New Point(Center.X, CInt(Center.Y - Radius))

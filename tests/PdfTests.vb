@@ -36,6 +36,7 @@ Public Class PdfTests
             .ShowingText(1, 50, 800, "Left", clsPdfWriter.pdfTrueTypeFonts.TT_Arial, 12, Color.Black)
             .ShowingText(1, 50, 780, "Right", clsPdfWriter.pdfTrueTypeFonts.TT_Arial_Bold, 12, Color.Black, clsPdfWriter.pdfTextAlign.pdfAlignRight)
             .ShowingText(1, 0, 760, 12.5, clsPdfWriter.pdfTrueTypeFonts.TT_Times_Roman, 14, Color.Black, clsPdfWriter.pdfTextAlign.pdfCenter)
+            .ShowingText(1, 0, 740, "Mid", clsPdfWriter.pdfStandardFonts.Helvetica, 10, Color.Gray, clsPdfWriter.pdfTextAlign.pdfCenter)
             .LineHorizontal(1, 500, 700, 400)
             .LineVertical(1, 100, 700, 200, Color.Red, 2)
             .colImages.Add("MudMap", jpeg)
@@ -45,9 +46,13 @@ Public Class PdfTests
         AssertValidPdf(Path.Combine(dir, "t.pdf"))
         Dim text = File.ReadAllText(Path.Combine(dir, "t.pdf"), System.Text.Encoding.GetEncoding(28591))
         Assert.Contains("/Title (Test \(page\))", text)
-        Assert.Contains("/MudMap 8 0 R", text.Replace(vbCrLf, " "))
+        Assert.Contains("/MudMap 9 0 R", text.Replace(vbCrLf, " "))      ' after the four fonts
         Assert.Contains("/Subtype /Image /Name /MudMap /Width 40 /Height 20", text)
         ' centred: (595 - width of "12.5" in Times 14) / 2
         Assert.Matches("\r\n2\d\d\.\d+ 760 Td\r\n\(12.5\) Tj", text)
+        ' colours go from 0-255 to the 0-1 that PDF reads: grey text, a red line; standard-font text
+        ' centred with its width estimated as 10 a character: 595 / 2 - 3 x 10 / 2
+        Assert.Matches(" \.50196\d* \.50196\d* \.50196\d* rg\r\nBT\r\n/F\d 10 Tf\r\n282.5 740 Td\r\n\(Mid\) Tj", text)
+        Assert.Contains(" 1 0 0 RG", text)
     End Sub
 End Class
