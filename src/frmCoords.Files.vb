@@ -436,7 +436,8 @@ Partial Public Class frmCoords
                             If System.IO.File.Exists(SaveFileDialog1.FileName) Then System.IO.File.Delete(SaveFileDialog1.FileName)
                             ' This copies the original file as it is, allocation included. Edits
                             ' that have not been saved are not written on this path, because the
-                            ' Sub exits before the writer below.
+                            ' Sub exits before the writer below, so the form stays as dirty as it
+                            ' was.
                             My.Computer.FileSystem.CopyFile(SavedFile, SaveFileDialog1.FileName)
                             SavedFile = SaveFileDialog1.FileName
                             Me.Cursor = Cursors.WaitCursor
@@ -451,7 +452,6 @@ Partial Public Class frmCoords
                             Next
                             CopyLength = Len(FileName)
                             MyTitle = Mid(FileName, 1, CopyLength - 4)
-                            BoolDirty = False
                             Me.Text = MyTitle
                             mnuAllocate.Enabled = True
                             mnuSaveAs.Enabled = True

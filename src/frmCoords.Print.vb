@@ -50,9 +50,10 @@ Partial Public Class frmCoords
                 ReDim Preserve PrtList(LnIndex)
                 PrtList(LnIndex) = readthis
             Loop
-            ' The final list line is the track-miles total, so it is left out of the row count.
-            ' For example, 61 lines give 60 rows, which needs 2 pages.
-            PrintPages = Math.Ceiling((LnIndex - 1) / 30)   'Calculate the pages needed
+            ' For track searches the final list line is the track-miles total, so it is left out of
+            ' the row count; bounded areas have no such line. For example, 61 lines of a track
+            ' search give 60 rows, which needs 2 pages.
+            PrintPages = Math.Ceiling((LnIndex - If(Bounded, 0, 1)) / 30)   'Calculate the pages needed
             prtPreview.Document = prtDoc        'Assign the pages to preview
             ' The menu form is taken off top-most so the preview dialog is not hidden behind it.
             ' It is restored afterwards.

@@ -35,7 +35,8 @@ Partial Public Class frmCoords
                 If Solution_One(10) = 1 Then SearchRadius = Format(Math.Sqrt(CDbl(Solution_Three(1))) / 2, "#,###,###.###")
                 If Solution_One(10) = 3 Then SearchRadius = CSng(Solution_Three(1))
                 If Solution_One(10) = 2 Then
-                    ' Int truncates both values, so 20.7 against 20.2 does not count as greater.
+                    ' Int truncates both values, so 20.7 against 20.2 does not count as greater
+                    ' and takes the whole drifted area below.
                     If Int(Solution_One(17)) > Int(Solution_Three(1)) Then 'Lost datum lat/long
                         Dim Pts As PointF
 
@@ -50,7 +51,7 @@ Partial Public Class frmCoords
 
                     End If
 
-                    If Solution_One(17) = Solution_Three(1) Then
+                    If Int(Solution_One(17)) <= Int(Solution_Three(1)) Then
                         PtsIn = DriftedRoute(CDbl(Solution_One(1)), CDbl(Solution_One(2)), CDbl(Solution_One(5)), CDbl(Solution_One(6)), CSng(Solution_One(3)), CSng(Solution_One(7)), CInt(Solution_One(8)), 2)
                         DriftedRouteArea(PtsIn, Solution_One(8))
                     End If

@@ -231,7 +231,7 @@ Partial Public Class frmDriftarea
                         JSF.WriteLine("Search Area Radius: " & Space(25 - Len("Search Area Radius: ")) & SearchRadius(2))
                         JSF.WriteLine("Search Area Size (SQNM): " & Space(25 - Len("Search Area Size (SQNM): ")) & Format(((SearchRadius(2) ^ 2) * Math.PI), "#,###,###"))
                         JSF.WriteLine("Target Drift: " & Space(25 - Len("Target Drift: ")) & DriftLine(1) & " deg ~ " & DriftDist(2) & " nm")
-                        JSF.WriteLine("Rate of Drift: " & Space(25 - Len("Rate of Drift: ")) & DriftLine(1) & " deg @ " & Format(DriftDist(1) / Val(txtHrs.Text), "#0.##") & " kts" & vbNewLine)
+                        JSF.WriteLine("Rate of Drift: " & Space(25 - Len("Rate of Drift: ")) & DriftLine(1) & " deg @ " & Format(DriftDist(2) / Val(txtHrs.Text), "#0.##") & " kts" & vbNewLine)
                         JSF.WriteLine("-----------------------------------------------")
                         JSF.WriteLine("Combined Datum Area; ")
                         ' The coastal route takes the numeric DatumLat/DatumLong values directly

@@ -133,8 +133,8 @@ Partial Public Class frmNWM
                     BoolPlotNoTime = True
                 End If
                 If BoolPlotNoTime = True Then
-                    DriftLat = LatR(1)
-                    DriftLong = LongR(1)
+                    DriftLat = LatR(i + 1)
+                    DriftLong = LongR(i + 1)
                 Else
                     Dim SpeedAdjustment As Single
                     ' Second-leg speed is txtKts scaled by LR(0) and offset by LR(1), then

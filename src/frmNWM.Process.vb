@@ -390,7 +390,7 @@ Partial Public Class frmNWM
             ' PlotType 2 case.
             Solution_One(10) = 2 'Single radii secondaries drifted from overlap position so save al parts
             Solution_One(9) = 4
-            If SearchWindow = True Then
+            If PlotType = 2 And SearchWindow = True Then
                 'Temp save drift coords points for new points
                 Solution_One(17) = RouteArea(4)
                 ' Coastal windowed values come from datums 5 and 6 and the manually entered radii

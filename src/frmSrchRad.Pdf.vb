@@ -113,10 +113,10 @@ Partial Public Class frmSrchRad
                     .ShowingText(1, MyLeft, LastLeft - 100, "Combined Fixed Errors: ", clsPdfWriter.pdfTrueTypeFonts.TT_Arial, 11, Color.Black, clsPdfWriter.pdfTextAlign.pdfAlignLeft)
                     ' Val reads the leading number, gives 0 for blank or non-numeric text and
                     ' always takes a period as the decimal point. TextB is a String, so the sum
-                    ' becomes text and is read back with Val before formatting. Example: 1.5 and 2
-                    ' give 3.5, printed as "3.5nm".
+                    ' becomes text in the system's own format and is read back with CDbl before
+                    ' formatting. Example: 1.5 and 2 give 3.5, printed as "3.5nm".
                     TextB = Val(txtFEx.Text) + Val(txtFEy.Text)
-                    .ShowingText(1, LastRight, LastLeft - 100, Format(Val(TextB), "##.##") & "nm", clsPdfWriter.pdfTrueTypeFonts.TT_Arial, 11, Color.Black, clsPdfWriter.pdfTextAlign.pdfAlignLeft)
+                    .ShowingText(1, LastRight, LastLeft - 100, Format(CDbl(TextB), "##.##") & "nm", clsPdfWriter.pdfTrueTypeFonts.TT_Arial, 11, Color.Black, clsPdfWriter.pdfTextAlign.pdfAlignLeft)
 
                     .ShowingText(1, MyLeft, LastLeft - 120, "Search Safety Factor applied: ", clsPdfWriter.pdfTrueTypeFonts.TT_Arial, 11, Color.Black, clsPdfWriter.pdfTextAlign.pdfAlignLeft)
                     .ShowingText(1, LastRight, LastLeft - 120, cmbSF.SelectedItem, clsPdfWriter.pdfTrueTypeFonts.TT_Arial, 11, Color.Black, clsPdfWriter.pdfTextAlign.pdfAlignLeft)
@@ -177,7 +177,7 @@ Partial Public Class frmSrchRad
                     ' The dead-reckoning share is numDre percent of the route length. Example: FEx
                     ' 1, FEy 1, a 50nm route and numDre 10 give 1 + 1 + 5 = 7, printed as "7nm".
                     TextB = Val(txtFEx.Text) + Val(txtFEy.Text) + Val(MaxRte * (numDre.Value / 100))
-                    .ShowingText(1, LastRight, LastLeft - 200, Format(Val(TextB), "##.##") & "nm", clsPdfWriter.pdfTrueTypeFonts.TT_Arial, 12, Color.Black, clsPdfWriter.pdfTextAlign.pdfAlignLeft)
+                    .ShowingText(1, LastRight, LastLeft - 200, Format(CDbl(TextB), "##.##") & "nm", clsPdfWriter.pdfTrueTypeFonts.TT_Arial, 12, Color.Black, clsPdfWriter.pdfTextAlign.pdfAlignLeft)
 
                     .ShowingText(1, MyLeft, LastLeft - 230, "Search Safety Factor applied: ", clsPdfWriter.pdfTrueTypeFonts.TT_Arial, 12, Color.Black, clsPdfWriter.pdfTextAlign.pdfAlignLeft)
                     .ShowingText(1, LastRight, LastLeft - 230, cmbSF.SelectedItem, clsPdfWriter.pdfTrueTypeFonts.TT_Arial, 12, Color.Black, clsPdfWriter.pdfTextAlign.pdfAlignLeft)

@@ -227,10 +227,10 @@ Partial Public Class frmSrchRad
                     Else
                         objWriter.WriteLine("LKP DTG:" & vbNewLine)
                     End If
-                    ' Fact is a String, so the sum is re-read with Val before formatting. For
-                    ' example, 1.5 + 2 gives "3.5".
+                    ' Fact is a String, so the sum is re-read with CDbl, in the system's own
+                    ' format, before formatting. For example, 1.5 + 2 gives "3.5".
                     Fact = Val(txtFEx.Text) + Val(txtFEy.Text)
-                    objWriter.WriteLine("Factors;" & vbNewLine & "Combined Fixed Errors = " & Format(Val(Fact), "##.##") & "nm" & vbNewLine & "Search Safety Factor applied: " & cmbSF.SelectedItem & vbNewLine)
+                    objWriter.WriteLine("Factors;" & vbNewLine & "Combined Fixed Errors = " & Format(CDbl(Fact), "##.##") & "nm" & vbNewLine & "Search Safety Factor applied: " & cmbSF.SelectedItem & vbNewLine)
                     objWriter.WriteLine("Search Datum Plot;")
                     objWriter.WriteLine("Datum Position: " & lblDatum.Text)
                     objWriter.WriteLine("Search Radius:  " & lblRad.Text)
@@ -253,7 +253,7 @@ Partial Public Class frmSrchRad
                     ' The DR error is a percentage of route distance added to the fixed errors.
                     ' For example, 1 + 1 + (50nm x 10/100) = 7nm.
                     Fact = Val(txtFEx.Text) + Val(txtFEy.Text) + (Dist * Convert.ToSingle(numDre.Value / 100))
-                    objWriter.WriteLine("Factors;" & vbNewLine & "Combined Fixed Errors = " & Format(Val(Fact), "##.##") & "nm" & vbNewLine & "Search Safety Factor applied: " & cmbSF.SelectedItem & vbNewLine)
+                    objWriter.WriteLine("Factors;" & vbNewLine & "Combined Fixed Errors = " & Format(CDbl(Fact), "##.##") & "nm" & vbNewLine & "Search Safety Factor applied: " & cmbSF.SelectedItem & vbNewLine)
                     objWriter.WriteLine("Search Datum Plot;")
                     For X As Integer = 1 To 2
                         objWriter.WriteLine("Datum" & X & ": " & DRteLats(X) & "  " & DrteLons(X))

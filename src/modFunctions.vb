@@ -1883,10 +1883,10 @@ Module modFunctions
                            * Math.Sin(DistNMtoRad(Dist)) * Math.Cos(Brg))
 
         ' Find the longitude of the new point, unless too close to a pole, when lon is arbitary.
-        If Math.Cos(lat) = 0 Then
+        If Math.Cos(XYCoords.X) = 0 Then
             XYCoords.Y = lon
         Else
-            XYCoords.Y = lon + Math.Asin(Math.Sin(Brg) * Math.Sin(DistNMtoRad(Dist)) / Math.Cos(lat)) + Math.PI - Math.PI
+            XYCoords.Y = lon + Math.Asin(Math.Sin(Brg) * Math.Sin(DistNMtoRad(Dist)) / Math.Cos(XYCoords.X)) + Math.PI - Math.PI
         End If
         Return XYCoords
     End Function

@@ -58,7 +58,9 @@ Public Class AllocationTests
     <Fact>
     Public Sub RowsGetTimeOnTaskAndTheEnduranceColour()
         Dim scc = Path.Combine(Path.GetTempPath(), "alloc test.scc")
-        UI.Run(Sub()
+        Dim copy = Path.Combine(Path.GetTempPath(), "alloc copy.scc")
+        Dim answer = Dialogs(scc, copy)
+        Dim m = UI.Run(Sub()
                    Dim a = Allocate(False, scc)
                    Assert.Equal("5", a.lblTotLegs.Text)
                    a.tsAircraft.PerformClick()
@@ -77,7 +79,18 @@ Public Class AllocationTests
                    a.tsReload.PerformClick()
                    Assert.Equal("RESCUE1", a.gridAcftAlloc.Rows(0).Cells(0).Value)
                    Assert.Equal("1:3", a.gridAcftAlloc.Rows(0).Cells(7).Value)
-               End Sub, Dialogs(scc))
+                   ' the allocated area edited, then saved as a copy with its allocation: the copy is the
+                   ' file as it was, so the edit is still to be saved
+                   a.Close()
+                   F.frmCoords.txtOrientation.Text = "045"
+                   F.frmCoords.mnuSaveAs.PerformClick()
+                   Assert.True(IO.File.ReadLines(copy).Contains("Allocation"))
+                   F.frmCoords.mnuNew.PerformClick()
+               End Sub, Sub(dlg)
+                            answer(dlg)
+                            If dlg.GetType().Name = "MessageBoxForm" AndAlso UI.Seen.Last() = "Do you want to save a copy with the allocation details?" Then UI.Click(dlg, "Yes")
+                        End Sub)
+        Assert.Equal("Do you want to save the Search Area Coords?", m.Last())
     End Sub
 
     <Fact>

@@ -71,7 +71,19 @@ Public Class DriftTests
                    n.btnProcess.PerformClick()
                    Assert.Equal("Circle or Square", n.lblRad.Text)
                    Assert.Equal("154 (196 Bounded)", n.lblArea.Text)
+                   ' no wind, so no leeway leg: the end datum is the current's own 6 nm south
+                   UI.Type(n.txtKts, "0")
+                   n.btnProcess.PerformClick()
+                   Assert.Equal("12 36.00S  150 00.00E", n.lblDatum.Text)
                End Sub, AddressOf PickPIW)
+    End Sub
+
+    <Fact>
+    Public Sub DriftedCornerIsTheGreatCircleDestination()
+        ' a corner of a drifted area 100 nm on 045 from 60 S 150 E, where Bearing\Distance puts it
+        Dim corner = XYCoords(DegToRad(-60), DegToRad(150), DegToRad(45), 100)
+        Dim expected = BrgDistToCoord(DegToRad(-60), DegToRad(150), DegToRad(45), DistNMtoRad(100))
+        Assert.Equal(Mid(expected, 1, 9) & "  " & Mid(expected, 12, 10), ConvLatDecDeg(RadToDeg(corner.X)) & "  " & ConvLonDecDeg(RadToDeg(corner.Y)))
     End Sub
 
     <Fact>

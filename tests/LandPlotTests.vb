@@ -111,7 +111,7 @@ Public Class LandPlotTests
 
     <Fact>
     Public Sub DatumPlotSavedAndOpened()
-        Dim file = Path.Combine(Path.GetTempPath(), "datum test.scb")
+        Dim file = Path.Combine(Path.GetTempPath(), "datum test.scb"), text = Path.Combine(Path.GetTempPath(), "datum test.txt")
         If IO.File.Exists(file) Then IO.File.Delete(file)
         UI.Run(Sub() Datum().mnuSave.PerformClick(), Sub(dlg) If dlg.GetType().Name = "DialogForm" Then UI.FileName(dlg, file))
         UI.Run(Sub()
@@ -120,7 +120,17 @@ Public Class LandPlotTests
                    n.OpenToolStripMenuItem.PerformClick()
                    Assert.Equal("8nm", n.lblRad.Text)
                    Assert.Equal("35 10.00S   149 05.00E", n.lblDatum.Text)
-               End Sub, Sub(dlg) If dlg.GetType().Name = "DialogForm" Then UI.FileName(dlg, file))
+                   ' on a system with a decimal comma the text plot keeps the fixed errors' fraction
+                   UI.Type(n.txtFEx, "1.5")
+                   Dim culture = Threading.Thread.CurrentThread.CurrentCulture
+                   Threading.Thread.CurrentThread.CurrentCulture = New Globalization.CultureInfo("de-DE")
+                   Try
+                       n.mnuTextFile.PerformClick()
+                   Finally
+                       Threading.Thread.CurrentThread.CurrentCulture = culture
+                   End Try
+               End Sub, Sub(dlg) If dlg.GetType().Name = "DialogForm" Then UI.FileName(dlg, If(CType(dlg, Form).Text.Contains("Open"), file, text)))
+        Assert.Contains("Combined Fixed Errors = 5,5nm", IO.File.ReadAllText(text))
     End Sub
 
     <Fact>
