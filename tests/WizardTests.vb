@@ -74,6 +74,34 @@ Public Class WizardTests
     End Sub
 
     <Fact>
+    Public Sub FromAWindowedOceanicDriftToItsWholeDriftedArea()
+        UI.Run(Sub()
+                   Dim n = DriftTests.Drift(True)
+                   ' a 3 kt current: the 06:00 and 12:00 circles lie apart
+                   UI.Type(n.txtKts2, "3")
+                   UI.Type(n.txtEndSearch, "12/14/2026 12:00")
+                   n.btnProcess.PerformClick()
+                   n.mnuWizard.PerformClick()
+                   n.btnWizard.PerformClick()
+                   ' the oceanic start datum, 18 nm south of the LKP, goes on
+                   Assert.Equal("12 48.00S", ConvLatDecDeg(RadToDeg(CDbl(Solution_One(1)))))
+                   F.frmTSC.cmbTarget.SelectedIndex = 4
+                   UI.Type(F.frmTSC.txtS, "1")
+                   F.frmTSC.btnWizard.PerformClick()
+                   ' an area larger than the drifted one: Coords takes the whole drifted area
+                   Dim sheet = F.frmAirSearch
+                   UI.Type(sheet.txtArea, "5000")
+                   UI.Type(sheet.txtAvHrs, "10")
+                   sheet.btnCalc.PerformClick()
+                   sheet.ListView4.Items(0).Checked = True
+                   sheet.btnWizard.PerformClick()
+                   Dim area = CDbl(Solution_One(17))
+                   Assert.InRange(Val(F.frmCoords.lblArea.Text.Replace(",", "")), area * 0.95, area * 1.05)
+                   F.frmWizard.Close()
+               End Sub, Steps(True))
+    End Sub
+
+    <Fact>
     Public Sub FromLandPlotThroughMaritimeSearchToASectorSolution()
         Dim map = MyPath & "/SARC_Map/Temp/Wizard.scm", pdf = MyPath & "/Templates/SAR Solution.pdf"
         If IO.File.Exists(map) Then IO.File.Delete(map)
