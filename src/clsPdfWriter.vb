@@ -189,6 +189,13 @@ Partial Public Class clsPdfWriter
         System.IO.File.WriteAllText(strFilePath, FileText.ToString, System.Text.Encoding.GetEncoding(28591))
     End Sub
     ''' <summary>
+    ''' A colour as the three 0-1 values the rg and RG operators take, each after a space; Str
+    ''' always writes "." as the decimal point. Grey (128, 128, 128) gives " .50196...".
+    ''' </summary>
+    Private Function ColourValues(ByVal Colour As Color) As String
+        Return Str(Colour.R / 255) & Str(Colour.G / 255) & Str(Colour.B / 255)
+    End Function
+    ''' <summary>
     ''' Draws text in one of the standard fonts. The first use of a font gives it the next /F
     ''' number, which every page then shares.
     ''' </summary>
@@ -213,7 +220,7 @@ Partial Public Class clsPdfWriter
             dicFontsUsed.Add("pdfStandardFonts." & FontName.ToString, intFontCount)
         End If
         strText = ""
-        strText = strText & Str(Color.R / 255) & Str(Color.G / 255) & Str(Color.B / 255) & " rg" & vbCrLf
+        strText = strText & ColourValues(Color) & " rg" & vbCrLf
         strText &= "BT" & vbCrLf
         strText = strText & "/F" & dicFontsUsed("pdfStandardFonts." & FontName.ToString).ToString & " " & Fontsize.ToString & " Tf" & vbCrLf
         If Rotate <> 0 Then
@@ -264,7 +271,7 @@ Partial Public Class clsPdfWriter
             dicFontsUsed.Add("pdfTrueTypeFonts." & FontName.ToString, intFontCount)
         End If
         strText = ""
-        strText = strText & Str(Color.R / 255) & Str(Color.G / 255) & Str(Color.B / 255) & " rg" & vbCrLf
+        strText = strText & ColourValues(Color) & " rg" & vbCrLf
         strText &= "BT" & vbCrLf
         strText = strText & "/F" & dicFontsUsed("pdfTrueTypeFonts." & FontName.ToString).ToString & " " & FontSize.ToString & " Tf" & vbCrLf
         If Rotate <> 0 Then
@@ -292,7 +299,7 @@ Partial Public Class clsPdfWriter
         If _pdfCommentFile Then strComment = "% Comment- Call to LineHorizontal " & vbCrLf
         strLine = strComment
         strFmt = "000.###"
-        strLine = strLine & Str(LineColor.R / 255) & Str(LineColor.G / 255) & Str(LineColor.B / 255) & " RG" & vbCrLf
+        strLine = strLine & ColourValues(LineColor) & " RG" & vbCrLf
         ' Sets the line width in points.
         strLine = strLine & intThickness.ToString & " w" & vbCrLf
         strLine = strLine & sngHorzOffSet.ToString(strFmt) & " " & sngVertOffSet.ToString(strFmt) & " m" & vbCrLf
@@ -313,7 +320,7 @@ Partial Public Class clsPdfWriter
         If _pdfCommentFile Then strComment = "% Comment- Call to LineVertical " & vbCrLf
         strLine = strComment
         strFmt = "000.###"
-        strLine = strLine & Str(LineColor.R / 255) & Str(LineColor.G / 255) & Str(LineColor.B / 255) & " RG" & vbCrLf
+        strLine = strLine & ColourValues(LineColor) & " RG" & vbCrLf
         strLine = strLine & intThickness.ToString & " w" & vbCrLf
         strLine = strLine & sngHorzOffSet.ToString(strFmt) & " " & sngVertOffSet.ToString(strFmt) & " m" & vbCrLf
         sngEnd = sngVertOffSet - LineLength
@@ -383,7 +390,7 @@ Partial Public Class clsPdfWriter
         sngKappa = 0.55
         strCircle = strComment
         strFmt = "000.###"
-        strCircle = strCircle & Str(LineColor.R / 255) & Str(LineColor.G / 255) & Str(LineColor.B / 255) & " RG" & vbCrLf
+        strCircle = strCircle & ColourValues(LineColor) & " RG" & vbCrLf
         ' Coordinates are rounded to whole points by CInt. Centre (200, 300) with radius 100
         ' starts at (200, 200), and the first control point is (255, 200).
         ptStart = New Point(Center.X, CInt(Center.Y - Radius))
