@@ -52,6 +52,8 @@ Module modClocks
         Dim j, w, n, Lcount As Integer
         Dim DL As Single = 1.6755161
         Dim ZenithTime As Date
+        ' The zone's own time now; its date carries the local light times.
+        Dim ZoneNow As Date = DateAdd(DateInterval.Minute, TimeZone * 60, Date.UtcNow)
 
         ZenithTime = Today
 
@@ -173,18 +175,17 @@ Module modClocks
             RAT2 = Val(Mid(RAZFT, Lcount + 1, 2))
             RAZLTmin = Format(RAT2 / 100 * 60, "00")
             RAZFT = RAZLT & ":" & RAZLTmin
-            ' The local times fall on the zone's own date, the one it is now there.
             If j = 1 Then
-                ZCFirstLight(1) = DateAdd(DateInterval.Minute, TimeZone * 60, Date.UtcNow).Date & " " & RAZFT
+                ZCFirstLight(1) = ZoneNow.Date & " " & RAZFT
                 ZCFirstLight(2) = Now.Date & " " & H
             End If
             If j = 2 Then
-                ZCLastLight(1) = DateAdd(DateInterval.Minute, TimeZone * 60, Date.UtcNow).Date & " " & RAZFT
+                ZCLastLight(1) = ZoneNow.Date & " " & RAZFT
                 ZCLastLight(2) = Now.Date & " " & H
             End If
             ' Daylight left needs both passes, so it is worked out only once last light is known.
             If j = 2 Then
-                RAZotime = Format(DateAdd(DateInterval.Minute, TimeZone * 60, Date.UtcNow), "")
+                RAZotime = Format(ZoneNow, "")
                 LightRemain = LightRemaining(TimeZone * 60, RAZLT, RAZLTmin)
                 ' Outside first to last light no daylight is left, so the LightRemaining result is
                 ' dropped.
