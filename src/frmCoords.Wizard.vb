@@ -36,7 +36,7 @@ Partial Public Class frmCoords
                 If Solution_One(10) = 3 Then SearchRadius = CSng(Solution_Three(1))
                 If Solution_One(10) = 2 Then
                     ' Int truncates both values, so 20.7 against 20.2 does not count as greater
-                    ' and takes the whole drifted area below.
+                    ' and takes the whole drifted area in the Else.
                     If Int(Solution_One(17)) > Int(Solution_Three(1)) Then 'Lost datum lat/long
                         Dim Pts As PointF
 
@@ -49,9 +49,7 @@ Partial Public Class frmCoords
                         PtsIn = DriftedRoute(CDbl(Solution_One(1)), CDbl(Solution_One(2)), CDbl(Solution_One(5)), CDbl(Solution_One(6)), Pt1X, Pt1Y, CInt(Solution_One(8)), 2)
                         DriftedRouteArea(PtsIn, Solution_One(8))
 
-                    End If
-
-                    If Int(Solution_One(17)) <= Int(Solution_Three(1)) Then
+                    Else
                         PtsIn = DriftedRoute(CDbl(Solution_One(1)), CDbl(Solution_One(2)), CDbl(Solution_One(5)), CDbl(Solution_One(6)), CSng(Solution_One(3)), CSng(Solution_One(7)), CInt(Solution_One(8)), 2)
                         DriftedRouteArea(PtsIn, Solution_One(8))
                     End If
