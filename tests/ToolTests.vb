@@ -22,11 +22,14 @@ Public Class BearingLightTimeTests
         UI.Run(Sub()
                    F.frmMenu.btnBD.PerformClick()
                    Dim b = F.frmBD
+                   Dim waypoints = Sub(lat As String, lon As String, lat2 As String, lon2 As String)
+                                       UI.Type(b.txtLat, lat)
+                                       UI.Type(b.txtLong, lon)
+                                       UI.Type(b.txtLat2, lat2)
+                                       UI.Type(b.txtLong2, lon2)
+                                   End Sub
                    ' two waypoints a degree of latitude apart: 180 T, 60 nm
-                   UI.Type(b.txtLat, "35 00.00")
-                   UI.Type(b.txtLong, "150 00.00")
-                   UI.Type(b.txtLat2, "36 00.00")
-                   UI.Type(b.txtLong2, "150 00.00")
+                   waypoints("35 00.00", "150 00.00", "36 00.00", "150 00.00")
                    b.btnCalc.PerformClick()
                    Assert.Equal("180", b.txtBrg.Text)
                    Assert.Equal(60, Val(b.txtDist.Text))
@@ -45,10 +48,7 @@ Public Class BearingLightTimeTests
                    Assert.Equal("151 13.", Left(b.txtLong2.Text, 7))
                    Assert.Equal("E", b.cmbLong2.Text)
                    ' Sydney 33 52S 151 12E to Brisbane 27 28S 153 02E: great-circle initial bearing 014.3
-                   UI.Type(b.txtLat, "33 52.00")
-                   UI.Type(b.txtLong, "151 12.00")
-                   UI.Type(b.txtLat2, "27 28.00")
-                   UI.Type(b.txtLong2, "153 02.00")
+                   waypoints("33 52.00", "151 12.00", "27 28.00", "153 02.00")
                    b.txtBrg.Text = ""
                    b.txtDist.Text = ""
                    b.btnCalc.PerformClick()
@@ -66,10 +66,7 @@ Public Class BearingLightTimeTests
                    For Each c In {b.cmbLong, b.cmbLong2}
                        c.SelectedItem = "W"
                    Next
-                   UI.Type(b.txtLat, "40 00.00")
-                   UI.Type(b.txtLong, "074 00.00")
-                   UI.Type(b.txtLat2, "41 00.00")
-                   UI.Type(b.txtLong2, "074 05.00")
+                   waypoints("40 00.00", "074 00.00", "41 00.00", "074 05.00")
                    b.txtBrg.Text = ""
                    b.txtDist.Text = ""
                    b.cmbBrg.SelectedItem = "M"
