@@ -196,9 +196,9 @@ Partial Public Class clsPdfWriter
         ' and circles appear on top of them.
         For i As Integer = 0 To colDrawImages.Count - 1
             Key = colDrawImages.GetKey(i)
-            ' CDbl throws if a key is not numeric. Int keeps only the page part, so keys 2 and 2.5
-            ' both belong to page 2.
-            dblKey = CDbl(Key)
+            ' Val reads the key's "." whatever the system's decimal point. Int keeps only the page
+            ' part, so keys 2 and 2.5 both belong to page 2.
+            dblKey = Val(Key)
             If Int(dblKey) = intPageCount Then
                 strContent = strContent & colDrawImages.Item(i).ToString
             End If
@@ -206,7 +206,7 @@ Partial Public Class clsPdfWriter
 
         For i As Integer = 0 To colPageText.Count - 1
             Key = colPageText.GetKey(i)
-            dblKey = CDbl(Key)
+            dblKey = Val(Key)
             If Int(dblKey) = intPageCount Then
                 strContent = strContent & colPageText.Item(i).ToString
             End If
@@ -214,7 +214,7 @@ Partial Public Class clsPdfWriter
 
         For i As Integer = 0 To colLineCode.Count - 1
             Key = colLineCode.GetKey(i)
-            dblKey = CDbl(Key)
+            dblKey = Val(Key)
             If Int(dblKey) = intPageCount Then
                 strContent = strContent & colLineCode.Item(i).ToString
             End If
@@ -222,7 +222,7 @@ Partial Public Class clsPdfWriter
 
         For i As Integer = 0 To colCircles.Count - 1
             Key = colCircles.GetKey(i)
-            dblKey = CDbl(Key)
+            dblKey = Val(Key)
             If Int(dblKey) = intPageCount Then
                 strContent = strContent & colCircles.Item(i).ToString
             End If

@@ -28,6 +28,8 @@ Partial Public Class clsPdfWriter
     Private intStringCount As Integer
     Private intLineCount As Integer
     Private intCircleCount As Integer
+    ' Numbers in a content stream always take "." as the decimal point, whatever the system's.
+    Private Inv As IFormatProvider = Globalization.CultureInfo.InvariantCulture
     Private intDrawImagesCount As Integer
     Private intXObjectCount As Integer
     Private intFontDescriptorCount As Integer
@@ -234,10 +236,10 @@ Partial Public Class clsPdfWriter
             ' The text matrix [cos sin -sin cos x y] rotates counter-clockwise about the start
             ' point. The third entry is parsed back from the formatted sine so it matches the
             ' printed value. At 45 degrees both cos and sin print as "000.707".
-            strText = strText & sngCos.ToString(strFmt) & " " & sngSin.ToString(strFmt) & " " & -CDbl(sngSin.ToString(strFmt)) & " " & sngCos.ToString(strFmt) & " " & sngHorzOffSet.ToString & " " & sngVertOffSet.ToString & " Tm" & vbCrLf
+            strText = strText & sngCos.ToString(strFmt, Inv) & " " & sngSin.ToString(strFmt, Inv) & " " & Str(-Val(sngSin.ToString(strFmt, Inv))) & " " & sngCos.ToString(strFmt, Inv) & " " & sngHorzOffSet.ToString(Inv) & " " & sngVertOffSet.ToString(Inv) & " Tm" & vbCrLf
         Else
             ' With no rotation, only a translation to the start point is needed.
-            strText = strText & sngHorzOffSet.ToString & " " & sngVertOffSet.ToString & " Td" & vbCrLf
+            strText = strText & sngHorzOffSet.ToString(Inv) & " " & sngVertOffSet.ToString(Inv) & " Td" & vbCrLf
         End If
         strText = strText & "(" & CheckReserveChar(strTextToShow) & ") Tj" & vbCrLf
         strText &= "ET" & vbCrLf
@@ -279,9 +281,9 @@ Partial Public Class clsPdfWriter
             sngSin = CSng(Math.Sin(dblRad * Rotate))
             sngCos = CSng(Math.Cos(dblRad * Rotate))
             strFmt = "000.###"
-            strText = strText & sngCos.ToString(strFmt) & " " & sngSin.ToString(strFmt) & " " & -CDbl(sngSin.ToString(strFmt)) & " " & sngCos.ToString(strFmt) & " " & sngHorzOffSet.ToString & " " & sngVertOffSet.ToString & " Tm" & vbCrLf
+            strText = strText & sngCos.ToString(strFmt, Inv) & " " & sngSin.ToString(strFmt, Inv) & " " & Str(-Val(sngSin.ToString(strFmt, Inv))) & " " & sngCos.ToString(strFmt, Inv) & " " & sngHorzOffSet.ToString(Inv) & " " & sngVertOffSet.ToString(Inv) & " Tm" & vbCrLf
         Else
-            strText = strText & sngHorzOffSet.ToString & " " & sngVertOffSet.ToString & " Td" & vbCrLf
+            strText = strText & sngHorzOffSet.ToString(Inv) & " " & sngVertOffSet.ToString(Inv) & " Td" & vbCrLf
         End If
         strText = strText & "(" & CheckReserveChar(strTextToShow) & ") Tj" & vbCrLf
         strText &= "ET" & vbCrLf
@@ -302,9 +304,9 @@ Partial Public Class clsPdfWriter
         strLine = strLine & ColourValues(LineColor) & " RG" & vbCrLf
         ' Sets the line width in points.
         strLine = strLine & intThickness.ToString & " w" & vbCrLf
-        strLine = strLine & sngHorzOffSet.ToString(strFmt) & " " & sngVertOffSet.ToString(strFmt) & " m" & vbCrLf
+        strLine = strLine & sngHorzOffSet.ToString(strFmt, Inv) & " " & sngVertOffSet.ToString(strFmt, Inv) & " m" & vbCrLf
         sngEnd = sngHorzOffSet - LineLength
-        strLine = strLine & sngEnd.ToString(strFmt) & " " & sngVertOffSet.ToString(strFmt) & " l" & vbCrLf
+        strLine = strLine & sngEnd.ToString(strFmt, Inv) & " " & sngVertOffSet.ToString(strFmt, Inv) & " l" & vbCrLf
         strLine &= "S" & vbCrLf
         intLineCount += 1
         colLineCode.Add(intPage.ToString & "." & intLineCount.ToString, strLine)
@@ -322,9 +324,9 @@ Partial Public Class clsPdfWriter
         strFmt = "000.###"
         strLine = strLine & ColourValues(LineColor) & " RG" & vbCrLf
         strLine = strLine & intThickness.ToString & " w" & vbCrLf
-        strLine = strLine & sngHorzOffSet.ToString(strFmt) & " " & sngVertOffSet.ToString(strFmt) & " m" & vbCrLf
+        strLine = strLine & sngHorzOffSet.ToString(strFmt, Inv) & " " & sngVertOffSet.ToString(strFmt, Inv) & " m" & vbCrLf
         sngEnd = sngVertOffSet - LineLength
-        strLine = strLine & sngHorzOffSet.ToString(strFmt) & " " & sngEnd.ToString(strFmt) & " l" & vbCrLf
+        strLine = strLine & sngHorzOffSet.ToString(strFmt, Inv) & " " & sngEnd.ToString(strFmt, Inv) & " l" & vbCrLf
         strLine &= "S" & vbCrLf
         intLineCount += 1
         colLineCode.Add(intPage.ToString & "." & intLineCount.ToString, strLine)
@@ -365,10 +367,10 @@ Partial Public Class clsPdfWriter
         ' later drawing.
         strImg &= "q" & vbCrLf
         ' The matrix [w 0 0 h x y] maps the image's unit square to w by h at (x, y).
-        strImg = strImg & imgWidth.ToString(strFmt) & strScale
-        strImg = strImg & ImgHeight.ToString(strFmt) & " "
-        strImg = strImg & sngHorzLeftOffSet.ToString(strFmt) & " "
-        strImg = strImg & sngVertBottomOffSet.ToString(strFmt) & " cm "
+        strImg = strImg & imgWidth.ToString(strFmt, Inv) & strScale
+        strImg = strImg & ImgHeight.ToString(strFmt, Inv) & " "
+        strImg = strImg & sngHorzLeftOffSet.ToString(strFmt, Inv) & " "
+        strImg = strImg & sngVertBottomOffSet.ToString(strFmt, Inv) & " cm "
         strImg = strImg & "/" & Name & " Do "
         strImg &= "Q" & vbCrLf
         intDrawImagesCount += 1

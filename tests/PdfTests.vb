@@ -55,4 +55,25 @@ Public Class PdfTests
         Assert.Matches(" \.50196\d* \.50196\d* \.50196\d* rg\r\nBT\r\n/F\d 10 Tf\r\n282.5 740 Td\r\n\(Mid\) Tj", text)
         Assert.Contains(" 1 0 0 RG", text)
     End Sub
+
+    <Fact>
+    Public Sub NumbersKeepTheirPointOnACommaDecimalSystem()
+        Dim pdfFile = Path.Combine(Path.GetTempPath(), "comma.pdf")
+        Dim culture = Threading.Thread.CurrentThread.CurrentCulture
+        Threading.Thread.CurrentThread.CurrentCulture = New Globalization.CultureInfo("de-DE")
+        Try
+            Dim pdf As New clsPdfWriter
+            pdf.ShowingText(1, 50.5F, 740, "Left", clsPdfWriter.pdfStandardFonts.Helvetica, 10, Color.Gray)
+            pdf.ShowingText(1, 300, 400.5F, "Up", clsPdfWriter.pdfTrueTypeFonts.TT_Arial, 10, Color.Black, clsPdfWriter.pdfTextAlign.pdfAlignLeft, 90)
+            pdf.LineVertical(1, 100.5F, 700, 200, Color.Red, 2)
+            pdf.WritePDF(pdfFile)
+        Finally
+            Threading.Thread.CurrentThread.CurrentCulture = culture
+        End Try
+        AssertValidPdf(pdfFile)
+        Dim text = File.ReadAllText(pdfFile, System.Text.Encoding.GetEncoding(28591))
+        Assert.Contains("50.5 740 Td", text)
+        Assert.Contains("000 001 -1 000 300 400.5 Tm", text)
+        Assert.Contains("100.5 700 m", text)
+    End Sub
 End Class
