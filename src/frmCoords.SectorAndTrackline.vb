@@ -119,7 +119,7 @@ Partial Public Class frmCoords
                 Dim Brg As Double = BrgIn + Turn / 2 + Side * Math.Sign(Offsets(k))
                 Dim Dist As Double = Math.Abs(Offsets(k)) / Math.Cos(DegToRad(Turn / 2))
                 Dim P() As String = BrgDistToSrchLegWpt(TLRoute(i).X, TLRoute(i).Y, DegToRad(Brg), DistNMtoRad(Dist)).Split(","c)
-                Leg.Add(New PointF(CSng(P(0)), CSng(P(1))))
+                Leg.Add(New PointF(CSng(Val(P(0))), CSng(Val(P(1)))))
             Next
             If k Mod 2 = 1 Then Leg.Reverse()
             Pts.AddRange(Leg)
@@ -187,10 +187,10 @@ Partial Public Class frmCoords
         Dim P1() As String = BrgDistToSrchLegWpt(Lat(1), Lon(1), DegToRad(RevBrg(Brg)), DistNMtoRad(Val(Buffer(2)))).Split(","c)
         Dim P2() As String = BrgDistToSrchLegWpt(Lat(2), Lon(2), DegToRad(Brg), DistNMtoRad(Val(Buffer(3)))).Split(","c)
         Dim Width As Single = DistNMtoRad(Val(Buffer(1)))
-        Dim Corners As String = BrgDistToDeg(CDbl(P1(0)), CDbl(P1(1)), DegToRad(CreepBrg(Brg, -90)), Width) & vbNewLine &
-            BrgDistToDeg(CDbl(P2(0)), CDbl(P2(1)), DegToRad(CreepBrg(Brg, -90)), Width) & vbNewLine &
-            BrgDistToDeg(CDbl(P2(0)), CDbl(P2(1)), DegToRad(CreepBrg(Brg, 90)), Width) & vbNewLine &
-            BrgDistToDeg(CDbl(P1(0)), CDbl(P1(1)), DegToRad(CreepBrg(Brg, 90)), Width) & vbNewLine
+        Dim Corners As String = BrgDistToDeg(Val(P1(0)), Val(P1(1)), DegToRad(CreepBrg(Brg, -90)), Width) & vbNewLine &
+            BrgDistToDeg(Val(P2(0)), Val(P2(1)), DegToRad(CreepBrg(Brg, -90)), Width) & vbNewLine &
+            BrgDistToDeg(Val(P2(0)), Val(P2(1)), DegToRad(CreepBrg(Brg, 90)), Width) & vbNewLine &
+            BrgDistToDeg(Val(P1(0)), Val(P1(1)), DegToRad(CreepBrg(Brg, 90)), Width) & vbNewLine
         DriftedRouteArea(Corners, Brg)
     End Sub
 End Class

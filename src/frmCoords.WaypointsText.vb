@@ -51,12 +51,12 @@ Partial Public Class frmCoords
                 'This creates the Waypoints
                 Wpts = SrchLegWPT1(DatumLat, DatumLong, SearchRadius, SA_Orientation, StartWpt)
                 ' The string is split at its last comma into errval (the text before it) and Testy
-                ' (the text after it). With no comma both stay 0. Non-numeric text on either side
-                ' makes CDbl throw.
+                ' (the text after it). With no comma both stay 0. Val reads each side's "." as
+                ' the decimal point, as Str wrote it.
                 For i As Integer = 1 To Len(Wpts)
                     If Mid(Wpts, i, 1) = "," Then
-                        errval = CDbl(Mid(Wpts, 1, i - 1))
-                        Testy = CDbl(Mid(Wpts, i + 1, Len(Wpts) - i))
+                        errval = Val(Mid(Wpts, 1, i - 1))
+                        Testy = Val(Mid(Wpts, i + 1, Len(Wpts) - i))
                     End If
                 Next
                 If FileType = 1 Then

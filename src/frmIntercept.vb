@@ -45,8 +45,8 @@ Public Class frmIntercept
         Dim TarV As Double = Val(txtTarV.Text)
         ' The target moved on (or back) to the escort's time.
         Dim Pos() As String = BrgDistToSrchLegWpt(TLat, TLon, TrkRad, DistNMtoRad(TarV * (ETime - TTime).TotalHours)).Split(","c)
-        TLat = CDbl(Pos(0))
-        TLon = CDbl(Pos(1))
+        TLat = Val(Pos(0))
+        TLon = Val(Pos(1))
         ' Local plane in NM about the escort: x east, y north.
         Dim Rng As Double = DistRadtoNM(Distance(ELat, TLat, ELon, TLon))
         Dim Brg As Double = DegToRad(BrgPtToPt(ELat, TLat, ELon, TLon))
@@ -68,7 +68,7 @@ Public Class frmIntercept
         Pos = BrgDistToSrchLegWpt(TLat, TLon, TrkRad, DistNMtoRad(TarV * Tau)).Split(","c)
         lblGPI.Text = GPI
         lblTOI.Text = Format(ETime.AddHours(Tau), TTstring.Replace("hh", "HH")) & " UTC"
-        lblEscort.Text = Format(BrgPtToPt(ELat, CDbl(Pos(0)), ELon, CDbl(Pos(1))), "000") & "T  " & Format(DistRadtoNM(Distance(ELat, CDbl(Pos(0)), ELon, CDbl(Pos(1)))), "0.0") & " nm"
+        lblEscort.Text = Format(BrgPtToPt(ELat, Val(Pos(0)), ELon, Val(Pos(1))), "000") & "T  " & Format(DistRadtoNM(Distance(ELat, Val(Pos(0)), ELon, Val(Pos(1)))), "0.0") & " nm"
     End Sub
 
     ''' <summary>The first time (hours) at which speed GS from the origin meets the point D + V t, or -1.</summary>

@@ -52,14 +52,14 @@ Module modFunctions
             Return NwLat
         End If
         For D = 1 To Len(Lat)            ' lcoate decimal pt in string
-            If Mid(Lat, D, 1) = "." Or Mid(Lat, D, 1) = "" Then
+            If Mid(Str(Lat), D, 1) = "." Or Mid(Str(Lat), D, 1) = "" Then
                 DecPt = D
                 Exit For
             End If
         Next D
-        NwLat = Mid(Lat, 1, DecPt - 1)       ' Get only whole number before decimal point
+        NwLat = Mid(Str(Lat), 1, DecPt - 1)       ' Get only whole number before decimal point
         NwLat = Format(Val(NwLat), "00")    ' Add leading zeros if the number is less than 10
-        DecPts = (Val(Mid(Lat, DecPt))) * 60
+        DecPts = Str(Val(Mid(Str(Lat), DecPt)) * 60)
         DecPts = Format(Val(DecPts), "00.00")   ' Formats as latitude lon value to include leading zeros and 2 decimal places
         ' Minutes that round up to 60.00 carry into the degrees: 12.99999 gives 59.9994 minutes,
         ' formatted as 60.00, so the output is "13 00.00N".
@@ -94,15 +94,15 @@ Module modFunctions
             HemiWE = "E"
         End If
         For D = 1 To Len(Lon)               ' lcoate decimal pt in string
-            If Mid(Lon, D, 1) = "." Or Mid(Lon, D, 1) = "" Then
+            If Mid(Str(Lon), D, 1) = "." Or Mid(Str(Lon), D, 1) = "" Then
                 DecPt = D
                 Exit For
             End If
         Next D
-        NwLon = Mid(Lon, 1, DecPt - 1)      ' Get only whole number before decimal point
+        NwLon = Mid(Str(Lon), 1, DecPt - 1)      ' Get only whole number before decimal point
         ' Pads to three digits, so 5.5 gives "005 30.00E".
         NwLon = Format(Val(NwLon), "000")   ' Add leading zeros if the number is less than 10
-        DecPts = (Val(Mid(Lon, DecPt))) * 60
+        DecPts = Str(Val(Mid(Str(Lon), DecPt)) * 60)
         DecPts = Format(Val(DecPts), "00.00")    ' Formats as latitude lon value to include leading zeros and 2 decimal places
         ' Minutes that round up to 60.00 carry into the degrees, as in ConvLatDecDeg.
         If Val(DecPts) = 60 Then
@@ -238,7 +238,7 @@ Module modFunctions
             LegLon = Lon + Math.Asin(Math.Sin(Brg) * Math.Sin(Dist) / Math.Cos(LegLat)) + Math.PI - Math.PI
         End If
 
-        Return LegLat & "," & LegLon
+        Return Str(LegLat) & "," & Str(LegLon)
 
     End Function
 
@@ -820,7 +820,7 @@ Module modFunctions
         Else
             LegLon = Lon + Math.Asin(Math.Sin(Brg) * Math.Sin(Dist) / Math.Cos(LegLat)) + Math.PI - Math.PI
         End If
-        Return LegLat & ", " & LegLon      ' Which type of coords possible
+        Return Str(LegLat) & ", " & Str(LegLon)      ' Which type of coords possible
     End Function
 
     ''' <summary>
@@ -920,8 +920,8 @@ Module modFunctions
         BrgDist = BrgDistToSrchLegWpt(WayPt(0), WayPt2(0), CurrentWpt1Brg, Dist)
         For i = 1 To Len(BrgDist)
             If Mid(BrgDist, i, 1) = "," Then
-                WayPt(0) = Mid(BrgDist, 1, i - 1)
-                WayPt2(0) = Mid(BrgDist, i + 1, Len(BrgDist) - i)
+                WayPt(0) = Val(Mid(BrgDist, 1, i - 1))
+                WayPt2(0) = Val(Mid(BrgDist, i + 1, Len(BrgDist) - i))
             End If
         Next i
         CurrentWpt1Brg = DegToRad(Orientation)    ' Reset the brg
@@ -953,8 +953,8 @@ Module modFunctions
             End If
             For i = 1 To Len(BrgDist)
                 If Mid(BrgDist, i, 1) = "," Then
-                    WayPt(Q1 + 1) = Mid(BrgDist, 1, i - 1)
-                    WayPt2(Q1 + 1) = Mid(BrgDist, i + 1, Len(BrgDist) - i)
+                    WayPt(Q1 + 1) = Val(Mid(BrgDist, 1, i - 1))
+                    WayPt2(Q1 + 1) = Val(Mid(BrgDist, i + 1, Len(BrgDist) - i))
                 End If
             Next i
         Next Q1
@@ -1064,8 +1064,8 @@ Module modFunctions
                 TempStr = BrgDistToSrchLegWpt(WPT1.X, WPT1.Y, Brg1, Dist)
                 For i = 1 To Len(TempStr)
                     If Mid(TempStr, i, 1) = "," Then
-                        WayPt(Q1) = Mid(TempStr, 1, i - 1)
-                        WayPt2(Q1) = Mid(TempStr, i + 1, Len(TempStr) - i)
+                        WayPt(Q1) = Val(Mid(TempStr, 1, i - 1))
+                        WayPt2(Q1) = Val(Mid(TempStr, i + 1, Len(TempStr) - i))
                     End If
                 Next i
                 RadPts = False
@@ -1073,8 +1073,8 @@ Module modFunctions
                 TempStr = BrgDistToSrchLegWpt(WPT2.X, WPT2.Y, Brg2, Dist)
                 For i = 1 To Len(TempStr)
                     If Mid(TempStr, i, 1) = "," Then
-                        WayPt(Q1) = Mid(TempStr, 1, i - 1)
-                        WayPt2(Q1) = Mid(TempStr, i + 1, Len(TempStr) - i)
+                        WayPt(Q1) = Val(Mid(TempStr, 1, i - 1))
+                        WayPt2(Q1) = Val(Mid(TempStr, i + 1, Len(TempStr) - i))
                     End If
                 Next i
                 RadPts = False
@@ -1188,8 +1188,8 @@ Module modFunctions
                             TempStr = BrgDistToSrchLegWpt(WPT1.X, WPT1.Y, Brg, Dist)
                             For Q3 = 1 To Len(TempStr)
                                 If Mid(TempStr, Q3, 1) = "," Then
-                                    WayPt(Q2) = Mid(TempStr, 1, Q3 - 1)
-                                    WayPt2(Q2) = Mid(TempStr, Q3 + 1, Len(TempStr) - Q3)
+                                    WayPt(Q2) = Val(Mid(TempStr, 1, Q3 - 1))
+                                    WayPt2(Q2) = Val(Mid(TempStr, Q3 + 1, Len(TempStr) - Q3))
                                 End If
                             Next Q3
                         Else
@@ -1198,16 +1198,16 @@ Module modFunctions
                             TempStr = BrgDistToSrchLegWpt(WPT1.X, WPT1.Y, CurrentWpt1Brg, LegChange * Q4)
                             For Q3 = 1 To Len(TempStr)
                                 If Mid(TempStr, Q3, 1) = "," Then
-                                    WptCrnr.X = (Mid(TempStr, 1, Q3 - 1))
-                                    WptCrnr.Y = (Mid(TempStr, Q3 + 1, Len(TempStr) - Q3))
+                                    WptCrnr.X = Val(Mid(TempStr, 1, Q3 - 1))
+                                    WptCrnr.Y = Val(Mid(TempStr, Q3 + 1, Len(TempStr) - Q3))
                                 End If
                             Next Q3
                             Changenm = DistRadtoNM(LegChange * Q4)
                             TempStr = BrgDistToSrchLegWpt(WptCrnr.X, WptCrnr.Y, Brg, Dist)
                             For Q3 = 1 To Len(TempStr)
                                 If Mid(TempStr, Q3, 1) = "," Then
-                                    WayPt(Q2) = Mid(TempStr, 1, Q3 - 1)
-                                    WayPt2(Q2) = Mid(TempStr, Q3 + 1, Len(TempStr) - Q3)
+                                    WayPt(Q2) = Val(Mid(TempStr, 1, Q3 - 1))
+                                    WayPt2(Q2) = Val(Mid(TempStr, Q3 + 1, Len(TempStr) - Q3))
                                 End If
                             Next Q3
                             Q4 = Q4 + 1
@@ -1216,39 +1216,39 @@ Module modFunctions
                         TempStr = BrgDistToSrchLegWpt(WPT2.X, WPT2.Y, Brg, Dist)
                         For Q3 = 1 To Len(TempStr)
                             If Mid(TempStr, Q3, 1) = "," Then
-                                WayPt(Q2 + 1) = Mid(TempStr, 1, Q3 - 1)
-                                WayPt2(Q2 + 1) = Mid(TempStr, Q3 + 1, Len(TempStr) - Q3)
+                                WayPt(Q2 + 1) = Val(Mid(TempStr, 1, Q3 - 1))
+                                WayPt2(Q2 + 1) = Val(Mid(TempStr, Q3 + 1, Len(TempStr) - Q3))
                             End If
                         Next Q3
                     Else
                         TempStr = BrgDistToSrchLegWpt(WPT2.X, WPT2.Y, Brg, Dist)
                         For Q3 = 1 To Len(TempStr)
                             If Mid(TempStr, Q3, 1) = "," Then
-                                WayPt(Q2) = Mid(TempStr, 1, Q3 - 1)
-                                WayPt2(Q2) = Mid(TempStr, Q3 + 1, Len(TempStr) - Q3)
+                                WayPt(Q2) = Val(Mid(TempStr, 1, Q3 - 1))
+                                WayPt2(Q2) = Val(Mid(TempStr, Q3 + 1, Len(TempStr) - Q3))
                             End If
                         Next Q3
                         If Q1 < ExtraHalfLegs Then
                             TempStr = BrgDistToSrchLegWpt(WPT1.X, WPT1.Y, Brg, Dist)
                             For Q3 = 1 To Len(TempStr)
                                 If Mid(TempStr, Q3, 1) = "," Then
-                                    WayPt(Q2 + 1) = Mid(TempStr, 1, Q3 - 1)
-                                    WayPt2(Q2 + 1) = Mid(TempStr, Q3 + 1, Len(TempStr) - Q3)
+                                    WayPt(Q2 + 1) = Val(Mid(TempStr, 1, Q3 - 1))
+                                    WayPt2(Q2 + 1) = Val(Mid(TempStr, Q3 + 1, Len(TempStr) - Q3))
                                 End If
                             Next Q3
                         Else
                             TempStr = BrgDistToSrchLegWpt(WPT1.X, WPT1.Y, CurrentWpt1Brg, LegChange * Q4)
                             For Q3 = 1 To Len(TempStr)
                                 If Mid(TempStr, Q3, 1) = "," Then
-                                    WptCrnr.X = (Mid(TempStr, 1, Q3 - 1))
-                                    WptCrnr.Y = (Mid(TempStr, Q3 + 1, Len(TempStr) - Q3))
+                                    WptCrnr.X = Val(Mid(TempStr, 1, Q3 - 1))
+                                    WptCrnr.Y = Val(Mid(TempStr, Q3 + 1, Len(TempStr) - Q3))
                                 End If
                             Next Q3
                             TempStr = BrgDistToSrchLegWpt(WptCrnr.X, WptCrnr.Y, Brg, Dist)
                             For Q3 = 1 To Len(TempStr)
                                 If Mid(TempStr, Q3, 1) = "," Then
-                                    WayPt(Q2 + 1) = Mid(TempStr, 1, Q3 - 1)
-                                    WayPt2(Q2 + 1) = Mid(TempStr, Q3 + 1, Len(TempStr) - Q3)
+                                    WayPt(Q2 + 1) = Val(Mid(TempStr, 1, Q3 - 1))
+                                    WayPt2(Q2 + 1) = Val(Mid(TempStr, Q3 + 1, Len(TempStr) - Q3))
                                 End If
                             Next Q3
                         End If
@@ -1258,31 +1258,31 @@ Module modFunctions
                         TempStr = BrgDistToSrchLegWpt(WPT1.X, WPT1.Y, Brg, Dist)
                         For Q3 = 1 To Len(TempStr)
                             If Mid(TempStr, Q3, 1) = "," Then
-                                WayPt(Q2) = Mid(TempStr, 1, Q3 - 1)
-                                WayPt2(Q2) = Mid(TempStr, Q3 + 1, Len(TempStr) - Q3)
+                                WayPt(Q2) = Val(Mid(TempStr, 1, Q3 - 1))
+                                WayPt2(Q2) = Val(Mid(TempStr, Q3 + 1, Len(TempStr) - Q3))
                             End If
                         Next Q3
                         If Q1 < ExtraHalfLegs Then
                             TempStr = BrgDistToSrchLegWpt(WPT2.X, WPT2.Y, Brg, Dist)
                             For Q3 = 1 To Len(TempStr)
                                 If Mid(TempStr, Q3, 1) = "," Then
-                                    WayPt(Q2 + 1) = Mid(TempStr, 1, Q3 - 1)
-                                    WayPt2(Q2 + 1) = Mid(TempStr, Q3 + 1, Len(TempStr) - Q3)
+                                    WayPt(Q2 + 1) = Val(Mid(TempStr, 1, Q3 - 1))
+                                    WayPt2(Q2 + 1) = Val(Mid(TempStr, Q3 + 1, Len(TempStr) - Q3))
                                 End If
                             Next Q3
                         Else
                             TempStr = BrgDistToSrchLegWpt(WPT2.X, WPT2.Y, Brg, Dist)
                             For Q3 = 1 To Len(TempStr)
                                 If Mid(TempStr, Q3, 1) = "," Then
-                                    WptCrnr.X = (Mid(TempStr, 1, Q3 - 1))
-                                    WptCrnr.Y = (Mid(TempStr, Q3 + 1, Len(TempStr) - Q3))
+                                    WptCrnr.X = Val(Mid(TempStr, 1, Q3 - 1))
+                                    WptCrnr.Y = Val(Mid(TempStr, Q3 + 1, Len(TempStr) - Q3))
                                 End If
                             Next Q3
                             TempStr = BrgDistToSrchLegWpt(WptCrnr.X, WptCrnr.Y, CurrentWpt1Brg, LegChange * Q4)
                             For Q3 = 1 To Len(TempStr)
                                 If Mid(TempStr, Q3, 1) = "," Then
-                                    WayPt(Q2 + 1) = Mid(TempStr, 1, Q3 - 1)
-                                    WayPt2(Q2 + 1) = Mid(TempStr, Q3 + 1, Len(TempStr) - Q3)
+                                    WayPt(Q2 + 1) = Val(Mid(TempStr, 1, Q3 - 1))
+                                    WayPt2(Q2 + 1) = Val(Mid(TempStr, Q3 + 1, Len(TempStr) - Q3))
                                 End If
                             Next Q3
                         End If
@@ -1292,23 +1292,23 @@ Module modFunctions
                             TempStr = BrgDistToSrchLegWpt(WPT2.X, WPT2.Y, Brg, Dist)
                             For Q3 = 1 To Len(TempStr)
                                 If Mid(TempStr, Q3, 1) = "," Then
-                                    WayPt(Q2) = Mid(TempStr, 1, Q3 - 1)
-                                    WayPt2(Q2) = Mid(TempStr, Q3 + 1, Len(TempStr) - Q3)
+                                    WayPt(Q2) = Val(Mid(TempStr, 1, Q3 - 1))
+                                    WayPt2(Q2) = Val(Mid(TempStr, Q3 + 1, Len(TempStr) - Q3))
                                 End If
                             Next Q3
                         Else
                             TempStr = BrgDistToSrchLegWpt(WPT2.X, WPT2.Y, Brg, Dist)
                             For Q3 = 1 To Len(TempStr)
                                 If Mid(TempStr, Q3, 1) = "," Then
-                                    WptCrnr.X = (Mid(TempStr, 1, Q3 - 1))
-                                    WptCrnr.Y = (Mid(TempStr, Q3 + 1, Len(TempStr) - Q3))
+                                    WptCrnr.X = Val(Mid(TempStr, 1, Q3 - 1))
+                                    WptCrnr.Y = Val(Mid(TempStr, Q3 + 1, Len(TempStr) - Q3))
                                 End If
                             Next Q3
                             TempStr = BrgDistToSrchLegWpt(WptCrnr.X, WptCrnr.Y, CurrentWpt1Brg, LegChange * Q4)
                             For Q3 = 1 To Len(TempStr)
                                 If Mid(TempStr, Q3, 1) = "," Then
-                                    WayPt(Q2) = Mid(TempStr, 1, Q3 - 1)
-                                    WayPt2(Q2) = Mid(TempStr, Q3 + 1, Len(TempStr) - Q3)
+                                    WayPt(Q2) = Val(Mid(TempStr, 1, Q3 - 1))
+                                    WayPt2(Q2) = Val(Mid(TempStr, Q3 + 1, Len(TempStr) - Q3))
                                 End If
                             Next Q3
                             Q4 = Q4 + 1
@@ -1316,8 +1316,8 @@ Module modFunctions
                         TempStr = BrgDistToSrchLegWpt(WPT1.X, WPT1.Y, Brg, Dist)
                         For Q3 = 1 To Len(TempStr)
                             If Mid(TempStr, Q3, 1) = "," Then
-                                WayPt(Q2 + 1) = Mid(TempStr, 1, Q3 - 1)
-                                WayPt2(Q2 + 1) = Mid(TempStr, Q3 + 1, Len(TempStr) - Q3)
+                                WayPt(Q2 + 1) = Val(Mid(TempStr, 1, Q3 - 1))
+                                WayPt2(Q2 + 1) = Val(Mid(TempStr, Q3 + 1, Len(TempStr) - Q3))
                             End If
                         Next Q3
                     End If

@@ -30,6 +30,18 @@ Public Class CoordsTests
         Return Sub(dlg) If dlg.GetType().Name = "DialogForm" Then UI.FileName(dlg, file)
     End Function
 
+    Private Shared Function OnACommaSystem(act As Action, file As String) As List(Of String)
+        Return UI.Run(Sub()
+                          Dim culture = Threading.Thread.CurrentThread.CurrentCulture
+                          Threading.Thread.CurrentThread.CurrentCulture = New Globalization.CultureInfo("de-DE")
+                          Try
+                              act()
+                          Finally
+                              Threading.Thread.CurrentThread.CurrentCulture = culture
+                          End Try
+                      End Sub, SaveTo(file))
+    End Function
+
     Private Shared Function Waypoints() As String()
         Return IO.File.ReadAllLines(WpFile).Where(Function(l) l.StartsWith("WPT")).ToArray()
     End Function
@@ -49,6 +61,13 @@ Public Class CoordsTests
         Assert.Equal("WPT 2:    35 05.00S  150 04.88E", w(1))
         Assert.EndsWith("35 05.00S  150 00.00E", w(5))
         Assert.EndsWith("35 05.00S  149 55.11E", w(9))
+        ' on a system whose decimal separator is a comma: the mapping file's first waypoint, and the
+        ' waypoint text in that system's own form
+        Dim map = Path.Combine(Path.GetTempPath(), "coords test.scm")
+        Assert.Equal({"Your Mapping file has been created."}, OnACommaSystem(Sub() F.frmCoords.mnuGMaps.PerformClick(), map))
+        Assert.Matches("^-34,9166\d*, 150,0813\d*$", IO.File.ReadAllLines(map)(6))
+        OnACommaSystem(Sub() F.frmCoords.mnuWptTxt.PerformClick(), WpFile)
+        Assert.Equal("WPT 1:    34 55,00S  150 04,88E", Waypoints()(0))
     End Sub
 
     <Fact>
