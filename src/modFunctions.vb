@@ -497,15 +497,15 @@ Module modFunctions
         ' The sign of sin(lon2 - lon1) shows which point lies east. That decides whether each acos
         ' result or its 2π complement is taken as the course from point 1 to 2 (ANTICC) and from 2
         ' to 1 (CA).
-        If Math.Sin(lon2 - lon1) < 0 Then
+        If Math.Sin(lon2 - lon1) > 0 Then
             ANTICC = Math.Acos((Math.Sin(lat2) - Math.Sin(lat1) * Math.Cos(dst12)) / (Math.Sin(dst12) * Math.Cos(lat1)))
             CA = 2 * Math.PI - Math.Acos((Math.Sin(lat1) - Math.Sin(lat2) * Math.Cos(dst12)) / (Math.Sin(dst12) * Math.Cos(lat2)))
         Else
             ANTICC = 2 * Math.PI - Math.Acos((Math.Sin(lat2) - Math.Sin(lat1) * Math.Cos(dst12)) / (Math.Sin(dst12) * Math.Cos(lat1)))
             CA = Math.Acos((Math.Sin(lat1) - Math.Sin(lat2) * Math.Cos(dst12)) / (Math.Sin(dst12) * Math.Cos(lat2)))
         End If
-        AC = ((crs13 - ANTICC) + Math.PI) - Math.PI
-        BC = ((CA - crs23) + Math.PI) - Math.PI
+        AC = Math.IEEERemainder(crs13 - ANTICC, 2 * Math.PI)
+        BC = Math.IEEERemainder(CA - crs23, 2 * Math.PI)
         ' When both angles are 0 or π, the radials lie along the line between the points and have
         ' no single crossing. latf and lonf are still unset, so an empty result is returned.
         If (Math.Sin(AC) = 0 And Math.Sin(BC) = 0) Then Return latf & lonf
@@ -520,8 +520,8 @@ Module modFunctions
         B = Math.Atan2(Math.Sin(dst12) * Math.Sin(AC) * Math.Sin(BC), Math.Cos(BC) + Math.Cos(AC) * Math.Cos(c))
         latf = Math.Asin(Math.Sin(lat1) * Math.Cos(B) + Math.Cos(lat1) * Math.Sin(B) * Math.Cos(crs13))
         dlon = Math.Atan2(Math.Sin(crs13) * Math.Sin(B) * Math.Cos(lat1), Math.Cos(B) - Math.Sin(lat1) * Math.Sin(latf))
-        lonf = ((lon1 - dlon) + Math.PI) - Math.PI
-        Return latf & lonf
+        lonf = Math.IEEERemainder(lon1 + dlon, 2 * Math.PI)
+        Return Str(latf) & "," & Str(lonf)
     End Function
 
     Function LatZoneChar(ByVal lat) As Char

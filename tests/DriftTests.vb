@@ -87,6 +87,18 @@ Public Class DriftTests
     End Sub
 
     <Fact>
+    Public Sub CoursesFromTwoPointsCrossWhereTheyMeet()
+        ' 045 from 0 N 0 E and 315 from 0 N 1 E, longitude east-positive: 0.5 N 0.5 E
+        Dim p = Intersection(0, 0, 0, DegToRad(1), DegToRad(45), DegToRad(315)).Split(","c)
+        Assert.Equal(0.5, RadToDeg(Val(p(0))), 3)
+        Assert.Equal(0.5, RadToDeg(Val(p(1))), 3)
+        ' 300 from the first point is 210 degrees round from the second (090), so -150 once wrapped
+        p = Intersection(0, 0, 0, DegToRad(1), DegToRad(300), DegToRad(280)).Split(","c)
+        Assert.Equal(0.254, RadToDeg(Val(p(0))), 3)
+        Assert.Equal(-0.44, RadToDeg(Val(p(1))), 3)
+    End Sub
+
+    <Fact>
     Public Sub DriftPlanSavedOpenedAndPlotted()
         Dim file = Path.Combine(Path.GetTempPath(), "drift test.sca")
         If IO.File.Exists(file) Then IO.File.Delete(file)
