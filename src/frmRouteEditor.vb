@@ -415,10 +415,9 @@ Handles gridRte.CellContentDoubleClick
 
         'Add in "/" and ":" separators depending upon current DTG format setting
         For X = 1 To Len(V)
-            ' Separators are placed by digit position alone, in a 2-2-4 date grouping, whatever
-            ' SARC_DTG holds. For example, the twelve digits 123456789012 come back as 12/34/5678
-            ' 90:12.
-            If X = 3 Or X = 5 Then Z = "/"
+            ' A year-first SARC_DTG (3) groups the date 4-2-2, the others 2-2-4. For example, the
+            ' twelve digits 123456789012 come back as 12/34/5678 90:12, or 1234/56/78 90:12.
+            If (X = 3 Or X = 5) And SARC_DTG <> 3 Or (X = 5 Or X = 7) And SARC_DTG = 3 Then Z = "/"
             If X = 9 Then Z = " "
             If X = 11 Then Z = ":"
             T = T & Z & Mid(V, X, 1)
