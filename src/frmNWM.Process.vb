@@ -71,15 +71,16 @@ Partial Public Class frmNWM
     ''' <summary>
     ''' Checks run before any calculation: a start search time and an LKP time must be present,
     ''' start must come after LKP, and a finish time, if given, must not be before start. Val
-    ''' returns 0 for blank or non-numeric text, so either of those counts as not entered.
+    ''' returns 0 for blank or non-numeric text, so either of those counts as not entered, as
+    ''' does text that is not a whole date, such as "12/1".
     ''' </summary>
     Public Sub GetProcessProcedure()
         Dim LKPTime, StartTime, EndTime As Date
-        If Val(txtStartSearch.Text) = 0 Then
+        If Val(txtStartSearch.Text) = 0 Or Not CheckDate3(txtStartSearch.Text) Then
             MsgBox("Please enter a Start Search Time.", MsgBoxStyle.Exclamation, "SAR Calculator")
             Exit Sub
         End If
-        If Val(txtLKPDTG.Text) = 0 Then
+        If Val(txtLKPDTG.Text) = 0 Or Not CheckDate3(txtLKPDTG.Text) Then
             MsgBox("Please enter a LKP time.", MsgBoxStyle.Exclamation, "SAR Calculator")
             Exit Sub
         End If

@@ -75,6 +75,9 @@ Public Class DriftTests
                    UI.Type(n.txtKts, "0")
                    n.btnProcess.PerformClick()
                    Assert.Equal("12 36.00S  150 00.00E", n.lblDatum.Text)
+                   ' an LKP time only part typed is asked for again, not read
+                   n.txtLKPDTG.Text = "12/1"
+                   n.btnProcess.PerformClick()
                End Sub, AddressOf PickPIW)
     End Sub
 
