@@ -31,15 +31,7 @@ Public Class CoordsTests
     End Function
 
     Private Shared Function OnACommaSystem(act As Action, file As String) As List(Of String)
-        Return UI.Run(Sub()
-                          Dim culture = Threading.Thread.CurrentThread.CurrentCulture
-                          Threading.Thread.CurrentThread.CurrentCulture = New Globalization.CultureInfo("de-DE")
-                          Try
-                              act()
-                          Finally
-                              Threading.Thread.CurrentThread.CurrentCulture = culture
-                          End Try
-                      End Sub, SaveTo(file))
+        Return UI.Run(Sub() UI.InCulture("de-DE", act), SaveTo(file))
     End Function
 
     Private Shared Function Waypoints() As String()

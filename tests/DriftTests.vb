@@ -189,16 +189,16 @@ Public Class RouteDriftTests
                                 r.gridRte.Rows(0).Cells(4).Value = "10"
                                 r.btnCalc.PerformClick()
                                 ' on a system with year-first dates, a DTG typed as digits is grouped 4-2-2
-                                Dim culture = Threading.Thread.CurrentThread.CurrentCulture, order = SARC_DTG
-                                Threading.Thread.CurrentThread.CurrentCulture = New Globalization.CultureInfo("ja-JP")
+                                Dim order = SARC_DTG
                                 SARC_DTG = 3
                                 Try
-                                    r.gridRte.CurrentCell = r.gridRte.Rows(1).Cells(3)
-                                    r.gridRte.CurrentCell.Value = "202612140400"
-                                    UI.Raise(r.gridRte, "OnCellEndEdit", New DataGridViewCellEventArgs(3, 1))
+                                    UI.InCulture("ja-JP", Sub()
+                                                              r.gridRte.CurrentCell = r.gridRte.Rows(1).Cells(3)
+                                                              r.gridRte.CurrentCell.Value = "202612140400"
+                                                              UI.Raise(r.gridRte, "OnCellEndEdit", New DataGridViewCellEventArgs(3, 1))
+                                                          End Sub)
                                     Assert.Equal("2026/12/14 04:00", r.gridRte.Rows(1).Cells(3).Value)
                                 Finally
-                                    Threading.Thread.CurrentThread.CurrentCulture = culture
                                     SARC_DTG = order
                                 End Try
                                 r.chkRte.Checked = True

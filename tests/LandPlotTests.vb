@@ -122,13 +122,7 @@ Public Class LandPlotTests
                    Assert.Equal("35 10.00S   149 05.00E", n.lblDatum.Text)
                    ' on a system with a decimal comma the text plot keeps the fixed errors' fraction
                    UI.Type(n.txtFEx, "1.5")
-                   Dim culture = Threading.Thread.CurrentThread.CurrentCulture
-                   Threading.Thread.CurrentThread.CurrentCulture = New Globalization.CultureInfo("de-DE")
-                   Try
-                       n.mnuTextFile.PerformClick()
-                   Finally
-                       Threading.Thread.CurrentThread.CurrentCulture = culture
-                   End Try
+                   UI.InCulture("de-DE", Sub() n.mnuTextFile.PerformClick())
                End Sub, Sub(dlg) If dlg.GetType().Name = "DialogForm" Then UI.FileName(dlg, If(CType(dlg, Form).Text.Contains("Open"), file, text)))
         Assert.Contains("Combined Fixed Errors = 5,5nm", IO.File.ReadAllText(text))
     End Sub

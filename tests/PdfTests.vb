@@ -59,17 +59,13 @@ Public Class PdfTests
     <Fact>
     Public Sub NumbersKeepTheirPointOnACommaDecimalSystem()
         Dim pdfFile = Path.Combine(Path.GetTempPath(), "comma.pdf")
-        Dim culture = Threading.Thread.CurrentThread.CurrentCulture
-        Threading.Thread.CurrentThread.CurrentCulture = New Globalization.CultureInfo("de-DE")
-        Try
-            Dim pdf As New clsPdfWriter
-            pdf.ShowingText(1, 50.5F, 740, "Left", clsPdfWriter.pdfStandardFonts.Helvetica, 10, Color.Gray)
-            pdf.ShowingText(1, 300, 400.5F, "Up", clsPdfWriter.pdfTrueTypeFonts.TT_Arial, 10, Color.Black, clsPdfWriter.pdfTextAlign.pdfAlignLeft, 90)
-            pdf.LineVertical(1, 100.5F, 700, 200, Color.Red, 2)
-            pdf.WritePDF(pdfFile)
-        Finally
-            Threading.Thread.CurrentThread.CurrentCulture = culture
-        End Try
+        UI.InCulture("de-DE", Sub()
+                                  Dim pdf As New clsPdfWriter
+                                  pdf.ShowingText(1, 50.5F, 740, "Left", clsPdfWriter.pdfStandardFonts.Helvetica, 10, Color.Gray)
+                                  pdf.ShowingText(1, 300, 400.5F, "Up", clsPdfWriter.pdfTrueTypeFonts.TT_Arial, 10, Color.Black, clsPdfWriter.pdfTextAlign.pdfAlignLeft, 90)
+                                  pdf.LineVertical(1, 100.5F, 700, 200, Color.Red, 2)
+                                  pdf.WritePDF(pdfFile)
+                              End Sub)
         AssertValidPdf(pdfFile)
         Dim text = File.ReadAllText(pdfFile, System.Text.Encoding.GetEncoding(28591))
         Assert.Contains("50.5 740 Td", text)

@@ -139,6 +139,17 @@ Friend Module UI
         Application.DoEvents()
     End Sub
 
+    ''' <summary>Runs act with the thread's culture set to name, as on a system set up that way, then puts it back.</summary>
+    Public Sub InCulture(name As String, act As Action)
+        Dim culture = Thread.CurrentThread.CurrentCulture
+        Thread.CurrentThread.CurrentCulture = New Globalization.CultureInfo(name)
+        Try
+            act()
+        Finally
+            Thread.CurrentThread.CurrentCulture = culture
+        End Try
+    End Sub
+
     ''' <summary>Raises a control's event as Windows Forms does, through its protected On… method.</summary>
     Public Sub Raise(ctl As Object, onMethod As String, e As EventArgs)
         ctl.GetType().GetMethod(onMethod, Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance, Nothing, {e.GetType()}, Nothing).Invoke(ctl, {e})
